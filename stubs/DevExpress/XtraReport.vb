@@ -1,0 +1,2 @@
+Namespace DevExpress.XtraReports.UI
+End Namespace

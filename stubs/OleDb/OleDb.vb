@@ -1,0 +1,2 @@
+Namespace Global.System.Data.OleDb
+End Namespace

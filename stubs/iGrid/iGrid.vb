@@ -1,0 +1,2 @@
+Namespace TenTec.Windows.iGridLib
+End Namespace
