@@ -429,7 +429,7 @@ Public Class Frm_GroupeRappels
         Dim LesPictureBoxFeuille As New List(Of PictureBox)
         Dim LePictureBoxFeuille As PictureBox
 
-        For Each ctl As Control In Me.Controls
+        For Each ctl As System.Windows.Forms.Control In Me.Controls
             If TypeOf ctl Is Label And ctl.Name Like "Lbl_Feuille*" Then
                 LesLabelsFeuille.Add(DirectCast(ctl, Label))
             ElseIf TypeOf ctl Is PictureBox And ctl.Name Like "PictureBox*" Then
@@ -522,7 +522,7 @@ Public Class Frm_GroupeRappels
         Else
             'vider les textbox si le tableau est vide
             For i As Integer = 0 To NB_ChampsFeuille - 1
-                For Each ctl As Control In Me.Controls
+                For Each ctl As System.Windows.Forms.Control In Me.Controls
                     If ctl.Name = "Lbl_Feuille" + i.ToString And Not (sTypeChampsFeuille(i) = "bool") Then ' Sauf si c'est un bool parce que il y a une image de square
                         ctl.Text = ""
                         Exit For

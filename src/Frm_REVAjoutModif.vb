@@ -81,7 +81,7 @@ Public Class Frm_REVAjoutModif
     Public GroupBoxes3 As New List(Of Windows.Forms.GroupBox)
     Public ComboBoxes As New List(Of Windows.Forms.ComboBox)
 
-    Dim Ctl As Control
+    Dim Ctl As System.Windows.Forms.Control
     Dim Txt As TextBox
     Dim Chk As CheckBox
     Dim PicBox As PictureBox

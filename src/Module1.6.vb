@@ -89,11 +89,11 @@ Partial Module Module1
 
     End Sub
 
-    Public Sub SetFocusCaseRecherche(ByVal controls As Control.ControlCollection, Optional ByVal IndexCaseRech As Integer = 0, Optional ByRef CaseTexteEnCours As System.Windows.Forms.TextBox = Nothing)
+    Public Sub SetFocusCaseRecherche(ByVal controls As System.Windows.Forms.Control.ControlCollection, Optional ByVal IndexCaseRech As Integer = 0, Optional ByRef CaseTexteEnCours As System.Windows.Forms.TextBox = Nothing)
         'Trouver la première case texte de la Groupbox1 pour la focuser par défaut
 
-        Dim ctrl As Control
-        Dim ctrl2 As Control
+        Dim ctrl As System.Windows.Forms.Control
+        Dim ctrl2 As System.Windows.Forms.Control
         For Each ctrl2 In controls
             If ctrl2.Name = "GroupBox1" Then
                 'Focuser un contrôle spécifique ou pas
@@ -107,9 +107,9 @@ Partial Module Module1
         Next
     End Sub
 
-    Public Sub FormKeyDown(ByVal controls As Control.ControlCollection, ByVal NB_ChampsRecherche As Integer, ByRef sMemChampsRecherche As Array)
-        Dim ctrl As Control
-        Dim ctrl2 As Control
+    Public Sub FormKeyDown(ByVal controls As System.Windows.Forms.Control.ControlCollection, ByVal NB_ChampsRecherche As Integer, ByRef sMemChampsRecherche As Array)
+        Dim ctrl As System.Windows.Forms.Control
+        Dim ctrl2 As System.Windows.Forms.Control
         Dim i As Integer
         For Each ctrl2 In controls
             If ctrl2.Name = "GroupBox1" Then
@@ -134,9 +134,9 @@ Partial Module Module1
         Next
     End Sub
 
-    Public Function FormKeyUp(ByVal controls As Control.ControlCollection, ByVal NB_ChampsRecherche As Integer, ByVal sMemChampsRecherche As Array) As Boolean
-        Dim ctrl As Control
-        Dim ctrl2 As Control
+    Public Function FormKeyUp(ByVal controls As System.Windows.Forms.Control.ControlCollection, ByVal NB_ChampsRecherche As Integer, ByVal sMemChampsRecherche As Array) As Boolean
+        Dim ctrl As System.Windows.Forms.Control
+        Dim ctrl2 As System.Windows.Forms.Control
         Dim bReqParLaGrille As Boolean = False
         Dim i As Integer
         For Each ctrl2 In controls

@@ -3,4 +3,8 @@
 ''' </summary>
 Public Class xrCommandes
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
 End Class
