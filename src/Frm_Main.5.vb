@@ -827,4 +827,8 @@ SuiteDesInstruction:
 
     End Sub
 
+    Private Sub MnuDemoActivationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuDemoActivationToolStripMenuItem.Click
+        Frm_Demo.ShowDialog()
+    End Sub
+
 End Class
