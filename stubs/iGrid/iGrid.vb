@@ -117,7 +117,7 @@ Namespace TenTec.Windows.iGridLib
                 Return C.Width
             End Get
             Set(value As Integer)
-                C.Width = Math.Max(value, C.MinimumWidth)
+                Grid.SettingW = True : C.Width = Math.Max(value, C.MinimumWidth) : Grid.SettingW = False
             End Set
         End Property
         Public Property Visible As Boolean
@@ -210,7 +210,7 @@ Namespace TenTec.Windows.iGridLib
             End Set
         End Property
         Public Sub EnsureVisible()
-            If Not Grid.G.Rows(Idx).Displayed Then Grid.G.FirstDisplayedScrollingRowIndex = Idx
+            Grid.G.PutSel(Grid.G.KeepSel(), Idx)
         End Sub
     End Class
 
@@ -228,17 +228,40 @@ Namespace TenTec.Windows.iGridLib
         End Property
     End Class
 
+    ' DataGridView re-selects its first row when its handle is created (a tab page shown later,
+    ' under Mono also on binding context changes); the grid's selection is kept instead.
+    Friend Class iGView : Inherits DataGridView
+        Protected Overrides Sub OnHandleCreated(e As EventArgs)
+            Dim s = KeepSel() : MyBase.OnHandleCreated(e) : PutSel(s, If(s.Count > 0, s(0), -1))
+        End Sub
+        Protected Overrides Sub OnBindingContextChanged(e As EventArgs)
+            Dim s = KeepSel() : MyBase.OnBindingContextChanged(e) : PutSel(s, If(s.Count > 0, s(0), -1))
+        End Sub
+        Friend Function KeepSel() As List(Of Integer)
+            Return SelectedRows.Cast(Of DataGridViewRow).Select(Function(r) r.Index).OrderBy(Function(i) i).ToList
+        End Function
+        ' Makes row cur the current (scrolled-to) row, then restores selection s.
+        Friend Sub PutSel(s As List(Of Integer), cur As Integer)
+            Dim gc = Columns.Cast(Of DataGridViewColumn).FirstOrDefault(Function(c) c.Visible)
+            ' (Mono fails to move the current cell while no whole row is displayed.)
+            If cur >= 0 AndAlso gc IsNot Nothing AndAlso DisplayedRowCount(False) > 0 Then CurrentCell = Rows(cur).Cells(gc.Index)
+            ClearSelection()
+            For Each i In s : Rows(i).Selected = True : Next
+        End Sub
+    End Class
+
     Public Class iGrid
         Inherits Control
         Implements System.ComponentModel.ISupportInitialize
 
-        Friend WithEvents G As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False,
+        Friend WithEvents G As New iGView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False,
             .AllowUserToDeleteRows = False, .AllowUserToResizeRows = False, .RowHeadersVisible = False,
             .SelectionMode = DataGridViewSelectionMode.FullRowSelect, .BackgroundColor = SystemColors.Window}
         Private WithEvents Footer As New Panel With {.Dock = DockStyle.Bottom, .Height = 22, .Visible = False}
         Private KeyMap As New Dictionary(Of String, Integer)(StringComparer.OrdinalIgnoreCase)
         Private SubCols() As Integer = {}, SubInCells As Boolean, Tot As New Dictionary(Of Integer, String)
-        Private Bold As Font, ResizeDown As Boolean, PendingW As Integer = -1
+        Private Bold As Font
+        Friend SettingW As Boolean
 
         Public ReadOnly Property Cols As New iGColCollection
         Public ReadOnly Property Rows As New iGRowCollection
@@ -426,12 +449,7 @@ Namespace TenTec.Windows.iGridLib
         End Sub
 
         Friend Sub SelectRow(i As Integer, v As Boolean)
-            Dim dr = G.Rows(i)
-            If v AndAlso G.SelectedRows.Count = 0 Then
-                Dim gc = G.Columns.GetFirstColumn(DataGridViewElementStates.Visible)
-                If gc IsNot Nothing Then G.CurrentCell = dr.Cells(gc.Index)
-            End If
-            dr.Selected = v
+            If v AndAlso G.SelectedRows.Count = 0 Then G.PutSel(New List(Of Integer) From {i}, i) Else G.Rows(i).Selected = v
         End Sub
 
         Friend Sub SetSubtotals(cols() As Integer, inCells As Boolean)
@@ -447,7 +465,7 @@ Namespace TenTec.Windows.iGridLib
                 End If
             Next
             For Each c In SubCols.Where(Function(x) x >= 0 AndAlso x < Cols.Count).Distinct
-                Dim f = Cols(c).CellStyle.FormatString, s As Decimal, gs As Decimal, any As Boolean, gAny As Boolean
+                Dim f = Cols(c).CellStyle.FormatString, s = 0D, gs = 0D, any = False, gAny = False
                 Dim grp As iGRow = Nothing
                 For Each r In Rows.L.Concat({Nothing})
                     If r Is Nothing OrElse r.Type <> iGRowType.Normal Then
@@ -488,20 +506,11 @@ Namespace TenTec.Windows.iGridLib
         End Sub
 
         Private Sub G_ColumnWidthChanged(sender As Object, e As DataGridViewColumnEventArgs) Handles G.ColumnWidthChanged
-            If ResizeDown Then PendingW = e.Column.Index
             Footer.Invalidate()
-        End Sub
-
-        Private Sub G_MouseDown(sender As Object, e As MouseEventArgs) Handles G.MouseDown
-            ResizeDown = G.HitTest(e.X, e.Y).Type = DataGridViewHitTestType.ColumnHeader
+            If Not SettingW Then RaiseEvent ColWidthEndChange(Me, New iGColWidthEventArgs(e.Column.Index))
         End Sub
 
         Private Sub G_MouseUp(sender As Object, e As MouseEventArgs) Handles G.MouseUp
-            ResizeDown = False
-            If PendingW >= 0 Then
-                Dim c = PendingW : PendingW = -1
-                RaiseEvent ColWidthEndChange(Me, New iGColWidthEventArgs(c))
-            End If
             OnMouseUp(e)
         End Sub
 
