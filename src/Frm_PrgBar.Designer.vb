@@ -49,7 +49,6 @@ Partial Class Frm_PrgBar
         Me.Name = "Frm_PrgBar"
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.TopMost = True
         Me.ResumeLayout(False)
 
     End Sub
