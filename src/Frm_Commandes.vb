@@ -208,7 +208,7 @@ Public Class Frm_Commandes
         ' Size and maximized state are kept in config slots 15, 16 and 17.
         If Me.WindowState = FormWindowState.Maximized Then
             g17EtatFenetreCommandes = 1
-        Else
+        ElseIf Me.WindowState = FormWindowState.Normal Then
             g17EtatFenetreCommandes = 0
             g15LargFenetreCommandes = Me.Width
             g16HautFenetreCommandes = Me.Height
