@@ -42,6 +42,7 @@ Partial Class Frm_GroupeRappelsAjoutModif
         '
         resources.ApplyResources(Me.Txt_Feuille0, "Txt_Feuille0")
         Me.Txt_Feuille0.Name = "Txt_Feuille0"
+        Me.Txt_Feuille0.MaxLength = 50
         '
         'Label2
         '
@@ -52,6 +53,7 @@ Partial Class Frm_GroupeRappelsAjoutModif
         '
         resources.ApplyResources(Me.Txt_Feuille1, "Txt_Feuille1")
         Me.Txt_Feuille1.Name = "Txt_Feuille1"
+        Me.Txt_Feuille1.MaxLength = 250
         '
         'Label3
         '
@@ -64,6 +66,7 @@ Partial Class Frm_GroupeRappelsAjoutModif
         Me.Txt_Feuille2.Multiline = True
         resources.ApplyResources(Me.Txt_Feuille2, "Txt_Feuille2")
         Me.Txt_Feuille2.Name = "Txt_Feuille2"
+        Me.Txt_Feuille2.MaxLength = 500
         '
         'btnEnregistrer
         '
