@@ -685,4 +685,21 @@ Optional ByVal bPointeSurPremierEnreg As Boolean = False, Optional ByVal bMiseEn
         End If
     End Sub
 
+    ''' <summary>
+    ''' Configuration - Langue: Français or English, kept in My.Settings.Langue and applied at the next start.
+    ''' </summary>
+    Private Sub LangueToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LangueToolStripMenuItem1.Click
+        Dim frm As New Form With {.Text = LangueToolStripMenuItem1.Text, .FormBorderStyle = FormBorderStyle.FixedDialog, .MaximizeBox = False, .MinimizeBox = False, .ShowInTaskbar = False, .StartPosition = FormStartPosition.CenterParent, .ClientSize = New Size(232, 47)}
+        Dim btnFr As New Button With {.Text = "Français", .DialogResult = DialogResult.Yes, .Location = New Point(12, 12), .Size = New Size(100, 23)}
+        Dim btnEn As New Button With {.Text = "English", .DialogResult = DialogResult.No, .Location = New Point(120, 12), .Size = New Size(100, 23)}
+        frm.Controls.AddRange(New Control() {btnFr, btnEn})
+        frm.AcceptButton = If(My.Settings.Langue = "en", btnEn, btnFr)
+        Dim Resultat As DialogResult = frm.ShowDialog(Me)
+        frm.Dispose()
+        If Resultat <> DialogResult.Yes And Resultat <> DialogResult.No Then Exit Sub
+        My.Settings.Langue = If(Resultat = DialogResult.Yes, "fr", "en")
+        My.Settings.Save()
+        MsgBox(ml_string(950, "La langue choisie sera appliquée au prochain démarrage du programme."), MsgBoxStyle.Information, "MLM Network Marketing Helper")
+    End Sub
+
 End Class

@@ -23,6 +23,17 @@ Namespace My
                 Return CType(Me("phpmy1_zaltelin_comConnectionString"), String)
             End Get
         End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("fr")>
+        Public Property Langue() As String
+            Get
+                Return CType(Me("Langue"), String)
+            End Get
+            Set(ByVal value As String)
+                Me("Langue") = value
+            End Set
+        End Property
     End Class
 End Namespace
 
