@@ -700,6 +700,8 @@ SuiteDesInstruction:
             sTypeChampsFeuilleCON(34) = "texte"     'ctBranch
             sTypeChampsFeuilleCON(35) = "texte"     'ctAccountNumber
             sTypeChampsFeuilleCON(36) = "texte"     'sSMS
+            sTableCON = "Contact"
+            sChampsRefCON = "ctNoSeq"
 
             ' Search fields 0 to 9. This fills slots 0 to 9, so NB_ChampsRechercheCON must be at
             ' least 10.
