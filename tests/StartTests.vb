@@ -1,0 +1,18 @@
+Public Class StartTests
+
+    <Fact>
+    Public Sub Start_UpgradesFreshDatabaseAndStampsTrial()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               Assert.True(Defaut(Of Frm_Main).Visible)
+               Assert.Equal("Marteau", Valeur("SELECT rcACTION FROM REGLESCOMPIL"))
+               Assert.Equal("D", Valeur("SELECT rcVISION FROM REGLESCOMPIL"))
+               Assert.Equal(1, CInt(Valeur("SELECT COUNT(*) FROM REGLESCOMPIL")))
+               For Each sTable As String In {"Commandes", "Courriels", "Alertes", "Revenus"}
+                   Assert.Equal(0, CInt(Valeur("SELECT COUNT(*) FROM " & sTable)))
+               Next
+               Assert.Equal(0, CInt(Valeur("SELECT COUNT(ctUDF1) FROM Contact")))
+           End Sub)
+    End Sub
+
+End Class

@@ -1,0 +1,109 @@
+Imports System.Collections.Concurrent
+Imports System.IO
+Imports System.Reflection
+Imports System.Runtime.ExceptionServices
+Imports System.Threading
+
+''' <summary>
+''' Runs the program as a user starts it: a fresh MLM_DATA.FDB made from src/MLM_DATA.sql beside
+''' the exe, Frm_Main shown (its start runs the upgrades and opens the trial window, answered with
+''' "continue"). Every step runs on one UI thread, since the forms' default instances belong to
+''' the thread that made them.
+''' </summary>
+Public Module TestProgram
+    Private ReadOnly Travaux As New BlockingCollection(Of Action)
+    Private ThreadUI As Thread
+    Private bDemarre As Boolean
+
+    ''' <summary>The program's default instance of a form (My.Forms), the one its own code uses.</summary>
+    Public Function Defaut(Of T As Form)() As T
+        Const Flags As BindingFlags = BindingFlags.Static Or BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+        Dim oForms As Object = GetType(Frm_Main).Assembly.GetType("MLMNetworkMarketingHelper.My.MyProject").GetProperty("Forms", Flags).GetValue(Nothing)
+        Return CType(oForms.GetType().GetProperty(GetType(T).Name, Flags).GetValue(oForms), T)
+    End Function
+
+    ''' <summary>Runs f on the UI thread and rethrows what it throws.</summary>
+    Public Sub Ui(ByVal f As Action)
+        SyncLock Travaux
+            If ThreadUI Is Nothing Then
+                ThreadUI = New Thread(Sub()
+                                          For Each a As Action In Travaux.GetConsumingEnumerable()
+                                              a()
+                                          Next
+                                      End Sub) With {.IsBackground = True}
+                ThreadUI.SetApartmentState(ApartmentState.STA)
+                ThreadUI.Start()
+            End If
+        End SyncLock
+        Dim erreur As ExceptionDispatchInfo = Nothing
+        Using fini As New ManualResetEventSlim()
+            Travaux.Add(Sub()
+                            Try
+                                f()
+                                Application.DoEvents()
+                            Catch ex As Exception
+                                erreur = ExceptionDispatchInfo.Capture(ex)
+                            End Try
+                            fini.Set()
+                        End Sub)
+            fini.Wait()
+        End Using
+        If erreur IsNot Nothing Then erreur.Throw()
+    End Sub
+
+    ''' <summary>When a window of type T shows (a modal dialog), runs f on it, once.</summary>
+    Public Sub Repondre(Of T As Form)(ByVal f As Action(Of T))
+        Dim tm As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler tm.Tick, Sub()
+                                For Each frm As Form In Application.OpenForms
+                                    If TypeOf frm Is T AndAlso frm.Visible Then
+                                        tm.Stop()
+                                        tm.Dispose()
+                                        f(CType(frm, T))
+                                        Exit For
+                                    End If
+                                Next
+                            End Sub
+        tm.Start()
+    End Sub
+
+    ''' <summary>Makes a fresh database at sFichier from the schema script, as the build does.</summary>
+    Public Sub NouvelleBase(ByVal sFichier As String)
+        FirebirdSql.Data.FirebirdClient.FbConnection.ClearAllPools()
+        File.Delete(sFichier)
+        Dim sScript As String = Path.Combine(Path.GetTempPath(), "mlm_create.sql")
+        File.WriteAllText(sScript, "CREATE DATABASE '" & sFichier & "' USER 'SYSDBA' DEFAULT CHARACTER SET UTF8;" & vbLf &
+                          "INPUT '" & Path.Combine(DossierSource(), "MLM_DATA.sql") & "';" & vbLf)
+        Using p As Process = Process.Start(New ProcessStartInfo("isql-fb", "-q -b -i """ & sScript & """") With {.UseShellExecute = False})
+            p.WaitForExit()
+            If p.ExitCode <> 0 Then Throw New InvalidOperationException("isql-fb exit " & p.ExitCode)
+        End Using
+    End Sub
+
+    Private Function DossierSource() As String
+        Dim d As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        While Not File.Exists(Path.Combine(d.FullName, "src", "MLM_DATA.sql"))
+            d = d.Parent
+        End While
+        Return Path.Combine(d.FullName, "src")
+    End Function
+
+    ''' <summary>The program's start on a fresh database, once for all tests.</summary>
+    Public Sub Demarrer()
+        If bDemarre Then Return
+        Ui(Sub()
+               NouvelleBase(Path.Combine(Application.StartupPath, "MLM_DATA.FDB"))
+               Repondre(Of Frm_Demo)(Sub(f) f.btnContinuer.PerformClick())
+               Defaut(Of Frm_Main).Show()
+           End Sub)
+        bDemarre = True
+    End Sub
+
+    ''' <summary>The first column of the first row a query answers, through the program's reader.</summary>
+    Public Function Valeur(ByVal sRequete As String) As Object
+        Dim r As Object = Nothing
+        LectureFBReader(r, sRequete)
+        Valeur = If(r.Read(), r.GetValue(0), Nothing)
+        r.Close()
+    End Function
+End Module
