@@ -533,4 +533,13 @@ NEXT_I:
         ModifierCON()
     End Sub
 
+    Private Sub btnShowBLP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnShowBLP.Click
+        ' Preview of the selected contact's orders, grouped under the contact like report 4.
+        If NoSeqEnCoursCON = 0 Then
+            MsgBox(ml_string(401, "Vous devez sélectionner un enregistrement!"), MsgBoxStyle.Exclamation, ml_string(378, "Attention!"))
+            Exit Sub
+        End If
+        PrintCommandes(" AND comNoContact = " & NoSeqEnCoursCON, True, "", "")
+    End Sub
+
 End Class

@@ -205,5 +205,73 @@ Partial Module Module1
         End If
     End Sub
 
+    ''' <summary>
+    ''' One detail sheet per contact matching sReqWhere, which must be empty or start with " AND ".
+    ''' </summary>
+    Public Sub PrintContactsDetail(ByVal sReqWhere As String, ByVal bShowOnly As Boolean, Optional ByVal bShowPreviewOnly As Boolean = False)
+        Dim rep As New xrContactsDetail
+        Dim dt As New DataTable
+        Dim sAujourdhui As String = "date " & FormatDateDBase(Today.Date, "d")
+        rep.lblPrenom.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTPRENOM1")})
+        rep.lblNom.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTNOM1")})
+        rep.lblEntreprise.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTNOMCIE")})
+        rep.lblAge.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "Age1")})
+        rep.lblPrenom2.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTPRENOM2")})
+        rep.lblNom2.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTNOM2")})
+        rep.lblAge2.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "Age2")})
+        rep.lblType.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "TypeContact")})
+        rep.lblIDDistributeur.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTNOMUSAGER")})
+        rep.lblDateAdhesion.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTDATEADHESION")})
+        rep.lblDateAdhesion.DataBindings(0).FormatString = "{0:d}"
+        rep.lblNiveau.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTLEVEL")})
+        rep.lblParrain.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "Parrain")})
+        rep.lblAdresse1.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTADRESSE1")})
+        rep.lblAdresse2.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTADRESSE2")})
+        rep.lblVille.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTVILLE")})
+        rep.lblProvEtat.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTPROVINCE")})
+        rep.lblPays.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTPAYS")})
+        rep.lblCodePostal.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTCODEPOSTAL")})
+        rep.lblDescrTel1.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "DescrTel1")})
+        rep.lblTel1.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTTELEPHONE1")})
+        rep.lblDescrTel2.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "DescrTel2")})
+        rep.lblTel2.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTTELEPHONE2")})
+        rep.lblDescrTel3.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "DescrTel3")})
+        rep.lblTel3.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTTELEPHONE3")})
+        rep.lblTelecopieur.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTTELECOPIEUR")})
+        rep.lblCourriel.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTCOURRIEL")})
+        rep.lblSiteWeb.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTSITEWEB")})
+        rep.lblMessTexte.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "SMS")})
+        rep.lblBanque.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTBANKNAME")})
+        rep.lblSuccursale.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTBRANCH")})
+        rep.lblNumeroCompte.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTACCOUNTNUMBER")})
+        rep.lblUD1.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTUDF1")})
+        rep.lblUD2.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTUDF2")})
+        rep.lblUD3.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTUDF3")})
+        rep.lblUD4.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTUDF4")})
+        rep.lblNote.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTNOTE")})
+        rep.XrPictureBox1.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("ImageUrl", Nothing, "CTPHOTO1")})
+        rep.lblAffUD1.Text = If(glblUDF1 = "", MLString.ml_string(375, "(N/A) :"), glblUDF1 & MLString.ml_string(425, " :"))
+        rep.lblAffUD2.Text = If(glblUDF2 = "", MLString.ml_string(375, "(N/A) :"), glblUDF2 & MLString.ml_string(425, " :"))
+        rep.lblAffUD3.Text = If(glblUDF3 = "", MLString.ml_string(375, "(N/A) :"), glblUDF3 & MLString.ml_string(425, " :"))
+        rep.lblAffUD4.Text = If(glblUDF4 = "", MLString.ml_string(375, "(N/A) :"), glblUDF4 & MLString.ml_string(425, " :"))
+        ' Ages are counted as on the main sheet. A phone without a description keeps the report's caption.
+        FillDataGrid(dt, "SELECT Contact.*, DATEDIFF(year, ctDateNaiss1, " & sAujourdhui & ") AS Age1, DATEDIFF(year, ctDateNaiss2, " & sAujourdhui & ") AS Age2, (CASE WHEN ctType = 1 THEN '" & sSTR_Prospect & "' WHEN ctType = 2 THEN '" & sSTR_Downline & "' WHEN ctType = 3 THEN '" & sSTR_Upline & "' WHEN ctType = 4 THEN '" & sSTR_Autres & "' end) AS TypeContact, " & _
+            "(CASE ctDescrTel1 WHEN '' THEN '" & CheckApos(rep.lblDescrTel1.Text) & "' ELSE ctDescrTel1 || ' :' END) AS DescrTel1, (CASE ctDescrTel2 WHEN '' THEN '" & CheckApos(rep.lblDescrTel2.Text) & "' ELSE ctDescrTel2 || ' :' END) AS DescrTel2, (CASE ctDescrTel3 WHEN '' THEN '" & CheckApos(rep.lblDescrTel3.Text) & "' ELSE ctDescrTel3 || ' :' END) AS DescrTel3, " & _
+            "(ctSMS_Phone || ctSMS_Carrier) AS SMS, " & gsParrain & " AS Parrain FROM Contact WHERE ctNoSeq = ctNoSeq " & sReqWhere & " ORDER BY ctNom1", "")
+        rep.DataSource = dt
+
+        If Not bShowPreviewOnly Then
+            If Not bShowOnly Then
+                rep.PrintDialog()
+            Else
+                rep.ShowPreview()
+            End If
+        Else
+            Frm_Main.PrintControl1.PrintingSystem = rep.PrintingSystem
+            rep.CreateDocument()
+            Frm_Main.PrintControl1.ExecCommand(CType(15, DevExpress.XtraPrinting.PrintingSystemCommand))
+        End If
+    End Sub
+
 
 End Module
