@@ -67,6 +67,31 @@ Public Module TestProgram
         tm.Start()
     End Sub
 
+    ''' <summary>The texts of the message boxes the program showed, answered as bAccepterMessages says.</summary>
+    Public ReadOnly Messages As New List(Of String)
+    ''' <summary>True answers OK / Oui, False answers Annuler / Non.</summary>
+    Public bAccepterMessages As Boolean = True
+
+    Private Sub RepondreMessages()
+        Dim tm As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler tm.Tick, Sub()
+                                For Each frm As Form In Application.OpenForms
+                                    If frm.GetType().Name = "MessageBoxForm" AndAlso frm.Visible Then
+                                        Dim t As Type = frm.GetType()
+                                        Messages.Add(CStr(t.GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm)))
+                                        Dim boutons As MessageBoxButtons = CType(t.GetField("msgbox_buttons", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm), MessageBoxButtons)
+                                        If boutons = MessageBoxButtons.YesNo OrElse boutons = MessageBoxButtons.YesNoCancel Then
+                                            frm.DialogResult = If(bAccepterMessages, DialogResult.Yes, DialogResult.No)
+                                        Else
+                                            frm.DialogResult = If(bAccepterMessages OrElse boutons = MessageBoxButtons.OK, DialogResult.OK, DialogResult.Cancel)
+                                        End If
+                                        Exit For
+                                    End If
+                                Next
+                            End Sub
+        tm.Start()
+    End Sub
+
     ''' <summary>Makes a fresh database at sFichier from the schema script, as the build does.</summary>
     Public Sub NouvelleBase(ByVal sFichier As String)
         FirebirdSql.Data.FirebirdClient.FbConnection.ClearAllPools()
@@ -93,6 +118,7 @@ Public Module TestProgram
         If bDemarre Then Return
         Ui(Sub()
                NouvelleBase(Path.Combine(Application.StartupPath, "MLM_DATA.FDB"))
+               RepondreMessages()
                Repondre(Of Frm_Demo)(Sub(f) f.btnContinuer.PerformClick())
                Defaut(Of Frm_Main).Show()
            End Sub)
