@@ -178,10 +178,10 @@ Partial Public Class Frm_Main
     Public sListeGroupeOptionsCON(,) As String
 #End Region
 
-    Public sTableCON As String = "Contact"
-    Public sTableSeuleCON As String = "Contact"
-    Public sChampsRefCON As String = "ctNoSeq"
-    Public sClauseGroupByCON As String = ""
+    Public sTableCON As String
+    Public sTableSeuleCON As String
+    Public sChampsRefCON As String
+    Public sClauseGroupByCON As String
 
     ''' <summary>
     ''' This starts as False until some code sets it.
