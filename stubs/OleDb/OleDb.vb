@@ -91,6 +91,10 @@ Namespace Global.System.Data.OleDb
             Return New OleDbTransaction(OleDbException.Run(Function() Fb.BeginTransaction()))
         End Function
 
+        Public Shared Sub ReleaseObjectPool()
+            FbConnection.ClearAllPools()
+        End Sub
+
         Public Function CreateCommand() As OleDbCommand
             Return New OleDbCommand("", Me)
         End Function
