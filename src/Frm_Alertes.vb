@@ -783,8 +783,8 @@ Public Class Frm_Alertes
 
     End Sub
     Private Sub btnQuitter_Click(sender As System.Object, e As System.EventArgs) Handles btnQuitter.Click
-        Me.Dispose()
         Me.Close()
+        Me.Dispose()
     End Sub
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs)

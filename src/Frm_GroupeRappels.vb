@@ -826,8 +826,8 @@ Public Class Frm_GroupeRappels
     End Sub
     'Bouton Quitter
     Private Sub btnQuitter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnQuitter.Click
-        Me.Dispose()
         Me.Close()
+        Me.Dispose()
     End Sub
 
 #End Region

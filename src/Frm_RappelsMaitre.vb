@@ -474,8 +474,8 @@ Public Class Frm_RappelsMaitre
 
 
     Private Sub btnAnnuler_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAnnuler.Click
-        Dispose()
         Close()
+        Dispose()
     End Sub
 
     Sub OK()
@@ -510,8 +510,8 @@ Public Class Frm_RappelsMaitre
 
             End If
 
-            Dispose()
             Close()
+            Dispose()
 
         Else
             MsgBox(ml_string(457, "Vous devez sélectionner un rappel!"), MsgBoxStyle.Exclamation, ml_string(404, "Attention"))
@@ -523,8 +523,8 @@ Public Class Frm_RappelsMaitre
     End Sub
 
     Private Sub btnQuitter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnQuitter.Click
-        Dispose()
         Close()
+        Dispose()
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click

@@ -356,8 +356,8 @@ Public Class Frm_SelContact
 
 
     Private Sub btnAnnuler_Click(sender As Object, e As EventArgs) Handles btnAnnuler.Click
-        Me.Dispose()
         Me.Close()
+        Me.Dispose()
     End Sub
 
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
@@ -368,8 +368,8 @@ Public Class Frm_SelContact
     Public Sub OK()
         If NoSeqEnCoursCON > 0 Then
             gNoCONSelEnCours = NoSeqEnCoursCON
-            Me.Dispose()
             Me.Close()
+            Me.Dispose()
         Else
             MsgBox(MLString.ml_string(382, "Vous devez sélectionner un contact!"), MsgBoxStyle.Exclamation, MLString.ml_string(404, "Attention"))
         End If

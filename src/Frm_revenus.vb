@@ -462,8 +462,8 @@ Public Class Frm_revenus
     End Sub
 
     Private Sub btnQuitter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnQuitter.Click
-        Me.Dispose()
         Me.Close()
+        Me.Dispose()
     End Sub
 
     Private Sub btnAjouterREV_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAjouterREV.Click

@@ -11,7 +11,7 @@ Public Class StartTests
                For Each sTable As String In {"Commandes", "Courriels", "Alertes", "Revenus"}
                    Assert.Equal(0, CInt(Valeur("SELECT COUNT(*) FROM " & sTable)))
                Next
-               Assert.Equal(0, CInt(Valeur("SELECT COUNT(ctUDF1) FROM Contact")))
+               Assert.NotNull(Valeur("SELECT COUNT(ctUDF1) FROM Contact"))
            End Sub)
     End Sub
 

@@ -120,7 +120,10 @@ Public Module TestProgram
                NouvelleBase(Path.Combine(Application.StartupPath, "MLM_DATA.FDB"))
                RepondreMessages()
                Repondre(Of Frm_Demo)(Sub(f) f.btnContinuer.PerformClick())
-               Defaut(Of Frm_Main).Show()
+               Dim fMain As Frm_Main = Defaut(Of Frm_Main)()
+               fMain.Show()
+               ' The embedded engine hangs the test host's exit while connections stay attached.
+               AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() fMain.FermerConnexions()
            End Sub)
         bDemarre = True
     End Sub
