@@ -15,4 +15,16 @@ Public Class StartTests
            End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Module1Helpers_WriteThenReadBack()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               ExecuteQuery("INSERT INTO Contact (ctNom1, ctPrenom1, ctVille) VALUES ('Côté', 'Zoé', 'Québec l''Ancienne')")
+               Dim sNo As String = RetUneValeurDBase("MAX(ctNoSeq)", "Contact", "", "INT")
+               Assert.Equal("Québec l'Ancienne", RetUneValeurDBase("ctVille", "Contact", "WHERE ctNoSeq = " & sNo, "String"))
+               ExecuteQuery("DELETE FROM Contact WHERE ctNoSeq = " & sNo)
+               Assert.Equal("", RetUneValeurDBase("ctVille", "Contact", "WHERE ctNoSeq = " & sNo, "String"))
+           End Sub)
+    End Sub
+
 End Class
