@@ -372,16 +372,16 @@ ExitRech:
 
         If sNomChampsDateFin = "" Then
             If iPerSelectionnee = 1 Then
-                sReqPeriode = " AND " & sNomChampsDate & " BETWEEN " & FormatDateDBase(dateTmp0, "d") & " AND " & FormatDateDBase(dateTmp20.AddDays(1), "d") & " "
+                sReqPeriode = " AND " & sNomChampsDate & " >= " & FormatDateDBase(dateTmp0, "d") & " AND " & sNomChampsDate & " < " & FormatDateDBase(dateTmp20.AddDays(1), "d") & " "
                 sTexteReqPeriode = ml_string(480, "Année : ") & iCmbAnnee.ToString
 
 
             ElseIf iPerSelectionnee = 2 Then
-                sReqPeriode = " AND " & sNomChampsDate & " BETWEEN " & FormatDateDBase(dateTmp, "d") & " AND " & FormatDateDBase(DateDernierJourDuMois.AddDays(1), "d") & ""
+                sReqPeriode = " AND " & sNomChampsDate & " >= " & FormatDateDBase(dateTmp, "d") & " AND " & sNomChampsDate & " < " & FormatDateDBase(DateDernierJourDuMois.AddDays(1), "d") & ""
                 sTexteReqPeriode = ml_string(481, "Mois : ") & Format(dateTmp, "d").ToString
 
             ElseIf iPerSelectionnee = 3 Then
-                sReqPeriode = " AND " & sNomChampsDate & " BETWEEN " & FormatDateDBase(DatePerDebut, "d") & " AND " & FormatDateDBase(DatePerFin.AddDays(1), "d") & " "
+                sReqPeriode = " AND " & sNomChampsDate & " >= " & FormatDateDBase(DatePerDebut, "d") & " AND " & sNomChampsDate & " < " & FormatDateDBase(DatePerFin.AddDays(1), "d") & " "
                 sTexteReqPeriode = ml_string(482, "Période : ") & Format(DatePerDebut, "d").ToString & " au " & Format(DatePerFin, "d").ToString
 
             ElseIf iPerSelectionnee = 5 Then
@@ -390,11 +390,11 @@ ExitRech:
 
 
             ElseIf iPerSelectionnee = 6 Then
-                sReqPeriode = " AND " & sNomChampsDate & " BETWEEN " & FormatDateDBase(Today.Date.AddDays(-183), "d") & " AND " & FormatDateDBase(Today.Date.AddDays(1), "d") & " "
+                sReqPeriode = " AND " & sNomChampsDate & " >= " & FormatDateDBase(Today.Date.AddDays(-183), "d") & " AND " & sNomChampsDate & " < " & FormatDateDBase(Today.Date.AddDays(1), "d") & " "
                 sTexteReqPeriode = ml_string(484, "Période : Les 6 derniers mois")
 
             ElseIf iPerSelectionnee = 7 Then
-                sReqPeriode = " AND " & sNomChampsDate & " BETWEEN " & FormatDateDBase(Today.Date.AddDays(-365), "d") & " AND " & FormatDateDBase(Today.Date.AddDays(1), "d") & " "
+                sReqPeriode = " AND " & sNomChampsDate & " >= " & FormatDateDBase(Today.Date.AddDays(-365), "d") & " AND " & sNomChampsDate & " < " & FormatDateDBase(Today.Date.AddDays(1), "d") & " "
                 sTexteReqPeriode = ml_string(485, "Période : Les 12 derniers mois")
 
             Else
