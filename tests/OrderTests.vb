@@ -1,0 +1,137 @@
+Imports System.Reflection
+
+''' <summary>Orders and revenues (issue 14): the orders tab of the main window, the revenues window, an orders report total for a period.</summary>
+Public Class OrderTests
+
+    Private Shared Function Tot(ByVal g As TenTec.Windows.iGridLib.iGrid) As Dictionary(Of Integer, String)
+        Return CType(GetType(TenTec.Windows.iGridLib.iGrid).GetField("Tot", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(g), Dictionary(Of Integer, String))
+    End Function
+
+    <Fact>
+    Public Sub OrdersTab_AddEditDeleteThroughTheDialogsWithTheSubtotal()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               Dim f As Frm_Main = Defaut(Of Frm_Main)()
+               ExecuteQuery("INSERT INTO Contact (ctNom1, ctPrenom1, ctNoParrain, ctInactif, ctType) VALUES ('ONGLETCOM', 'Test', 0, 0, 2)")
+               Dim ct As Integer = CInt(Valeur("SELECT MAX(ctNoSeq) FROM Contact"))
+               ExecuteQuery("INSERT INTO Commandes (comNoContact, comDate, comNumero, comValeurTotale) VALUES (" & ct & ", '2012-05-01', 'T14-1', 10)")
+               Dim tp As TabPage = f.TabControl1.SelectedTab
+               Try
+                   f.RefreshIGridCON(False, False, False, True, 0, ct, False)
+                   f.TabControl1.SelectedTab = f.tpCOM
+                   Assert.Equal("1|T14-1|" & String.Format("{0:c}", 10D), f.IGridCOM.Rows.Count & "|" & f.IGridCOM.SelectedRows(0).Cells("comNumero").Value & "|" & Tot(f.IGridCOM)(2))
+                   Dim sContact As String = "", bFige As Boolean = True
+                   Repondre(Of Frm_COMAjoutModif)(Sub(d)
+                                                      sContact = CStr(CType(d.ComboBox0.SelectedItem, ValueDescriptionPair).Value)
+                                                      bFige = d.ComboBox0.Enabled
+                                                      d.DateTimePicker1.Checked = True
+                                                      d.DateTimePicker1.Value = #6/2/2012#
+                                                      d.Txt_Feuille2.Text = "T14-2"
+                                                      d.Txt_Feuille3.Text = "25,5"
+                                                      d.btnEnregistrer.PerformClick()
+                                                  End Sub)
+                   f.btnAjouterCOM.PerformClick()
+                   Assert.Equal(ct.ToString, sContact)
+                   Assert.False(bFige)
+                   Dim NoSeq As Integer = CInt(Valeur("SELECT comNoSeq FROM Commandes WHERE comNumero = 'T14-2' AND comNoContact = " & ct))
+                   Assert.Equal("1|" & NoSeq, f.IGridCOM.SelectedRows.Count & "|" & f.IGridCOM.SelectedRows(0).Cells("comNoSeq").Value)
+                   f.RefreshNoSeqCOM()
+                   Assert.Equal(#6/2/2012#, CDate(Valeur("SELECT comDate FROM Commandes WHERE comNoSeq = " & NoSeq)))
+                   Assert.Equal(String.Format("{0:c}", 35.5D), Tot(f.IGridCOM)(2))
+
+                   Dim sCharge As String = ""
+                   Repondre(Of Frm_COMAjoutModif)(Sub(d)
+                                                      sCharge = d.Txt_Feuille2.Text
+                                                      d.Txt_Feuille3.Text = "30"
+                                                      d.btnEnregistrer.PerformClick()
+                                                  End Sub)
+                   f.btnModifierCOM.PerformClick()
+                   Assert.Equal("T14-2", sCharge)
+                   Assert.Equal(30D, CDec(Valeur("SELECT comValeurTotale FROM Commandes WHERE comNoSeq = " & NoSeq)))
+                   Assert.Equal(String.Format("{0:c}", 40D), Tot(f.IGridCOM)(2))
+
+                   bAccepterMessages = False
+                   f.btnSupprimerCOM.PerformClick()
+                   Assert.Equal(1, CInt(Valeur("SELECT COUNT(*) FROM Commandes WHERE comNoSeq = " & NoSeq)))
+                   bAccepterMessages = True
+                   f.btnSupprimerCOM.PerformClick()
+                   Assert.Equal(0, CInt(Valeur("SELECT COUNT(*) FROM Commandes WHERE comNoSeq = " & NoSeq)))
+                   Assert.Equal("1|T14-1", f.IGridCOM.Rows.Count & "|" & f.IGridCOM.Rows(0).Cells("comNumero").Value)
+               Finally
+                   bAccepterMessages = True
+                   f.TabControl1.SelectedTab = tp
+                   ExecuteQuery("DELETE FROM Commandes WHERE comNoContact = " & ct)
+                   ExecuteQuery("DELETE FROM Contact WHERE ctNoSeq = " & ct)
+                   f.RefreshIGridCON(False, False, False, True, 0, 0, False)
+               End Try
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Revenus_PeriodModesListWithTotalAddEditDeleteAndSizeKept()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               For Each v As String In {"'2014-03-10', 'Q14-1', 10", "'2014-07-20', 'Q14-2', 20", "'2015-01-05', 'Q14-3', 1000"}
+                   ExecuteQuery("INSERT INTO Revenus (rvDate, rvReference, rvValeurTotale) VALUES (" & v & ")")
+               Next
+               Dim vus As New List(Of String), NoSeq As Integer
+               Dim Liste As Action(Of Frm_revenus) = Sub(w) vus.Add(w.IGridREV.Rows.Count & "|" & Tot(w.IGridREV)(3))
+               Repondre(Of Frm_revenus)(Sub(w)
+                                            w.Txt_Rech0.Text = "Q14"
+                                            w.RadBtnPerAnnee.Checked = True
+                                            w.cmbPerAnnee.SelectedItem = "2014"
+                                            Liste(w)
+                                            w.RadBtnPerMois.Checked = True
+                                            w.cmbPerMoisAnnee.SelectedItem = "2014"
+                                            w.cmbPerMois.SelectedItem = "07"
+                                            Liste(w)
+                                            w.RadBtnPerPeriode.Checked = True
+                                            w.dtpPerDebut.Value = #7/20/2014#
+                                            w.dtpPerFin.Value = #1/5/2015#
+                                            Liste(w)
+                                            w.RadBtnPerTous.Checked = True
+                                            Liste(w)
+                                            Repondre(Of Frm_REVAjoutModif)(Sub(d)
+                                                                               d.Txt_Feuille0.Text = "Prime"
+                                                                               d.DateTimePicker1.Checked = True
+                                                                               d.DateTimePicker1.Value = #8/1/2014#
+                                                                               d.Txt_Feuille2.Text = "Q14-4"
+                                                                               d.Txt_Feuille3.Text = "5"
+                                                                               d.btnEnregistrer.PerformClick()
+                                                                           End Sub)
+                                            w.btnAjouterREV.PerformClick()
+                                            Liste(w)
+                                            NoSeq = CInt(w.NoSeqEnCoursREV)
+                                            Repondre(Of Frm_REVAjoutModif)(Sub(d)
+                                                                               vus.Add(d.Txt_Feuille0.Text)
+                                                                               d.Txt_Feuille3.Text = "7"
+                                                                               d.btnEnregistrer.PerformClick()
+                                                                           End Sub)
+                                            w.btnModifierREV.PerformClick()
+                                            Liste(w)
+                                            w.btnSupprimerREV.PerformClick()
+                                            Liste(w)
+                                            w.WindowState = FormWindowState.Normal
+                                            w.Size = New Drawing.Size(900, 600)
+                                            w.btnQuitter.PerformClick()
+                                        End Sub)
+               Try
+                   Defaut(Of Frm_Main).ToolStripButton8.PerformClick()
+                   Assert.Equal({"2|" & String.Format("{0:c}", 30D), "1|" & String.Format("{0:c}", 20D), "2|" & String.Format("{0:c}", 1020D), "3|" & String.Format("{0:c}", 1030D),
+                                 "4|" & String.Format("{0:c}", 1035D), "Prime", "4|" & String.Format("{0:c}", 1037D), "3|" & String.Format("{0:c}", 1030D)}, vus.ToArray())
+                   Assert.Equal(0, CInt(Valeur("SELECT COUNT(*) FROM Revenus WHERE rvNoSeq = " & NoSeq)))
+                   Assert.Equal("900|600", gTablFichierConfig(20) & "|" & gTablFichierConfig(21))
+                   Dim sTaille As String = ""
+                   Repondre(Of Frm_revenus)(Sub(w)
+                                                sTaille = w.Width & "|" & w.Height
+                                                w.btnQuitter.PerformClick()
+                                            End Sub)
+                   Defaut(Of Frm_Main).ToolStripButton8.PerformClick()
+                   Assert.Equal("900|600", sTaille)
+               Finally
+                   ExecuteQuery("DELETE FROM Revenus WHERE rvReference LIKE 'Q14-%'")
+               End Try
+           End Sub)
+    End Sub
+
+End Class
