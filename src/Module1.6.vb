@@ -287,7 +287,7 @@ ExitRech:
                 sReqItem = " AND " & sNomChamps.ToString & " = 999999 "
                 sTexteReqItem = sNomChampsLong & ml_string(478, " : Aucun")
             Else
-                sTexteReqItem = sNomChampsLong & " : " & Mid(RetReqListeValIGrid(dgv, iNoChampsTexte), 2, Len(RetReqListeValIGrid(dgv, iNoChampsTexte)) - 1)
+                sTexteReqItem = sNomChampsLong & " : " & Mid(RetReqListeValIGrid(dgv, iNoChampsTexte), 2)
                 If sReqItem = "" Then
                     sReqItem = " AND " & sNomChamps.ToString & " = 999999 "
                     sTexteReqItem = sNomChampsLong & ml_string(478, " : Aucun")

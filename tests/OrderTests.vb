@@ -134,4 +134,48 @@ Public Class OrderTests
            End Sub)
     End Sub
 
+    <Fact>
+    Public Sub RapportsTab_Commandes_MonthOfSelectedContactThenAllContactsUngrouped()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               Dim f As Frm_Main = Defaut(Of Frm_Main)()
+               ExecuteQuery("INSERT INTO Contact (ctNom1, ctPrenom1, ctNoParrain, ctInactif) VALUES ('Avril', 'Anne', 0, 0)")
+               Dim a As Integer = CInt(Valeur("SELECT MAX(ctNoSeq) FROM Contact"))
+               ExecuteQuery("INSERT INTO Contact (ctNom1, ctPrenom1, ctNoParrain, ctInactif) VALUES ('Mai', 'Marc', 0, 0)")
+               Dim b As Integer = a + 1
+               For Each v As String In {a & ", '2013-04-02', 'A-1', 12.5", a & ", '2013-04-30', 'A-2', 7.5", a & ", '2013-05-01', 'A-3', 100", b & ", '2013-04-15', 'B-1', 3"}
+                   ExecuteQuery("INSERT INTO Commandes (comNoContact, comDate, comNumero, comValeurTotale) VALUES (" & v & ")")
+               Next
+               Dim Pages As Func(Of List(Of List(Of DevExpress.XtraReports.UI.XRControl))) = Function() f.PrintControl1.PrintingSystem.Pages
+               Dim Textes As Func(Of String, String) = Function(sNom) String.Join("|", Pages().SelectMany(Function(p) p).Where(Function(c) c.Name = sNom).Select(Function(c) c.Text.TrimEnd()))
+               Try
+                   f.RefreshIGridCON(False, False, False, True, 0, a, False)
+                   f.radbtnEmplSel.Checked = True
+                   f.RadBtnPerMois.Checked = True
+                   f.cmbPerMoisAnnee.SelectedItem = "2013"
+                   f.cmbPerMois.SelectedItem = "04"
+                   f.TabControl1.SelectedTab = f.tpRapports
+                   f.ListBox1.SelectedIndex = 4
+                   Assert.Equal("AVRIL, Anne", Textes("lblGroupe"))
+                   Assert.Equal("A-2|A-1", Textes("lblNoCommande"))
+                   Assert.Equal(String.Format("{0:c}", 20D), Textes("lblValeurTOT"))
+                   ' All contacts while only a group row of the contact grid is selected.
+                   f.iGridCON.PerformAction(TenTec.Windows.iGridLib.iGActions.DeselectAll)
+                   f.iGridCON.Rows(Enumerable.Range(0, f.iGridCON.Rows.Count).First(Function(i) f.iGridCON.Rows(i).Type = TenTec.Windows.iGridLib.iGRowType.AutoGroupRow)).Selected = True
+                   f.radbtnEmplTous.Checked = True
+                   f.ListBox1.SelectedIndex = 5
+                   Assert.Equal("", Textes("lblGroupe"))
+                   Assert.Equal("A-2|B-1|A-1", Textes("lblNoCommande"))
+                   Assert.Equal(String.Format("{0:c}", 23D), Textes("lblValeurTOT"))
+               Finally
+                   f.TabControl1.SelectedIndex = 0
+                   f.ListBox1.SelectedIndex = -1
+                   f.RadBtnPerTous.Checked = True
+                   ExecuteQuery("DELETE FROM Commandes WHERE comNoContact IN (" & a & "," & b & ")")
+                   ExecuteQuery("DELETE FROM Contact WHERE ctNoSeq IN (" & a & "," & b & ")")
+                   f.RefreshIGridCON(False, False, False, True, 0, 0, False)
+               End Try
+           End Sub)
+    End Sub
+
 End Class
