@@ -178,4 +178,48 @@ Public Class OrderTests
            End Sub)
     End Sub
 
+    <Fact>
+    Public Sub OrderCustomFieldCaption_RenamedFromTheDialogIsStoredAndHeadsTheGrid()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               Dim f As Frm_Main = Defaut(Of Frm_Main)()
+               ExecuteQuery("INSERT INTO Contact (ctNom1, ctPrenom1, ctNoParrain, ctInactif, ctType) VALUES ('UDFCOM', 'Test', 0, 0, 2)")
+               Dim ct As Integer = CInt(Valeur("SELECT MAX(ctNoSeq) FROM Contact"))
+               Dim sLbl As String = "", sBoite As String = ""
+               Repondre(Of Frm_COMAjoutModif)(Sub(d)
+                                                  Dim tm As New Windows.Forms.Timer With {.Interval = 50}
+                                                  AddHandler tm.Tick, Sub()
+                                                                          For Each w As Form In Application.OpenForms
+                                                                              If w.Visible AndAlso w.Modal AndAlso w IsNot d Then
+                                                                                  tm.Stop()
+                                                                                  sBoite = w.Text
+                                                                                  w.Controls.OfType(Of TextBox).Single().Text = "Couleur"
+                                                                                  w.AcceptButton.PerformClick()
+                                                                                  Exit For
+                                                                              End If
+                                                                          Next
+                                                                      End Sub
+                                                  tm.Start()
+                                                  GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(d.lblUDF1, {EventArgs.Empty})
+                                                  sLbl = d.lblUDF1.Text
+                                                  d.btnAnnuler.PerformClick()
+                                              End Sub)
+               Try
+                   f.RefreshIGridCON(False, False, False, True, 0, ct, False)
+                   f.TabControl1.SelectedTab = f.tpCOM
+                   f.btnAjouterCOM.PerformClick()
+                   Assert.Equal("MLM Network Marketing Helper|Couleur :", sBoite & "|" & sLbl)
+                   Assert.Equal("Couleur", Valeur("SELECT rcCOM_UDF1 FROM REGLESCOMPIL"))
+                   f.RefreshIGridCOM(False, False, False, True)
+                   Assert.Equal("Couleur", f.IGridCOM.Header.Cells(0, 4).Value)
+               Finally
+                   ExecuteQuery("UPDATE REGLESCOMPIL SET rcCOM_UDF1 = ''")
+                   glblCOM_UDF1 = ""
+                   f.TabControl1.SelectedIndex = 0
+                   ExecuteQuery("DELETE FROM Contact WHERE ctNoSeq = " & ct)
+                   f.RefreshIGridCON(False, False, False, True, 0, 0, False)
+               End Try
+           End Sub)
+    End Sub
+
 End Class
