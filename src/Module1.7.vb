@@ -30,6 +30,7 @@ Partial Module Module1
             Else
                 MsgBox(MLString.ml_string(493, "Le message n'a pu être envoyé car l'adresse du destinataire est invalide."), MsgBoxStyle.Exclamation)
             End If
+            iSendmailRetourne = False
         ElseIf Not IsValidEmail(sFrom) Then
             MsgBox(MLString.ml_string(494, "Le message n'a pas pu être envoyé car l'adresse de l'envoyeur est invalide. Vérifiez les paramètres de votre serveur de messagerie en vous rendant dans la fenêtre des paramètres via le menu 'Configuration - Paramètres globaux'."), MsgBoxStyle.Exclamation)
             iSendmailRetourne = False
@@ -37,9 +38,9 @@ Partial Module Module1
             Try
                 Dim oMsg As MailMessage = New MailMessage(sFrom, sTo, sSubject, sMsg)
                 Dim oClientMail As SmtpClient = New SmtpClient(sMailServer)
-                ' The message is sent with the current Windows user's credentials, and the server
+                ' The message is sent with the current Windows user's credentials (Mono has none and throws), and the server
                 ' comes from sMailServer.
-                oClientMail.UseDefaultCredentials = True
+                oClientMail.UseDefaultCredentials = Type.GetType("Mono.Runtime") Is Nothing
                 oClientMail.Send(oMsg)
             Catch Fmt_Ex As System.FormatException
                 MsgBox(MLString.ml_string(495, "Le message n'a pas pu être envoyé au destinataire ") & sTo & MLString.ml_string(496, " car : ") & Fmt_Ex.Message, MsgBoxStyle.Exclamation)
