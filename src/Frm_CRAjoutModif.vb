@@ -326,9 +326,9 @@ Public Class Frm_CRAjoutModif
                     If ComboBox.Name = "ComboBox" & i.ToString Then
                         If sTypeControleChampsEditable(i) = "dropdown" Then
                             ComboBox.Text = sValAjoutParDefautChampsEditable(i)
-                        Else
+                        ElseIf ComboBox.Items.Count > 0 Then
                             ' For a combo box the default is a position, not an item value: "0"
-                            ' picks the first item.
+                            ' picks the first item (none when the list is empty, e.g. no e-mails yet).
                             ComboBox.SelectedIndex = CInt(sValAjoutParDefautChampsEditable(i))
                         End If
                     End If
@@ -540,7 +540,7 @@ Public Class Frm_CRAjoutModif
                             ElseIf RadioButton1_4.Checked Then
                                 typerappel = 4
                             End If
-                            j = CInt(CType(ComboBox2.Items(ComboBox2.SelectedIndex), ValueDescriptionPair).Value)
+                            If ComboBox2.SelectedIndex >= 0 Then j = CInt(CType(ComboBox2.Items(ComboBox2.SelectedIndex), ValueDescriptionPair).Value)
                             ' LRFREQTYPE receives the 0-based position in ComboBox7, not the item
                             ' value. ComboBoxSelRappel_SelectedIndexChanged reads it back as a
                             ' position, so both sides must change together.

@@ -69,6 +69,39 @@ Public Class ReminderTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub AjouterCR_PhoneCallReminderSavedForTheContactAndAsTemplate()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               Dim f As Frm_Main = Defaut(Of Frm_Main)()
+               Dim ct As Integer = AjouterContact("AJOUTCR", "")
+               Dim tp As TabPage = f.TabControl1.SelectedTab
+               Try
+                   f.TabControl1.SelectedTab = f.tpCR
+                   f.RefreshIGridCON(False, False, False, True, 0, ct, False)
+                   Repondre(Of Frm_CRAjoutModif)(Sub(d)
+                                                     d.RadioButton1_3.Checked = True
+                                                     d.Txt_Feuille5.Text = "Appeler AJOUTCR"
+                                                     d.Txt_Feuille8.Text = "3"
+                                                     d.ComboBox7.SelectedIndex = 1
+                                                     d.DateTimePicker10.Value = #6/1/2025#
+                                                     d.btnEnregistrer.PerformClick()
+                                                 End Sub)
+                   Messages.Clear()
+                   f.btnAjouterCR.PerformClick()
+                   Assert.Equal({"Voulez-vous enregistrer ce nouveau rappel dans les template?"}, Messages)
+                   Assert.Equal("3|Appeler AJOUTCR|3|2|2025-06-01", CStr(Valeur("SELECT crTypeRappel || '|' || crDescrAppel || '|' || crFreqNB || '|' || crFreqType || '|' || crNextDueDate FROM ContactRappel WHERE crNoContact = " & ct)))
+                   Assert.Equal("3|3|1", CStr(Valeur("SELECT lrTypeRappel || '|' || lrFreqNB || '|' || lrFreqType FROM ListeRappel WHERE lrDescrAppel = 'Appeler AJOUTCR'")))
+                   Assert.Equal(1, f.IGridCR.Rows.Count)
+               Finally
+                   f.TabControl1.SelectedTab = tp
+                   Effacer(ct)
+                   ExecuteQuery("DELETE FROM ListeRappel WHERE lrDescrAppel = 'Appeler AJOUTCR'")
+                   f.RefreshIGridCON(False, False, False, True, 0, 0, False)
+               End Try
+           End Sub)
+    End Sub
+
     ''' <summary>Sends a contact's custom e-mail reminder (every 2 weeks, due 2024-01-01) with btnEnvoiCourriel; gives its new crLastPerformed|crNextDueDate.</summary>
     Private Shared Function Envoyer(ByVal sCourriel As String, ByVal sEnvoyeur As String) As String
         Dim sDates As String = ""
@@ -78,6 +111,7 @@ Public Class ReminderTests
                ExecuteQuery("INSERT INTO ContactRappel (crNoContact, crTypeRappel, crFreqNB, crFreqType, crNextDueDate, crSujetCourriel, crCorpsCourriel) VALUES (" & ct & ", 2, 2, 2, '2024-01-01', 'Bonjour', 'Votre commande est prête.')")
                Dim cr As Integer = CInt(Valeur("SELECT MAX(crNoSeq) FROM ContactRappel"))
                Dim tp As TabPage = f.TabControl1.SelectedTab
+               Dim sReglages As String = CStr(Valeur("SELECT 'rcSMS_Sender = ''' || rcSMS_Sender || ''', rcSMS_MailServer = ''' || rcSMS_MailServer || '''' FROM REGLESCOMPIL"))
                Try
                    ExecuteQuery("UPDATE REGLESCOMPIL SET rcSMS_Sender = '" & sEnvoyeur & "', rcSMS_MailServer = '127.0.0.1'")
                    f.TabControl1.SelectedTab = f.tpCR
@@ -87,6 +121,7 @@ Public Class ReminderTests
                    f.btnEnvoiCourriel.PerformClick()
                    sDates = Valeur("SELECT crLastPerformed FROM ContactRappel WHERE crNoSeq = " & cr) & "|" & CDate(Valeur("SELECT crNextDueDate FROM ContactRappel WHERE crNoSeq = " & cr))
                Finally
+                   ExecuteQuery("UPDATE REGLESCOMPIL SET " & sReglages)
                    f.TabControl1.SelectedTab = tp
                    Effacer(ct)
                    f.RefreshIGridCON(False, False, False, True, 0, 0, False)
