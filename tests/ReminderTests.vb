@@ -102,6 +102,36 @@ Public Class ReminderTests
            End Sub)
     End Sub
 
+    <Fact>
+    Public Sub AnnulerEntretien_SkipMovesTheDueDateByItsFrequencyAndIsRefusedForAnInactiveContact()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               Dim f As Frm_Main = Defaut(Of Frm_Main)()
+               Dim ct As Integer = AjouterContact("SAUTCR", "")
+               ExecuteQuery("INSERT INTO ContactRappel (crNoContact, crTypeRappel, crFreqNB, crFreqType, crNextDueDate) VALUES (" & ct & ", 3, 1, 3, '2024-01-31')")
+               Dim Due As Func(Of Object) = Function() Valeur("SELECT crNextDueDate || '|' || COALESCE(crLastPerformed, '') FROM ContactRappel WHERE crNoContact = " & ct)
+               Dim tp As TabPage = f.TabControl1.SelectedTab
+               Try
+                   f.TabControl1.SelectedTab = f.tpCR
+                   f.RefreshIGridCON(False, False, False, True, 0, ct, False)
+                   Messages.Clear()
+                   f.btnAnnulerEntretien.PerformClick()
+                   Assert.Equal("2024-02-29|", Due())
+                   ExecuteQuery("UPDATE Contact SET ctInactif = 1 WHERE ctNoSeq = " & ct)
+                   f.ChkMontrerInactifs.Checked = True
+                   f.RefreshIGridCON(False, False, False, True, 0, ct, False)
+                   f.btnAnnulerEntretien.PerformClick()
+                   Assert.Equal("2024-02-29|", Due())
+                   Assert.Equal({"Êtes-vous certain de vouloir annuler l'(les) rappel(s) en cours?", "Ce contact est inactif! Cette action est annulée."}, Messages)
+               Finally
+                   f.ChkMontrerInactifs.Checked = False
+                   f.TabControl1.SelectedTab = tp
+                   Effacer(ct)
+                   f.RefreshIGridCON(False, False, False, True, 0, 0, False)
+               End Try
+           End Sub)
+    End Sub
+
     ''' <summary>Sends a contact's custom e-mail reminder (every 2 weeks, due 2024-01-01) with btnEnvoiCourriel; gives its new crLastPerformed|crNextDueDate.</summary>
     Private Shared Function Envoyer(ByVal sCourriel As String, ByVal sEnvoyeur As String) As String
         Dim sDates As String = ""
