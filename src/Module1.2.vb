@@ -50,7 +50,7 @@ Partial Module Module1
                 sListeChamps = " WHERE "
             End If
 
-            sValeurRech = MySqlHelper.EscapeString(If(CStr(sTxt_Rech(i)), ""))
+            sValeurRech = If(CStr(sTxt_Rech(i)), "")
 
             If i < NB_ChampsRecherche - 1 Then
                 ' LIKE never matches NULL, so an empty or "%" search must also accept NULL rows.

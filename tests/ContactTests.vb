@@ -1,0 +1,133 @@
+Imports System.Reflection
+Imports TenTec.Windows.iGridLib
+
+''' <summary>Contact jobs (issue 12) through Frm_Main's handlers and the contact dialogs.</summary>
+Public Class ContactTests
+
+    Private Shared Sub Appeler(ByVal o As Object, ByVal sNom As String, ByVal e As EventArgs)
+        o.GetType().GetMethod(sNom, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(o, {o, e})
+    End Sub
+
+    Private Shared Function Noms(ByVal g As iGrid) As List(Of String)
+        Return Enumerable.Range(0, g.Rows.Count).Where(Function(i) g.Rows(i).Type = iGRowType.Normal).Select(Function(i) CStr(g.Rows(i).Cells("ctNom1").Value)).ToList()
+    End Function
+
+    Private Shared Sub Choisir(ByVal c As ComboBox, ByVal Valeur As Integer)
+        c.SelectedIndex = Enumerable.Range(0, c.Items.Count).First(Function(i) CInt(CType(c.Items(i), ValueDescriptionPair).Value) = Valeur)
+    End Sub
+
+    ''' <summary>Adds a contact through btnAjouterCON and the dialog, saved with Enter; returns its key.</summary>
+    Private Shared Function Ajouter(ByVal sNom As String, Optional ByVal NoParrain As Integer = -1) As Integer
+        Repondre(Of Frm_CONAjoutModif)(Sub(d)
+                                           d.Txt_Feuille0.Text = "Test"
+                                           d.Txt_Feuille2.Text = sNom
+                                           Choisir(d.ComboBox22, 2)
+                                           If NoParrain = 0 Then Choisir(d.ComboBox25, 0)
+                                           If NoParrain > 0 Then
+                                               Repondre(Of Frm_SelContact)(Sub(s)
+                                                                               s.NoSeqEnCoursCON = NoParrain
+                                                                               s.btnOK.PerformClick()
+                                                                           End Sub)
+                                               d.btnSelParrain.PerformClick()
+                                           End If
+                                           Appeler(d, "Frm_KeyPressAjoutModif_KeyPress", New KeyPressEventArgs(ChrW(13)))
+                                       End Sub)
+        Defaut(Of Frm_Main).btnAjouterCON.PerformClick()
+        Return CInt(Valeur("SELECT MAX(ctNoSeq) FROM Contact WHERE ctNom1 = '" & CheckApos(sNom) & "'"))
+    End Function
+
+    Private Shared Sub Effacer(ByVal ParamArray NoSeq() As Integer)
+        ExecuteQuery("DELETE FROM Contact WHERE ctNoSeq IN (" & String.Join(",", NoSeq) & ")")
+    End Sub
+
+    <Fact>
+    Public Sub AddedContact_WithSponsorChosen_GetsTheNextLevel_AndEditIsSaved()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               Dim f As Frm_Main = Defaut(Of Frm_Main)()
+               Dim p As Integer = Ajouter("AJOUTP", 0)
+               Dim c As Integer = 0
+               Try
+                   ExecuteQuery("UPDATE Contact SET ctLevel = 3 WHERE ctNoSeq = " & p)
+                   c = Ajouter("AJOUTC", p)
+                   Assert.Equal(p, CInt(Valeur("SELECT ctNoParrain FROM Contact WHERE ctNoSeq = " & c)))
+                   Assert.Equal(4, CInt(Valeur("SELECT ctLevel FROM Contact WHERE ctNoSeq = " & c)))
+                   Assert.Equal(c, f.NoSeqEnCoursCON)
+                   Assert.Equal("AJOUTC", f.Lbl_Feuille2.Text)
+
+                   Repondre(Of Frm_CONAjoutModif)(Sub(d)
+                                                      Assert.Equal("AJOUTC", d.Txt_Feuille2.Text)
+                                                      d.Txt_Feuille18.Text = "Saint-Jean"
+                                                      d.btnEnregistrer.PerformClick()
+                                                  End Sub)
+                   f.btnModifierCON.PerformClick()
+                   Assert.Equal("Saint-Jean", CStr(Valeur("SELECT ctVille FROM Contact WHERE ctNoSeq = " & c)))
+                   Assert.Equal(4, CInt(Valeur("SELECT ctLevel FROM Contact WHERE ctNoSeq = " & c)))
+               Finally
+                   Effacer(p, c)
+               End Try
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Search_ByName_WithApostrophe_AndNoMatch()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               Dim f As Frm_Main = Defaut(Of Frm_Main)()
+               ExecuteQuery("INSERT INTO Contact (ctNom1, ctPrenom1, ctType) VALUES ('O''RECH', 'Zoé', 2)")
+               ExecuteQuery("INSERT INTO Contact (ctNom1, ctPrenom1, ctType) VALUES ('AUTRERECH', 'Zoé', 1)")
+               Try
+                   Dim Chercher = Sub(s As String)
+                                      f.Txt_Rech1.Focus()
+                                      Appeler(f, "FrmLst_Gabarit_KeyDown", New KeyEventArgs(Keys.A))
+                                      f.Txt_Rech1.Text = s
+                                      Appeler(f, "FrmLst_Gabarit_KeyUp", New KeyEventArgs(Keys.A))
+                                  End Sub
+                   Chercher("Zoé O'R")
+                   Assert.Equal({"O'RECH"}, Noms(f.iGridCON))
+                   Chercher("Zoé")
+                   Assert.Equal(2, Noms(f.iGridCON).Count)
+                   f.ChkEtat1.Checked = False
+                   f.RefreshIGridCON(False, False, False, True, 0, 0, False)
+                   Assert.Equal({"O'RECH"}, Noms(f.iGridCON))
+                   f.ChkEtat1.Checked = True
+                   Chercher("Personne XYZ")
+                   Assert.Empty(Noms(f.iGridCON))
+               Finally
+                   f.ChkEtat1.Checked = True
+                   f.Txt_Rech1.Text = ""
+                   ExecuteQuery("DELETE FROM Contact WHERE ctNom1 IN ('O''RECH', 'AUTRERECH')")
+                   f.RefreshIGridCON(False, False, False, True, 0, 0, False)
+               End Try
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Delete_MovesChildrenToTheSponsor_AndTakesTheOrdersAlong()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               Dim f As Frm_Main = Defaut(Of Frm_Main)()
+               ExecuteQuery("INSERT INTO Contact (ctNom1, ctType, ctNoParrain) VALUES ('SUPPA', 2, 0)")
+               Dim a As Integer = CInt(Valeur("SELECT MAX(ctNoSeq) FROM Contact"))
+               ExecuteQuery("INSERT INTO Contact (ctNom1, ctType, ctNoParrain) VALUES ('SUPPB', 2, " & a & ")")
+               Dim b As Integer = CInt(Valeur("SELECT MAX(ctNoSeq) FROM Contact"))
+               ExecuteQuery("INSERT INTO Contact (ctNom1, ctType, ctNoParrain) VALUES ('SUPPC', 2, " & b & ")")
+               Dim c As Integer = CInt(Valeur("SELECT MAX(ctNoSeq) FROM Contact"))
+               ExecuteQuery("INSERT INTO Commandes (comNumero, comNoContact) VALUES ('S1', " & b & ")")
+               Try
+                   f.RefreshIGridCON(False, False, False, True, 0, b, False)
+                   bAccepterMessages = False
+                   f.btnSupprimerCON.PerformClick()
+                   Assert.Equal(1, CInt(Valeur("SELECT COUNT(*) FROM Contact WHERE ctNoSeq = " & b)))
+                   bAccepterMessages = True
+                   f.btnSupprimerCON.PerformClick()
+                   Assert.Equal(0, CInt(Valeur("SELECT COUNT(*) FROM Contact WHERE ctNoSeq = " & b)))
+                   Assert.Equal(a, CInt(Valeur("SELECT ctNoParrain FROM Contact WHERE ctNoSeq = " & c)))
+                   Assert.Equal(0, CInt(Valeur("SELECT COUNT(*) FROM Commandes WHERE comNoContact = " & b)))
+               Finally
+                   Effacer(a, b, c)
+               End Try
+           End Sub)
+    End Sub
+
+End Class
