@@ -610,11 +610,11 @@ Optional ByVal bPointeSurPremierEnreg As Boolean = False, Optional ByVal bMiseEn
     Private Sub iGridProjets_ColWidthEndChange(ByVal sender As Object, _
     ByVal e As TenTec.Windows.iGridLib.iGColWidthEventArgs) Handles iGridCON.ColWidthEndChange
         Dim i As Integer
-        ' The 16 contact columns 0 to 15 map to slots 1 to 16.
+        ' The 16 contact columns 0 to 15 map to slots 0 to 15, as read at start.
         For i = 0 To 15
             If e.ColIndex = i Then
                 g1LColFrm_MainGridCON(i) = iGridCON.Cols(i).Width
-                gTablFichierLargCol(1 + i) = g1LColFrm_MainGridCON(i)
+                gTablFichierLargCol(0 + i) = g1LColFrm_MainGridCON(i)
             End If
         Next
         WriteFile(sCheminApplicationDataFolder & "\MLMHelper\cfglargcol.cfg", gTablFichierLargCol)

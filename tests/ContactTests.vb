@@ -130,4 +130,48 @@ Public Class ContactTests
            End Sub)
     End Sub
 
+    Private Shared Function Fichier(ByVal sNom As String) As String()
+        Dim t As Array = Nothing
+        ReadFile(sCheminApplicationDataFolder & "\MLMHelper\" & sNom, t)
+        Return CType(t, String())
+    End Function
+
+    Private Shared Sub Colonne(ByVal f As Frm_Main, ByVal bAfficher As Boolean)
+        Dim cms As ContextMenuStrip = CType(f.CacherafficherDesColonnesToolStripMenuItem.Owner, ContextMenuStrip)
+        ' What Mono's right-click on the grid does before it shows the menu.
+        GetType(ContextMenuStrip).GetMethod("SetSourceControl", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(cms, {f.iGridCON})
+        cms.Show(f.iGridCON, New Drawing.Point(5, 5))
+        Repondre(Of Frm_GestionAffColonnes)(Sub(d)
+                                                d.chkColonne2.Checked = bAfficher
+                                                d.btnEnregistrer.PerformClick()
+                                            End Sub)
+        f.CacherafficherDesColonnesToolStripMenuItem.PerformClick()
+        cms.Close()
+    End Sub
+
+    <Fact>
+    Public Sub HiddenColumn_AndWidthsAndSplitter_AreSavedInTheConfigFiles()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               Dim f As Frm_Main = Defaut(Of Frm_Main)()
+               Try
+                   Colonne(f, False)
+                   Assert.False(f.iGridCON.Cols(2).Visible)
+                   Assert.Equal("0", Fichier("cfgaffcol.cfg")(2))
+               Finally
+                   Colonne(f, True)
+               End Try
+               Assert.True(f.iGridCON.Cols(2).Visible)
+               Assert.Equal("1", Fichier("cfgaffcol.cfg")(2))
+
+               Dim v As DataGridView = f.iGridCON.Controls.OfType(Of DataGridView)().Single()
+               Dim l3 As Integer = v.Columns(3).Width, l4 As Integer = v.Columns(4).Width
+               v.Columns(3).Width = l4 + 37
+               Assert.Equal({CStr(l4 + 37), CStr(l4)}, Fichier("cfglargcol.cfg").Skip(3).Take(2).ToArray())
+               v.Columns(3).Width = l3
+               f.SplitContainer1.SplitterDistance += 10
+               Assert.Equal(f.SplitContainer1.SplitterDistance.ToString, Fichier("config.cfg")(0))
+           End Sub)
+    End Sub
+
 End Class
