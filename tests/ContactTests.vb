@@ -38,6 +38,7 @@ Public Class ContactTests
 
     Private Shared Sub Effacer(ByVal ParamArray NoSeq() As Integer)
         ExecuteQuery("DELETE FROM Contact WHERE ctNoSeq IN (" & String.Join(",", NoSeq) & ")")
+        Defaut(Of Frm_Main).RefreshIGridCON(False, False, False, True, 0, 0, False)
     End Sub
 
     <Fact>
@@ -103,7 +104,7 @@ Public Class ContactTests
     End Sub
 
     <Fact>
-    Public Sub Delete_MovesChildrenToTheSponsor_AndTakesTheOrdersAlong()
+    Public Sub Delete_MovesChildrenToTheSponsor_AndTakesOrdersAlertsRemindersAlong()
         TestProgram.Demarrer()
         Ui(Sub()
                Dim f As Frm_Main = Defaut(Of Frm_Main)()
@@ -114,7 +115,13 @@ Public Class ContactTests
                ExecuteQuery("INSERT INTO Contact (ctNom1, ctType, ctNoParrain) VALUES ('SUPPC', 2, " & b & ")")
                Dim c As Integer = CInt(Valeur("SELECT MAX(ctNoSeq) FROM Contact"))
                ExecuteQuery("INSERT INTO Commandes (comNumero, comNoContact) VALUES ('S1', " & b & ")")
+               ExecuteQuery("INSERT INTO Alertes (alNoSeq, alNoContact) VALUES (" & (900000 + b) & ", " & b & ")")
+               ExecuteQuery("INSERT INTO ContactRappel (crNoContact) VALUES (" & b & ")")
+               ExecuteQuery("INSERT INTO Rappel_Log (rlNoContact) VALUES (" & b & ")")
+               Dim sLies As String = "SELECT (SELECT COUNT(*) FROM Commandes WHERE comNoContact = " & b & ") + (SELECT COUNT(*) FROM Alertes WHERE alNoContact = " & b & ") + " &
+                   "(SELECT COUNT(*) FROM ContactRappel WHERE crNoContact = " & b & ") + (SELECT COUNT(*) FROM Rappel_Log WHERE rlNoContact = " & b & ") FROM RDB$DATABASE"
                Try
+                   Assert.Equal(4, CInt(Valeur(sLies)))
                    f.RefreshIGridCON(False, False, False, True, 0, b, False)
                    bAccepterMessages = False
                    f.btnSupprimerCON.PerformClick()
@@ -123,7 +130,7 @@ Public Class ContactTests
                    f.btnSupprimerCON.PerformClick()
                    Assert.Equal(0, CInt(Valeur("SELECT COUNT(*) FROM Contact WHERE ctNoSeq = " & b)))
                    Assert.Equal(a, CInt(Valeur("SELECT ctNoParrain FROM Contact WHERE ctNoSeq = " & c)))
-                   Assert.Equal(0, CInt(Valeur("SELECT COUNT(*) FROM Commandes WHERE comNoContact = " & b)))
+                   Assert.Equal(0, CInt(Valeur(sLies)))
                Finally
                    Effacer(a, b, c)
                End Try
@@ -154,6 +161,7 @@ Public Class ContactTests
         TestProgram.Demarrer()
         Ui(Sub()
                Dim f As Frm_Main = Defaut(Of Frm_Main)()
+               f.RefreshIGridCON(False, False, False, True, 0, 0, False)
                Try
                    Colonne(f, False)
                    Assert.False(f.iGridCON.Cols(2).Visible)
