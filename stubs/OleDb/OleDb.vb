@@ -159,6 +159,12 @@ Namespace Global.System.Data.OleDb
             End Get
         End Property
 
+        Default Public ReadOnly Property Item(ByVal sNom As String) As Object
+            Get
+                Return r(sNom)
+            End Get
+        End Property
+
         Public Function GetValue(ByVal i As Integer) As Object
             Return r.GetValue(i)
         End Function
