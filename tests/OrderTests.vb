@@ -222,4 +222,45 @@ Public Class OrderTests
            End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Commandes_EditMovesTheOrderToAContactPickedInTheSelectorThenDelete()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               ExecuteQuery("INSERT INTO Contact (ctNom1, ctPrenom1, ctNoParrain, ctInactif, ctType) VALUES ('Avant', 'Test', 0, 0, 2)")
+               Dim a As Integer = CInt(Valeur("SELECT MAX(ctNoSeq) FROM Contact"))
+               ExecuteQuery("INSERT INTO Contact (ctNom1, ctPrenom1, ctNoParrain, ctInactif, ctType) VALUES ('Apres', 'Test', 0, 0, 2)")
+               Dim b As Integer = a + 1
+               ExecuteQuery("INSERT INTO Commandes (comNoContact, comDate, comNumero, comValeurTotale) VALUES (" & a & ", '2016-02-02', 'W14-1', 12)")
+               Dim NoSeq As Integer = CInt(Valeur("SELECT MAX(comNoSeq) FROM Commandes"))
+               Dim vus As New List(Of String)
+               Repondre(Of Frm_Commandes)(Sub(w)
+                                              w.Txt_Rech1.Text = "W14-"
+                                              w.RefreshIGridCOM(False, False, False, True)
+                                              Repondre(Of Frm_COMAjoutModif)(Sub(d)
+                                                                                 vus.Add(CStr(CType(d.ComboBox0.SelectedItem, ValueDescriptionPair).Value) & "|" & d.btnSelContact.Enabled)
+                                                                                 Repondre(Of Frm_SelContact)(Sub(sel)
+                                                                                                                 sel.RefreshIGridCON(False, False, False, True, 0, b, False)
+                                                                                                                 sel.btnOK.PerformClick()
+                                                                                                             End Sub)
+                                                                                 d.btnSelContact.PerformClick()
+                                                                                 vus.Add(CStr(CType(d.ComboBox0.SelectedItem, ValueDescriptionPair).Value))
+                                                                                 d.btnEnregistrer.PerformClick()
+                                                                             End Sub)
+                                              w.btnModifierCOM.PerformClick()
+                                              vus.Add(Valeur("SELECT comNoContact FROM Commandes WHERE comNoSeq = " & NoSeq).ToString)
+                                              w.btnSupprimerCOM.PerformClick()
+                                              vus.Add(w.IGridCOM.Rows.Count.ToString)
+                                              w.Close()
+                                          End Sub)
+               Try
+                   Defaut(Of Frm_Main).ToolStripButton5.PerformClick()
+                   Assert.Equal({a & "|True", b.ToString, b.ToString, "0"}, vus.ToArray())
+                   Assert.Equal(0, CInt(Valeur("SELECT COUNT(*) FROM Commandes WHERE comNoSeq = " & NoSeq)))
+               Finally
+                   ExecuteQuery("DELETE FROM Commandes WHERE comNoContact IN (" & a & "," & b & ")")
+                   ExecuteQuery("DELETE FROM Contact WHERE ctNoSeq IN (" & a & "," & b & ")")
+               End Try
+           End Sub)
+    End Sub
+
 End Class
