@@ -215,4 +215,37 @@ Public Class ContactTests
            End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Photo_PickedInTheDialog_IsStoredWithTheContact()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               Dim sImage As String = IO.Path.Combine(IO.Path.GetTempPath(), "mlm_photo.png")
+               Using b As New Drawing.Bitmap(4, 4)
+                   b.Save(sImage, Drawing.Imaging.ImageFormat.Png)
+               End Using
+               Repondre(Of Frm_CONAjoutModif)(Sub(d)
+                                                  d.Txt_Feuille2.Text = "PHOTO"
+                                                  Dim tm As New Timer With {.Interval = 50}
+                                                  AddHandler tm.Tick, Sub()
+                                                                          Dim fd As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso x.GetType().Name = "DialogForm")
+                                                                          If fd Is Nothing Then Return
+                                                                          tm.Dispose()
+                                                                          d.OpenFileDialog1.FileName = sImage
+                                                                          fd.DialogResult = DialogResult.OK
+                                                                      End Sub
+                                                  tm.Start()
+                                                  d.btnSelImage31.PerformClick()
+                                                  Assert.NotNull(d.PictureBox31.Image)
+                                                  d.btnEnregistrer.PerformClick()
+                                              End Sub)
+               Defaut(Of Frm_Main).btnAjouterCON.PerformClick()
+               Dim c As Integer = CInt(Valeur("SELECT MAX(ctNoSeq) FROM Contact WHERE ctNom1 = 'PHOTO'"))
+               Try
+                   Assert.Equal(sImage, CStr(Valeur("SELECT ctPhoto1 FROM Contact WHERE ctNoSeq = " & c)))
+               Finally
+                   Effacer(c)
+               End Try
+           End Sub)
+    End Sub
+
 End Class
