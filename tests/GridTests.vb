@@ -4,11 +4,6 @@ Imports TenTec.Windows.iGridLib
 ''' <summary>Grids (issue 3) as Frm_Main fills and reads them: grouping, hidden keys, selection, formats.</summary>
 Public Class GridTests
 
-    Private Shared Function AjouterContact(ByVal sNom As String, ByVal Type As Integer) As Integer
-        ExecuteQuery("INSERT INTO Contact (ctNom1, ctPrenom1, ctType) VALUES ('" & sNom & "', 'Grille', " & Type & ")")
-        Return CInt(Valeur("SELECT MAX(ctNoSeq) FROM Contact"))
-    End Function
-
     ''' <summary>The grid row of a contact, found through the hidden key column.</summary>
     Private Shared Function Ligne(ByVal g As iGrid, ByVal NoSeq As Integer) As Integer
         Return Enumerable.Range(0, g.Rows.Count).First(Function(i) g.Rows(i).Type = iGRowType.Normal AndAlso NoSeq.Equals(CInt(g.Rows(i).Cells("ctNoSeq").Value)))
@@ -30,8 +25,8 @@ Public Class GridTests
         TestProgram.Demarrer()
         Ui(Sub()
                Dim f As Frm_Main = Defaut(Of Frm_Main)()
-               Dim p As Integer = AjouterContact("GRILLEP", 1)
-               Dim d As Integer = AjouterContact("GRILLED", 2)
+               Dim p As Integer = AjouterContact("GRILLEP", iType:=1)
+               Dim d As Integer = AjouterContact("GRILLED", iType:=2)
                Try
                    f.RefreshIGridCON(False, False, False, True, 0, 0, False)
                    Dim g As iGrid = f.iGridCON
@@ -69,9 +64,9 @@ Public Class GridTests
         TestProgram.Demarrer()
         Ui(Sub()
                Dim f As Frm_Main = Defaut(Of Frm_Main)()
-               Dim a As Integer = AjouterContact("GRILLEA", 1)
-               Dim b As Integer = AjouterContact("GRILLEB", 1)
-               Dim c As Integer = AjouterContact("GRILLEC", 1)
+               Dim a As Integer = AjouterContact("GRILLEA", iType:=1)
+               Dim b As Integer = AjouterContact("GRILLEB", iType:=1)
+               Dim c As Integer = AjouterContact("GRILLEC", iType:=1)
                Try
                    f.RefreshIGridCON(False, False, False, True, 0, 0, False)
                    Dim g As iGrid = f.iGridCON
@@ -100,7 +95,7 @@ Public Class GridTests
         TestProgram.Demarrer()
         Ui(Sub()
                Dim f As Frm_Main = Defaut(Of Frm_Main)()
-               Dim c As Integer = AjouterContact("GRILLECOM", 2)
+               Dim c As Integer = AjouterContact("GRILLECOM", iType:=2)
                ExecuteQuery("INSERT INTO Commandes (comDate, comNumero, comValeurTotale, comNoContact) VALUES ('2021-03-15', 'G1', 1234.5, " & c & ")")
                ExecuteQuery("INSERT INTO Commandes (comNumero, comValeurTotale, comNoContact) VALUES ('G2', 7, " & c & ")")
                Dim onglet As TabPage = f.TabControl1.SelectedTab

@@ -4,11 +4,6 @@ Imports System.Reflection
 ''' <summary>Main window handlers (issue 10): menus, toolbar, sponsor tree, settings window, backup and restore.</summary>
 Public Class MainWindowTests
 
-    Private Shared Function AjouterContact(ByVal sNom As String, ByVal NoParrain As Integer, Optional ByVal Inactif As Integer = 0) As Integer
-        ExecuteQuery("INSERT INTO Contact (ctNom1, ctPrenom1, ctNoParrain, ctInactif, ctType) VALUES ('" & sNom & "', 'Test', " & NoParrain & ", " & Inactif & ", 2)")
-        Return CInt(Valeur("SELECT MAX(ctNoSeq) FROM Contact"))
-    End Function
-
     Private Shared Function Noeud(ByVal NoSeq As Integer) As TreeNode
         Dim t() As TreeNode = Defaut(Of Frm_Main).TreeView1.Nodes.Find(NoSeq.ToString, True)
         Return If(t.Length = 0, Nothing, t(0))

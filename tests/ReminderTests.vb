@@ -58,23 +58,12 @@ Public Class ReminderTests
         End Sub
     End Class
 
-    Private Shared Function AjouterContact(ByVal sNom As String, ByVal sCourriel As String) As Integer
-        ExecuteQuery("INSERT INTO Contact (ctNom1, ctPrenom1, ctNoParrain, ctInactif, ctType, ctCourriel) VALUES ('" & sNom & "', 'Test', 0, 0, 2, '" & sCourriel & "')")
-        Return CInt(Valeur("SELECT MAX(ctNoSeq) FROM Contact"))
-    End Function
-
-    Private Shared Sub Effacer(ByVal NoContact As Integer)
-        For Each s As String In {"DELETE FROM Contact WHERE ctNoSeq = ", "DELETE FROM ContactRappel WHERE crNoContact = ", "DELETE FROM Alertes WHERE alNoContact = "}
-            ExecuteQuery(s & NoContact)
-        Next
-    End Sub
-
     <Fact>
     Public Sub AjouterCR_PhoneCallReminderSavedForTheContactAndAsTemplate()
         TestProgram.Demarrer()
         Ui(Sub()
                Dim f As Frm_Main = Defaut(Of Frm_Main)()
-               Dim ct As Integer = AjouterContact("AJOUTCR", "")
+               Dim ct As Integer = AjouterContact("AJOUTCR")
                Dim tp As TabPage = f.TabControl1.SelectedTab
                Try
                    f.TabControl1.SelectedTab = f.tpCR
@@ -95,7 +84,7 @@ Public Class ReminderTests
                    Assert.Equal(1, f.IGridCR.Rows.Count)
                Finally
                    f.TabControl1.SelectedTab = tp
-                   Effacer(ct)
+                   EffacerContact(ct)
                    ExecuteQuery("DELETE FROM ListeRappel WHERE lrDescrAppel = 'Appeler AJOUTCR'")
                    f.RefreshIGridCON(False, False, False, True, 0, 0, False)
                End Try
@@ -107,7 +96,7 @@ Public Class ReminderTests
         TestProgram.Demarrer()
         Ui(Sub()
                Dim f As Frm_Main = Defaut(Of Frm_Main)()
-               Dim ct As Integer = AjouterContact("SAUTCR", "")
+               Dim ct As Integer = AjouterContact("SAUTCR")
                ExecuteQuery("INSERT INTO ContactRappel (crNoContact, crTypeRappel, crFreqNB, crFreqType, crNextDueDate) VALUES (" & ct & ", 3, 1, 3, '2024-01-31')")
                Dim Due As Func(Of Object) = Function() Valeur("SELECT crNextDueDate || '|' || COALESCE(crLastPerformed, '') FROM ContactRappel WHERE crNoContact = " & ct)
                Dim tp As TabPage = f.TabControl1.SelectedTab
@@ -126,7 +115,7 @@ Public Class ReminderTests
                Finally
                    f.ChkMontrerInactifs.Checked = False
                    f.TabControl1.SelectedTab = tp
-                   Effacer(ct)
+                   EffacerContact(ct)
                    f.RefreshIGridCON(False, False, False, True, 0, 0, False)
                End Try
            End Sub)
@@ -137,7 +126,7 @@ Public Class ReminderTests
         Dim sDates As String = ""
         Ui(Sub()
                Dim f As Frm_Main = Defaut(Of Frm_Main)()
-               Dim ct As Integer = AjouterContact("COURRIEL", sCourriel)
+               Dim ct As Integer = AjouterContact("COURRIEL", sCourriel:=sCourriel)
                ExecuteQuery("INSERT INTO ContactRappel (crNoContact, crTypeRappel, crFreqNB, crFreqType, crNextDueDate, crSujetCourriel, crCorpsCourriel) VALUES (" & ct & ", 2, 2, 2, '2024-01-01', 'Bonjour', 'Votre commande est prête.')")
                Dim cr As Integer = CInt(Valeur("SELECT MAX(crNoSeq) FROM ContactRappel"))
                Dim tp As TabPage = f.TabControl1.SelectedTab
@@ -153,7 +142,7 @@ Public Class ReminderTests
                Finally
                    ExecuteQuery("UPDATE REGLESCOMPIL SET " & sReglages)
                    f.TabControl1.SelectedTab = tp
-                   Effacer(ct)
+                   EffacerContact(ct)
                    f.RefreshIGridCON(False, False, False, True, 0, 0, False)
                End Try
            End Sub)

@@ -128,6 +128,19 @@ Public Module TestProgram
         bDemarre = True
     End Sub
 
+    ''' <summary>A contact inserted directly, for the tests' own data; answers its key.</summary>
+    Public Function AjouterContact(ByVal sNom As String, Optional ByVal NoParrain As Integer = 0, Optional ByVal Inactif As Integer = 0, Optional ByVal iType As Integer = 2, Optional ByVal sCourriel As String = "") As Integer
+        ExecuteQuery("INSERT INTO Contact (ctNom1, ctPrenom1, ctNoParrain, ctInactif, ctType, ctCourriel) VALUES ('" & sNom & "', 'Test', " & NoParrain & ", " & Inactif & ", " & iType & ", '" & sCourriel & "')")
+        Return CInt(Valeur("SELECT MAX(ctNoSeq) FROM Contact"))
+    End Function
+
+    ''' <summary>Deletes a test contact with its reminders, alerts and orders.</summary>
+    Public Sub EffacerContact(ByVal NoContact As Integer)
+        For Each s As String In {"DELETE FROM Contact WHERE ctNoSeq = ", "DELETE FROM ContactRappel WHERE crNoContact = ", "DELETE FROM Alertes WHERE alNoContact = ", "DELETE FROM Commandes WHERE comNoContact = "}
+            ExecuteQuery(s & NoContact)
+        Next
+    End Sub
+
     ''' <summary>The first column of the first row a query answers, through the program's reader.</summary>
     Public Function Valeur(ByVal sRequete As String) As Object
         Dim r As Object = Nothing

@@ -3,22 +3,11 @@ Imports System.Reflection
 ''' <summary>The four windows of issue 7 (Frm_PrgBar, Frm_RappelEffectue, Frm_GroupeRappelsAjoutModif, Frm_Commandes), each doing its job for its callers.</summary>
 Public Class WindowTests
 
-    Private Shared Function AjouterContact(ByVal sNom As String) As Integer
-        ExecuteQuery("INSERT INTO Contact (ctNom1, ctPrenom1, ctNoParrain, ctInactif, ctType) VALUES ('" & sNom & "', 'Test', 0, 0, 2)")
-        Return CInt(Valeur("SELECT MAX(ctNoSeq) FROM Contact"))
-    End Function
-
     ''' <summary>A reminder every NB periods of type iType (1 days, 2 weeks, 3 months), due on dDue.</summary>
     Private Shared Function AjouterRappel(ByVal NoContact As Integer, ByVal NB As Integer, ByVal iType As Integer, ByVal dDue As Date) As Integer
         ExecuteQuery("INSERT INTO ContactRappel (crNoContact, crFreqNB, crFreqType, crNextDueDate) VALUES (" & NoContact & ", " & NB & ", " & iType & ", " & FormatDateDBase(dDue, "d") & ")")
         Return CInt(Valeur("SELECT MAX(crNoSeq) FROM ContactRappel"))
     End Function
-
-    Private Shared Sub Effacer(ByVal NoContact As Integer)
-        For Each s As String In {"DELETE FROM Contact WHERE ctNoSeq = ", "DELETE FROM ContactRappel WHERE crNoContact = ", "DELETE FROM Alertes WHERE alNoContact = ", "DELETE FROM Commandes WHERE comNoContact = "}
-            ExecuteQuery(s & NoContact)
-        Next
-    End Sub
 
     <Fact>
     Public Sub PrgBar_ShownByTheDailyAlertPassAndClosedWhenDone()
@@ -62,7 +51,7 @@ Public Class WindowTests
                    Assert.Equal(#5/10/2024#, CDate(Valeur("SELECT crNextDueDate FROM ContactRappel WHERE crNoSeq = " & cr)))
                Finally
                    f.TabControl1.SelectedTab = tp
-                   Effacer(ct)
+                   EffacerContact(ct)
                    f.RefreshIGridCON(False, False, False, True, 0, 0, False)
                End Try
            End Sub)
@@ -96,7 +85,7 @@ Public Class WindowTests
                    Assert.Equal(0, CInt(Valeur("SELECT COUNT(*) FROM Alertes WHERE alProvNoSeq = " & cr)))
                    Assert.False(bListee)
                Finally
-                   Effacer(ct)
+                   EffacerContact(ct)
                End Try
            End Sub)
     End Sub
@@ -168,7 +157,7 @@ Public Class WindowTests
                    Assert.Equal("2|W7-2|" & String.Format("{0:c}", 35D), sVu)
                    Assert.Equal(CInt(Valeur("SELECT comNoSeq FROM Commandes WHERE comNumero = 'W7-2'")), NoSeq)
                Finally
-                   Effacer(ct)
+                   EffacerContact(ct)
                End Try
            End Sub)
     End Sub
