@@ -541,10 +541,9 @@ Public Class Frm_CRAjoutModif
                                 typerappel = 4
                             End If
                             If ComboBox2.SelectedIndex >= 0 Then j = CInt(CType(ComboBox2.Items(ComboBox2.SelectedIndex), ValueDescriptionPair).Value)
-                            ' LRFREQTYPE receives the 0-based position in ComboBox7, not the item
-                            ' value. ComboBoxSelRappel_SelectedIndexChanged reads it back as a
-                            ' position, so both sides must change together.
-                            k = ComboBox7.SelectedIndex
+                            ' LRFREQTYPE receives the item value of ComboBox7 (1 days to 4 years),
+                            ' as the template window writes it and its list shows it.
+                            k = CInt(CType(ComboBox7.SelectedItem, ValueDescriptionPair).Value)
                             'On peut enregistrer le rappel maître
                             ExecuteQuery("INSERT INTO ListeRappel (lrNoCourriels, LRTYPERAPPEL, LRFREQTYPE, LRFREQNB, LRFREQRAPPELACTIF, LRSUJETCOURRIEL, LRCorpsCOURRIEL, LRDESCRAPPEL, LRDESCRAUTRES) " _
                             & "VALUES(" _
@@ -965,9 +964,8 @@ Public Class Frm_CRAjoutModif
             ChkBox9.Checked = True
         End If
         Txt_Feuille8.Text = RetUneValeurDBase("LRFREQNB", "ListeRappel", "WHERE lrNoSeq = " & NoSeq.ToString, "INT")
-        ' LRFREQTYPE is a position in ComboBox7 (0 = first entry), as written by Enregistrer, and
-        ' must lie between 0 and 3.
-        ComboBox7.SelectedIndex = CInt(RetUneValeurDBase("LRFREQTYPE", "ListeRappel", "WHERE lrNoSeq = " & NoSeq.ToString, "INT"))
+        ' LRFREQTYPE is the item value (1 to 4) of ComboBox7, one more than its position.
+        ComboBox7.SelectedIndex = CInt(RetUneValeurDBase("LRFREQTYPE", "ListeRappel", "WHERE lrNoSeq = " & NoSeq.ToString, "INT")) - 1
         For i = 0 To ComboBox2.Items.Count - 1
             If RetUneValeurDBase("LRNOCOURRIELS", "ListeRappel", "WHERE lrNoSeq = " & NoSeq.ToString, "INT") = CType(ComboBox2.Items(i), ValueDescriptionPair).Value Then
                 ComboBox2.SelectedIndex = i

@@ -276,9 +276,9 @@ Public Class Frm_Courriels
 			gNoSeqCOEnCours = NoSeqEnCoursCO
 			gActionCOEnCours = 1
 			If gNoSeqCOEnCours > 0 Then
-				bProvFrm_Main = True
+				bProvFrm_Courriels = True
 				Frm_CourrielsAjoutModif.ShowDialog()
-				bProvFrm_Main = False
+				bProvFrm_Courriels = False
 			End If
 
 		End If

@@ -852,6 +852,7 @@ Public Class Frm_GroupeRappels
             FormVariableRappels.bAsFenetreSelection = False
             bProvFrm_GroupeRappels = False
             RefreshDatagridEntretien(NoSeqEnCours) 'refresh le tout selon sequence identifié
+            RefreshNoSeqEntretien()
         End If
 
 

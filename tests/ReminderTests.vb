@@ -58,6 +58,13 @@ Public Class ReminderTests
         End Sub
     End Class
 
+    ''' <summary>Types s in the search box t of window w: the window's KeyUp (KeyPreview) runs its search.</summary>
+    Private Shared Sub Taper(ByVal w As Form, ByVal t As TextBox, ByVal s As String)
+        t.Focus()
+        t.Text = s
+        GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(w, {New KeyEventArgs(Keys.A)})
+    End Sub
+
     <Fact>
     Public Sub AjouterCR_PhoneCallReminderSavedForTheContactAndAsTemplate()
         TestProgram.Demarrer()
@@ -80,7 +87,7 @@ Public Class ReminderTests
                    f.btnAjouterCR.PerformClick()
                    Assert.Equal({"Voulez-vous enregistrer ce nouveau rappel dans les template?"}, Messages)
                    Assert.Equal("3|Appeler AJOUTCR|3|2|2025-06-01", CStr(Valeur("SELECT crTypeRappel || '|' || crDescrAppel || '|' || crFreqNB || '|' || crFreqType || '|' || crNextDueDate FROM ContactRappel WHERE crNoContact = " & ct)))
-                   Assert.Equal("3|3|1", CStr(Valeur("SELECT lrTypeRappel || '|' || lrFreqNB || '|' || lrFreqType FROM ListeRappel WHERE lrDescrAppel = 'Appeler AJOUTCR'")))
+                   Assert.Equal("3|3|2", CStr(Valeur("SELECT lrTypeRappel || '|' || lrFreqNB || '|' || lrFreqType FROM ListeRappel WHERE lrDescrAppel = 'Appeler AJOUTCR'")))
                    Assert.Equal(1, f.IGridCR.Rows.Count)
                Finally
                    f.TabControl1.SelectedTab = tp
@@ -183,5 +190,281 @@ Public Class ReminderTests
         Assert.Equal("|" & #1/1/2024#, sDates1)
         Assert.Equal("|" & #1/1/2024#, sDates2)
         Assert.Empty(srv.Recus)
+    End Sub
+    <Fact>
+    Public Sub ModifierSupprimerCR_EditSavesTheDialogsChangesThenDeleteRemovesTheReminder()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               Dim f As Frm_Main = Defaut(Of Frm_Main)()
+               Dim ct As Integer = AjouterContact("MODIFCR")
+               ExecuteQuery("INSERT INTO ContactRappel (crNoContact, crTypeRappel, crDescrAppel, crFreqRappelActif, crFreqNB, crFreqType, crNextDueDate) VALUES (" & ct & ", 3, 'Appeler MODIFCR', 1, 1, 2, '2030-01-01')")
+               Dim tp As TabPage = f.TabControl1.SelectedTab
+               Dim sCharge As String = ""
+               Try
+                   f.TabControl1.SelectedTab = f.tpCR
+                   f.RefreshIGridCON(False, False, False, True, 0, ct, False)
+                   Repondre(Of Frm_CRAjoutModif)(Sub(d)
+                                                     sCharge = d.RadioButton1_3.Checked & "|" & d.Txt_Feuille5.Text & "|" & d.ComboBox7.Text & "|" & d.DateTimePicker10.Value.Date
+                                                     d.Txt_Feuille5.Text = "Rappeler MODIFCR"
+                                                     d.ComboBox7.SelectedIndex = 2
+                                                     d.btnEnregistrer.PerformClick()
+                                                 End Sub)
+                   f.btnModifierCR.PerformClick()
+                   Assert.Equal("True|Appeler MODIFCR|Semaines|" & #1/1/2030#, sCharge)
+                   Assert.Equal("3|Rappeler MODIFCR|1|3|2030-01-01", CStr(Valeur("SELECT crTypeRappel || '|' || crDescrAppel || '|' || crFreqNB || '|' || crFreqType || '|' || crNextDueDate FROM ContactRappel WHERE crNoContact = " & ct)))
+                   Assert.Equal("Appel téléphonique (Rappeler MODIFCR)", CStr(f.IGridCR.Rows(0).Cells(0).Value).TrimEnd())
+                   Messages.Clear()
+                   f.btnSupprimerCR.PerformClick()
+                   Assert.Equal({"Êtes-vous certain de vouloir supprimer l'(les) enregistrement(s) en cours?"}, Messages)
+                   Assert.Equal(0, CInt(Valeur("SELECT COUNT(*) FROM ContactRappel WHERE crNoContact = " & ct)))
+                   Assert.Equal(0, f.IGridCR.Rows.Count)
+               Finally
+                   f.TabControl1.SelectedTab = tp
+                   EffacerContact(ct)
+                   f.RefreshIGridCON(False, False, False, True, 0, 0, False)
+               End Try
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SelRappel_TemplateFillsTheReminderThenItsEmailIsChosenCreatedAndSaved()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               Dim f As Frm_Main = Defaut(Of Frm_Main)()
+               Dim ct As Integer = AjouterContact("MODELECR")
+               ExecuteQuery("INSERT INTO Courriels (coSujet, coCorps) VALUES ('Promo MODELE', 'Corps 1')")
+               ExecuteQuery("INSERT INTO Courriels (coSujet, coCorps) VALUES ('Suivi MODELE', 'Corps 2')")
+               Dim co1 As Integer = CInt(Valeur("SELECT coNoSeq FROM Courriels WHERE coSujet = 'Promo MODELE'"))
+               Dim co2 As Integer = CInt(Valeur("SELECT coNoSeq FROM Courriels WHERE coSujet = 'Suivi MODELE'"))
+               ExecuteQuery("INSERT INTO ListeRappel (lrTypeRappel, lrNoCourriels, lrFreqRappelActif, lrFreqNB, lrFreqType, lrSujetCourriel, lrCorpsCourriel, lrDescrAppel, lrDescrAutres) VALUES (1, " & co1 & ", 1, 2, 2, '', '', '', '')")
+               Dim lr As Integer = CInt(Valeur("SELECT MAX(lrNoSeq) FROM ListeRappel"))
+               Dim tp As TabPage = f.TabControl1.SelectedTab
+               Dim vus As New List(Of String)
+               Try
+                   f.TabControl1.SelectedTab = f.tpCR
+                   f.RefreshIGridCON(False, False, False, True, 0, ct, False)
+                   Repondre(Of Frm_CRAjoutModif)(Sub(d)
+                                                     Dim Vu As Action = Sub() vus.Add(d.RadioButton1_1.Checked & "|" & CType(d.ComboBox2.SelectedItem, ValueDescriptionPair).Value & "|" & d.Txt_Feuille8.Text & "|" & d.ComboBox7.Text)
+                                                     Repondre(Of Frm_RappelsMaitre)(Sub(r)
+                                                                                        r.RefreshIGridRAP(False, False, False, True, 0, lr)
+                                                                                        r.btnOK.PerformClick()
+                                                                                    End Sub)
+                                                     d.btnSelRappel.PerformClick()
+                                                     Vu()
+                                                     Repondre(Of Frm_Courriels)(Sub(c)
+                                                                                    c.RefreshIGridCO(False, False, False, True, 0, co2)
+                                                                                    c.btnOK.PerformClick()
+                                                                                End Sub)
+                                                     d.Button2.PerformClick()
+                                                     Vu()
+                                                     Repondre(Of Frm_CourrielsAjoutModif)(Sub(c)
+                                                                                              c.Txt_Feuille0.Text = "Nouveau MODELE"
+                                                                                              c.Txt_Feuille1.Text = "Corps 3"
+                                                                                              c.btnEnregistrer.PerformClick()
+                                                                                          End Sub)
+                                                     d.Button1.PerformClick()
+                                                     vus.Add(d.ComboBox2.Text)
+                                                     d.Txt_Feuille3.Text = "Perso MODELE"
+                                                     d.Txt_Feuille4.Text = "Corps 4"
+                                                     Messages.Clear()
+                                                     d.btnEnregCourriel.PerformClick()
+                                                     d.btnEnregistrer.PerformClick()
+                                                 End Sub)
+                   f.btnAjouterCR.PerformClick()
+                   Dim co3 As Integer = CInt(Valeur("SELECT coNoSeq FROM Courriels WHERE coSujet = 'Nouveau MODELE'"))
+                   Assert.Equal({"True|" & co1 & "|2|Semaines", "True|" & co2 & "|2|Semaines", "Nouveau MODELE"}, vus)
+                   Assert.Equal({"Êtes-vous certain de vouloir enregistrer ce courriel dans les template?"}, Messages)
+                   Assert.Equal("1|" & co3 & "|2|2", CStr(Valeur("SELECT crTypeRappel || '|' || crNoCourriels || '|' || crFreqNB || '|' || crFreqType FROM ContactRappel WHERE crNoContact = " & ct)))
+                   Assert.Equal("Corps 4", CStr(Valeur("SELECT coCorps FROM Courriels WHERE coSujet = 'Perso MODELE'")))
+               Finally
+                   f.TabControl1.SelectedTab = tp
+                   EffacerContact(ct)
+                   ExecuteQuery("DELETE FROM Courriels WHERE coSujet LIKE '% MODELE'")
+                   ExecuteQuery("DELETE FROM ListeRappel WHERE lrNoSeq = " & lr)
+                   f.RefreshIGridCON(False, False, False, True, 0, 0, False)
+               End Try
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Alertes_DailyPassAlertsTheOverdueReminderThenFilterMarkPreviewAndSend()
+        TestProgram.Demarrer()
+        Dim srv As New ServeurSmtp()
+        Dim vus As New List(Of String)
+        Try
+            Ui(Sub()
+                   Dim ct As Integer = AjouterContact("ALERTE13", sCourriel:="alerte@exemple.org")
+                   ExecuteQuery("INSERT INTO ContactRappel (crNoContact, crTypeRappel, crFreqNB, crFreqType, crNextDueDate, crSujetCourriel, crCorpsCourriel) VALUES (" & ct & ", 2, 1, 2, '2024-01-01', 'Relance', 'Bonjour')")
+                   Dim cr As Integer = CInt(Valeur("SELECT MAX(crNoSeq) FROM ContactRappel"))
+                   ExecuteQuery("INSERT INTO ContactRappel (crNoContact, crTypeRappel, crFreqNB, crFreqType, crNextDueDate) VALUES (" & ct & ", 3, 1, 2, '2099-01-01')")
+                   Dim sReglages As String = CStr(Valeur("SELECT 'rcSMS_Sender = ''' || rcSMS_Sender || ''', rcSMS_MailServer = ''' || rcSMS_MailServer || '''' FROM REGLESCOMPIL"))
+                   Dim Alerte As Func(Of String) = Function() (Valeur("SELECT LIST(alProvNoSeq || ':' || alLu) FROM Alertes WHERE alNoContact = " & ct) & "").Replace(cr & ":", "cr:")
+                   Try
+                       ExecuteQuery("UPDATE REGLESCOMPIL SET rcSMS_Sender = 'moi@exemple.org', rcSMS_MailServer = '127.0.0.1', rcDateDerniereMAJAlertes = " & FormatDateDBase(Today.AddDays(-1), "d"))
+                       vus.Add(MAJQuotidienneAlertes(True) & "|" & Alerte())
+                       Repondre(Of Frm_Alertes)(Sub(w)
+                                                    Dim bReconnues As Boolean = w.ChkBox_Reconnues.Checked
+                                                    Dim Liste As Action = Sub() vus.Add(String.Join(",", Enumerable.Range(0, w.IGridAlertes.Rows.Count).Select(Function(i) CStr(w.IGridAlertes.Rows(i).Cells("ctNom1").Value) & ":" & CStr(w.IGridAlertes.Rows(i).Cells("Etat").Value).TrimEnd())))
+                                                    w.ChkBox_Reconnues.CheckState = CheckState.Checked
+                                                    Taper(w, w.Txt_Rech1, "ALERTE13")
+                                                    Liste()
+                                                    w.btnMarquerVerifie.PerformClick()
+                                                    vus.Add(Alerte())
+                                                    w.ChkBox_Reconnues.CheckState = CheckState.Unchecked
+                                                    Liste()
+                                                    w.ChkBox_Reconnues.CheckState = CheckState.Checked
+                                                    w.btnMarquerNonVerifie.PerformClick()
+                                                    Liste()
+                                                    w.btnShow.PerformClick()
+                                                    Dim ap As Form = Application.OpenForms.Cast(Of Form).Last(Function(a) a.Text = "Aperçu")
+                                                    vus.Add(String.Join(",", CType(ap.Controls(0), DevExpress.XtraPrinting.Control.PrintControl).PrintingSystem.Pages.SelectMany(Function(pg) pg).Where(Function(c) c.Name = "lblNomContact").Select(Function(c) c.Text)))
+                                                    ap.Close()
+                                                    Messages.Clear()
+                                                    w.btnEnvoiCourriel.PerformClick()
+                                                    Liste()
+                                                    w.ChkBox_Reconnues.Checked = bReconnues
+                                                    w.Close()
+                                                End Sub)
+                       Defaut(Of Frm_Main).ToolStripButton2.PerformClick()
+                       vus.Add(Alerte() & "|" & Valeur("SELECT crLastPerformed FROM ContactRappel WHERE crNoSeq = " & cr) & "|" & CDate(Valeur("SELECT crNextDueDate FROM ContactRappel WHERE crNoSeq = " & cr)))
+                   Finally
+                       ExecuteQuery("UPDATE REGLESCOMPIL SET " & sReglages)
+                       EffacerContact(ct)
+                   End Try
+               End Sub)
+        Finally
+            srv.Arreter()
+        End Try
+        Assert.Equal({"Êtes-vous certain de vouloir envoyer le(s) courriel(s) en cours?", "Envoi terminé!"}, Messages)
+        Assert.Contains("To: alerte@exemple.org" & vbLf & "Subject: Relance" & vbLf, srv.Recus.Single())
+        Assert.Equal({"1|cr:0", "ALERTE13:Non reconnue", "cr:1", "", "ALERTE13:Non reconnue", "ALERTE13, Test", "", "|" & Today & "|" & Today.AddDays(7)}, vus)
+    End Sub
+
+    <Fact>
+    Public Sub Courriels_AddEditDeleteInTheManagingWindow()
+        TestProgram.Demarrer()
+        Dim vus As New List(Of String)
+        Ui(Sub()
+               Try
+                   Repondre(Of Frm_Courriels)(Sub(w)
+                                                  Dim Vu As Action = Sub() vus.Add(w.lbl_Objet.Text & "|" & w.lbl_Corps.Text & "|" & String.Join(",", Enumerable.Range(0, w.IGridCO.Rows.Count).Select(Function(i) CStr(w.IGridCO.Rows(i).Cells("coSujet").Value)).Where(Function(x) x.EndsWith("GERER"))))
+                                                  Repondre(Of Frm_CourrielsAjoutModif)(Sub(d)
+                                                                                           d.Txt_Feuille0.Text = "Bienvenue GERER"
+                                                                                           d.Txt_Feuille1.Text = "Merci"
+                                                                                           d.btnEnregistrer.PerformClick()
+                                                                                       End Sub)
+                                                  w.btnAjouterCO.PerformClick()
+                                                  Vu()
+                                                  Repondre(Of Frm_CourrielsAjoutModif)(Sub(d)
+                                                                                           vus.Add(d.Txt_Feuille0.Text & "|" & d.Txt_Feuille1.Text)
+                                                                                           d.Txt_Feuille0.Text = "Au revoir GERER"
+                                                                                           d.btnEnregistrer.PerformClick()
+                                                                                       End Sub)
+                                                  w.btnModifierCO.PerformClick()
+                                                  Vu()
+                                                  Messages.Clear()
+                                                  w.btnSupprimerCO.PerformClick()
+                                                  Vu()
+                                                  w.btnQuitter.PerformClick()
+                                              End Sub)
+                   Defaut(Of Frm_Main).ToolStripMenuItem11.PerformClick()
+               Finally
+                   ExecuteQuery("DELETE FROM Courriels WHERE coSujet LIKE '% GERER'")
+               End Try
+           End Sub)
+        Assert.Equal({"Bienvenue GERER|Merci|Bienvenue GERER", "Bienvenue GERER|Merci", "Au revoir GERER|Merci|Au revoir GERER", "||"}, vus)
+        Assert.Equal({"Êtes-vous certain de vouloir supprimer l'(les) enregistrement(s) en cours?"}, Messages)
+        Assert.Equal(0, CInt(Valeur("SELECT COUNT(*) FROM Courriels WHERE coSujet LIKE '% GERER'")))
+    End Sub
+
+    <Fact>
+    Public Sub RappelsMaitre_ListedByTypeSearchedAddedEditedDeleted()
+        TestProgram.Demarrer()
+        Dim vus As New List(Of String)
+        Ui(Sub()
+               ExecuteQuery("INSERT INTO ListeRappel (lrTypeRappel, lrFreqRappelActif, lrFreqNB, lrFreqType, lrSujetCourriel, lrCorpsCourriel, lrDescrAppel, lrDescrAutres) VALUES (2, 1, 1, 3, 'Relance MAITRE', 'Bonjour', '', '')")
+               ExecuteQuery("INSERT INTO ListeRappel (lrTypeRappel, lrFreqRappelActif, lrFreqNB, lrFreqType, lrSujetCourriel, lrCorpsCourriel, lrDescrAppel, lrDescrAutres) VALUES (3, 1, 1, 3, '', '', 'Appeler AUTRE13', '')")
+               Dim ct As Integer = AjouterContact("MAITRE")
+               Try
+                   Repondre(Of Frm_RappelsMaitre)(Sub(w)
+                                                      Dim Vu As Action = Sub() vus.Add(String.Join(",", Enumerable.Range(0, w.IGridRAP.Rows.Count).Select(Function(i) If(w.IGridRAP.Rows(i).Type = TenTec.Windows.iGridLib.iGRowType.Normal, CStr(w.IGridRAP.Rows(i).Cells(0).Value).TrimEnd() & " " & CStr(w.IGridRAP.Rows(i).Cells(1).Value).TrimEnd(), "#"))))
+                                                      Taper(w, w.Txt_Rech0, "MAITRE")
+                                                      Repondre(Of Frm_CRAjoutModif)(Sub(d)
+                                                                                        d.RadioButton1_3.Checked = True
+                                                                                        d.Txt_Feuille5.Text = "Appeler MAITRE"
+                                                                                        d.Txt_Feuille8.Text = "2"
+                                                                                        d.ComboBox7.SelectedIndex = 1
+                                                                                        d.btnEnregistrer.PerformClick()
+                                                                                    End Sub)
+                                                      w.btnAjouterRAP.PerformClick()
+                                                      Vu()
+                                                      vus.Add(w.LblRecCntRAP.Text)
+                                                      Repondre(Of Frm_CRAjoutModif)(Sub(d)
+                                                                                        vus.Add(d.Txt_Feuille5.Text & "|" & d.ComboBox7.Text)
+                                                                                        d.Txt_Feuille8.Text = "4"
+                                                                                        d.btnEnregistrer.PerformClick()
+                                                                                    End Sub)
+                                                      w.btnModifierRAP.PerformClick()
+                                                      Vu()
+                                                      Messages.Clear()
+                                                      w.btnSupprimerRAP.PerformClick()
+                                                      Vu()
+                                                      w.btnQuitter.PerformClick()
+                                                  End Sub)
+                   Defaut(Of Frm_Main).ToolStripMenuItem3.PerformClick()
+               Finally
+                   ExecuteQuery("DELETE FROM ListeRappel WHERE lrSujetCourriel = 'Relance MAITRE' OR lrDescrAppel IN ('Appeler MAITRE', 'Appeler AUTRE13')")
+                   EffacerContact(ct)
+               End Try
+           End Sub)
+        Assert.Equal({"#,Appeler MAITRE 2 semaines,#,Relance MAITRE 1 mois", "Enreg. 2 de 4", "Appeler MAITRE|Semaines", "#,Appeler MAITRE 4 semaines,#,Relance MAITRE 1 mois", "#,Relance MAITRE 1 mois"}, vus)
+        Assert.Equal({"Êtes-vous certain de vouloir supprimer l'(les) enregistrement(s) en cours?"}, Messages)
+    End Sub
+
+    <Fact>
+    Public Sub GroupeRappels_TemplatesAddedAndRemovedThenTheGroupDeleted()
+        TestProgram.Demarrer()
+        Dim vus As New List(Of String)
+        Ui(Sub()
+               ExecuteQuery("INSERT INTO GroupeRappel (grCode, grDescr, grNote) VALUES ('GRP13', 'Groupe 13', '')")
+               Dim gr As Integer = CInt(Valeur("SELECT grNoSeq FROM GroupeRappel WHERE grCode = 'GRP13'"))
+               For Each sNom As String In {"Appeler GRP13A", "Appeler GRP13B"}
+                   ExecuteQuery("INSERT INTO ListeRappel (lrTypeRappel, lrFreqRappelActif, lrFreqNB, lrFreqType, lrSujetCourriel, lrCorpsCourriel, lrDescrAppel, lrDescrAutres) VALUES (3, 1, 1, 3, '', '', '" & sNom & "', '')")
+               Next
+               Dim Liens As Func(Of String) = Function() CStr(Valeur("SELECT COUNT(*) FROM DetailGroupeRappel WHERE dgrNoGroupeRappel = " & gr))
+               Try
+                   Repondre(Of Frm_GroupeRappels)(Sub(g)
+                                                      Dim Vu As Action = Sub() vus.Add(Liens() & "|" & String.Join(",", g.dgvEntretien.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value).TrimEnd())))
+                                                      g.DataGridView1.ClearSelection()
+                                                      g.DataGridView1.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("grCode").Value) = "GRP13").Selected = True
+                                                      g.RefreshFeuille()
+                                                      Repondre(Of Frm_RappelsMaitre)(Sub(r)
+                                                                                         r.IGridRAP.PerformAction(TenTec.Windows.iGridLib.iGActions.DeselectAll)
+                                                                                         For i As Integer = 0 To r.IGridRAP.Rows.Count - 1
+                                                                                             If r.IGridRAP.Rows(i).Cells(0).Value.ToString Like "Appeler GRP13*" Then r.IGridRAP.Rows(i).Selected = True
+                                                                                         Next
+                                                                                         r.RefreshFeuille()
+                                                                                         r.btnOK.PerformClick()
+                                                                                     End Sub)
+                                                      g.Button2.PerformClick()
+                                                      Vu()
+                                                      g.dgvEntretien.ClearSelection()
+                                                      g.dgvEntretien.Rows(0).Selected = True
+                                                      Messages.Clear()
+                                                      g.Button1.PerformClick()
+                                                      Vu()
+                                                      g.btnSupprimer.PerformClick()
+                                                      vus.Add(Liens() & "|" & CStr(Valeur("SELECT COUNT(*) FROM GroupeRappel WHERE grCode = 'GRP13'")) & "|" & CStr(Valeur("SELECT COUNT(*) FROM ListeRappel WHERE lrDescrAppel LIKE 'Appeler GRP13%'")))
+                                                      g.btnQuitter.PerformClick()
+                                                  End Sub)
+                   Defaut(Of Frm_GroupeRappels).ShowDialog()
+               Finally
+                   ExecuteQuery("DELETE FROM DetailGroupeRappel WHERE dgrNoGroupeRappel = " & gr)
+                   ExecuteQuery("DELETE FROM GroupeRappel WHERE grNoSeq = " & gr)
+                   ExecuteQuery("DELETE FROM ListeRappel WHERE lrDescrAppel LIKE 'Appeler GRP13%'")
+               End Try
+           End Sub)
+        Assert.Equal({"2|Appel téléphonique (Appeler GRP13A),Appel téléphonique (Appeler GRP13B)", "1|Appel téléphonique (Appeler GRP13B)", "0|0|2"}, vus)
+        Assert.Equal({"Êtes-vous certain de vouloir supprimer l'(les) enregistrement(s) en cours?", "Êtes-vous certain de vouloir supprimer l'(les) enregistrement(s) en cours?"}, Messages)
     End Sub
 End Class
