@@ -7,6 +7,31 @@ Public Class OrderTests
         Return CType(GetType(TenTec.Windows.iGridLib.iGrid).GetField("Tot", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(g), Dictionary(Of Integer, String))
     End Function
 
+    ''' <summary>Answers the next InputBox with sTexte, noting its title in sBoite.</summary>
+    Private Shared Sub Saisir(ByVal sTexte As String)
+        sBoite = ""
+        Dim tm As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler tm.Tick, Sub()
+                                For Each w As Form In Application.OpenForms
+                                    If w.Visible AndAlso w.Modal AndAlso w.GetType() Is GetType(Form) Then
+                                        tm.Stop()
+                                        tm.Dispose()
+                                        sBoite = w.Text
+                                        w.Controls.OfType(Of TextBox).Single().Text = sTexte
+                                        w.AcceptButton.PerformClick()
+                                        Exit For
+                                    End If
+                                Next
+                            End Sub
+        tm.Start()
+    End Sub
+
+    Private Shared sBoite As String
+
+    Private Shared Sub Cliquer(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
     <Fact>
     Public Sub OrdersTab_AddEditDeleteThroughTheDialogsWithTheSubtotal()
         TestProgram.Demarrer()
@@ -185,22 +210,10 @@ Public Class OrderTests
                Dim f As Frm_Main = Defaut(Of Frm_Main)()
                ExecuteQuery("INSERT INTO Contact (ctNom1, ctPrenom1, ctNoParrain, ctInactif, ctType) VALUES ('UDFCOM', 'Test', 0, 0, 2)")
                Dim ct As Integer = CInt(Valeur("SELECT MAX(ctNoSeq) FROM Contact"))
-               Dim sLbl As String = "", sBoite As String = ""
+               Dim sLbl As String = ""
                Repondre(Of Frm_COMAjoutModif)(Sub(d)
-                                                  Dim tm As New Windows.Forms.Timer With {.Interval = 50}
-                                                  AddHandler tm.Tick, Sub()
-                                                                          For Each w As Form In Application.OpenForms
-                                                                              If w.Visible AndAlso w.Modal AndAlso w IsNot d Then
-                                                                                  tm.Stop()
-                                                                                  sBoite = w.Text
-                                                                                  w.Controls.OfType(Of TextBox).Single().Text = "Couleur"
-                                                                                  w.AcceptButton.PerformClick()
-                                                                                  Exit For
-                                                                              End If
-                                                                          Next
-                                                                      End Sub
-                                                  tm.Start()
-                                                  GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(d.lblUDF1, {EventArgs.Empty})
+                                                  Saisir("Couleur")
+                                                  Cliquer(d.lblUDF1)
                                                   sLbl = d.lblUDF1.Text
                                                   d.btnAnnuler.PerformClick()
                                               End Sub)
@@ -259,6 +272,82 @@ Public Class OrderTests
                Finally
                    ExecuteQuery("DELETE FROM Commandes WHERE comNoContact IN (" & a & "," & b & ")")
                    ExecuteQuery("DELETE FROM Contact WHERE ctNoSeq IN (" & a & "," & b & ")")
+               End Try
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RevenusCustomFieldCaptions_RenamedFromTheListAndTheDialog()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               Dim vus As New List(Of String)
+               Repondre(Of Frm_revenus)(Sub(w)
+                                            Saisir("Bonus")
+                                            Cliquer(w.lblRechUDF1)
+                                            w.RefreshIGridREV(False, False, False, True)
+                                            vus.Add(sBoite & "|" & w.lblRechUDF1.Text & "|" & CStr(w.IGridREV.Header.Cells(0, 5).Value))
+                                            Repondre(Of Frm_REVAjoutModif)(Sub(d)
+                                                                               Saisir("Zone")
+                                                                               Cliquer(d.lblUDF2)
+                                                                               vus.Add(d.lblUDF1.Text & "|" & d.lblUDF2.Text)
+                                                                               d.btnAnnuler.PerformClick()
+                                                                           End Sub)
+                                            w.btnAjouterREV.PerformClick()
+                                            w.btnQuitter.PerformClick()
+                                        End Sub)
+               Try
+                   Defaut(Of Frm_Main).ToolStripButton8.PerformClick()
+                   Assert.Equal({"MLM Network Marketing Helper|Bonus :|Bonus", "Bonus :|Zone :"}, vus.ToArray())
+                   Assert.Equal("Bonus|Zone", Valeur("SELECT rcREV_UDF1 || '|' || rcREV_UDF2 FROM REGLESCOMPIL"))
+               Finally
+                   ExecuteQuery("UPDATE REGLESCOMPIL SET rcREV_UDF1 = '', rcREV_UDF2 = ''")
+                   glblREV_UDF1 = "" : glblREV_UDF2 = ""
+               End Try
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Commandes_PeriodModesListWithTotalAndSizeKept()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               Dim ct As Integer = AjouterContact("PERIODECOM")
+               For Each v As String In {"'2017-03-10', 'P14-1', 10", "'2017-08-20', 'P14-2', 20", "'2018-01-05', 'P14-3', 1000"}
+                   ExecuteQuery("INSERT INTO Commandes (comNoContact, comDate, comNumero, comValeurTotale) VALUES (" & ct & ", " & v & ")")
+               Next
+               Dim vus As New List(Of String)
+               Dim Liste As Action(Of Frm_Commandes) = Sub(w) vus.Add(w.IGridCOM.Rows.Count & "|" & Tot(w.IGridCOM)(3))
+               Repondre(Of Frm_Commandes)(Sub(w)
+                                              w.Txt_Rech1.Text = "P14-"
+                                              w.RadBtnPerAnnee.Checked = True
+                                              w.cmbPerAnnee.SelectedItem = "2017"
+                                              Liste(w)
+                                              w.RadBtnPerMois.Checked = True
+                                              w.cmbPerMoisAnnee.SelectedItem = "2017"
+                                              w.cmbPerMois.SelectedItem = "08"
+                                              Liste(w)
+                                              w.RadBtnPerPeriode.Checked = True
+                                              w.dtpPerDebut.Value = #8/20/2017#
+                                              w.dtpPerFin.Value = #1/5/2018#
+                                              Liste(w)
+                                              w.RadBtnPerTous.Checked = True
+                                              Liste(w)
+                                              w.WindowState = FormWindowState.Normal
+                                              w.Size = New Drawing.Size(900, 600)
+                                              w.btnQuitter.PerformClick()
+                                          End Sub)
+               Try
+                   Defaut(Of Frm_Main).ToolStripButton5.PerformClick()
+                   Assert.Equal({"2|" & String.Format("{0:c}", 30D), "1|" & String.Format("{0:c}", 20D), "2|" & String.Format("{0:c}", 1020D), "3|" & String.Format("{0:c}", 1030D)}, vus.ToArray())
+                   Assert.Equal("900|600", gTablFichierConfig(15) & "|" & gTablFichierConfig(16))
+                   Dim sTaille As String = ""
+                   Repondre(Of Frm_Commandes)(Sub(w)
+                                                  sTaille = w.Width & "|" & w.Height
+                                                  w.btnQuitter.PerformClick()
+                                              End Sub)
+                   Defaut(Of Frm_Main).ToolStripButton5.PerformClick()
+                   Assert.Equal("900|600", sTaille)
+               Finally
+                   EffacerContact(ct)
                End Try
            End Sub)
     End Sub

@@ -240,4 +240,101 @@ Public Class ReportTests
            End Sub)
     End Sub
 
+    ''' <summary>Selects in the contact grid the rows of these contacts only, for "selected contacts".</summary>
+    Private Shared Sub Selectionner(ByVal f As Frm_Main, ByVal ParamArray NoContacts As Integer())
+        f.RefreshIGridCON(False, False, False, True, 0, 0, False)
+        f.iGridCON.PerformAction(TenTec.Windows.iGridLib.iGActions.DeselectAll)
+        For i As Integer = 0 To f.iGridCON.Rows.Count - 1
+            If f.iGridCON.Rows(i).Type = TenTec.Windows.iGridLib.iGRowType.Normal AndAlso NoContacts.Contains(CInt(f.iGridCON.Rows(i).Cells(19).Value)) Then f.iGridCON.Rows(i).Selected = True
+        Next
+        f.radbtnEmplSel.Checked = True
+    End Sub
+
+    <Fact>
+    Public Sub RapportsTab_Commandes_YearThenAllOfTwoSelectedContacts_ShownAndPreviewed()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               Dim f As Frm_Main = Defaut(Of Frm_Main)()
+               Dim a As Integer = Contact("ctNom1, ctPrenom1", "'Aan', 'Anne'")
+               Dim b As Integer = Contact("ctNom1, ctPrenom1", "'Bee', 'Bob'")
+               Dim g As Integer = Contact("ctNom1, ctPrenom1", "'Cee', 'Carl'")
+               For Each v As String In {a & ", '2012-03-01', 'Y-A1', 10", a & ", '2011-06-01', 'Y-A2', 100", b & ", '2012-07-01', 'Y-B1', 5", g & ", '2012-05-01', 'Y-C1', 7"}
+                   ExecuteQuery("INSERT INTO Commandes (comNoContact, comDate, comNumero, comValeurTotale) VALUES (" & v & ")")
+               Next
+               Dim fApercu As Form = Nothing
+               Try
+                   Selectionner(f, a, b)
+                   f.RadBtnPerAnnee.Checked = True
+                   f.cmbPerAnnee.SelectedItem = "2012"
+                   f.TabControl1.SelectedTab = f.tpRapports
+                   f.ListBox1.SelectedIndex = 4
+                   Dim p As List(Of List(Of XRControl)) = Onglet()
+                   Assert.Equal({"AAN, Anne", "BEE, Bob"}, Textes(p, "lblGroupe"))
+                   Assert.Equal({"Y-A1", "Y-B1"}, Textes(p, "lblNoCommande"))
+                   Assert.Equal({C(10D), C(5D)}, Textes(p, "lblValeurTOT"))
+                   f.RadBtnPerTous.Checked = True
+                   Assert.Equal({"Y-A1", "Y-A2", "Y-B1"}, Textes(Onglet(), "lblNoCommande"))
+                   Assert.Equal({C(110D), C(5D)}, Textes(Onglet(), "lblValeurTOT"))
+
+                   f.btnShow.PerformClick()
+                   fApercu = Application.OpenForms.Cast(Of Form)().Single(Function(w) w.Controls.OfType(Of PrintControl)().Any())
+                   p = fApercu.Controls.OfType(Of PrintControl)().Single().PrintingSystem.Pages
+                   Assert.Equal({"Y-A1", "Y-A2", "Y-B1"}, Textes(p, "lblNoCommande"))
+                   Assert.Equal({C(110D), C(5D)}, Textes(p, "lblValeurTOT"))
+               Finally
+                   If fApercu IsNot Nothing Then fApercu.Close()
+                   f.TabControl1.SelectedIndex = 0
+                   f.ListBox1.SelectedIndex = -1
+                   ExecuteQuery("DELETE FROM Commandes WHERE comNoContact IN (" & a & "," & b & "," & g & ")")
+                   ExecuteQuery("DELETE FROM Contact WHERE ctNoSeq IN (" & a & "," & b & "," & g & ")")
+                   f.RefreshIGridCON(False, False, False, True, 0, 0, False)
+               End Try
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RapportsTab_AlertAndContactReports_KeepToTheSelectedContactsOrTakeAll()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               Dim f As Frm_Main = Defaut(Of Frm_Main)()
+               Dim a As Integer = Contact("ctNom1, ctPrenom1, ctType", "'Alpha', 'Anne', 2")
+               Dim b As Integer = Contact("ctNom1, ctPrenom1, ctType", "'Beta', 'Bob', 1")
+               Dim g As Integer = Contact("ctNom1, ctPrenom1, ctType", "'Gamma', 'Guy', 2")
+               For Each ct As Integer In {a, b, g}
+                   ExecuteQuery("INSERT INTO ContactRappel (crNoContact, crTypeRappel, crDescrAutres) VALUES (" & ct & ", 4, 'r" & ct & "')")
+                   ExecuteQuery("INSERT INTO Alertes (alNoContact, alProvNoSeq, alLu) VALUES (" & ct & ", " & CInt(Valeur("SELECT MAX(crNoSeq) FROM ContactRappel")) & ", 0)")
+               Next
+               Try
+                   Selectionner(f, a, b)
+                   f.TabControl1.SelectedTab = f.tpRapports
+                   f.ListBox1.SelectedIndex = 0
+                   Assert.Equal({"Contact :", "Contact :"}, Textes(Onglet(), "lblAffNomGroupe"))
+                   Assert.Equal({"ALPHA, Anne", "BETA, Bob"}, Textes(Onglet(), "lblGroupe"))
+                   f.ListBox1.SelectedIndex = 1
+                   Assert.Equal({sSTR_Downline, sSTR_Prospect}, Textes(Onglet(), "lblGroupe"))
+                   f.ListBox1.SelectedIndex = 3
+                   Assert.Empty(Textes(Onglet(), "lblGroupe"))
+                   Assert.Equal({"ALPHA, Anne", "BETA, Bob"}, Textes(Onglet(), "lblNomContact"))
+                   f.ListBox1.SelectedIndex = 8
+                   Assert.Equal({"ALPHA, Anne", "BETA, Bob"}, Textes(Onglet(), "lblNomComplet"))
+                   f.ListBox1.SelectedIndex = 9
+                   Assert.Equal({"Alpha", "Beta"}, Textes(Onglet(), "lblNom"))
+
+                   f.ListBox1.SelectedIndex = 3
+                   f.radbtnEmplTous.Checked = True
+                   Assert.Contains("GAMMA, Guy", Textes(Onglet(), "lblNomContact"))
+                   AnnulerDialogue()
+                   f.btnPrint.PerformClick()
+                   Assert.Equal("System.Windows.Forms.CommonDialog+DialogForm|Print", sDialogue)
+               Finally
+                   f.TabControl1.SelectedIndex = 0
+                   f.ListBox1.SelectedIndex = -1
+                   ExecuteQuery("DELETE FROM Alertes WHERE alNoContact IN (" & a & "," & b & "," & g & ")")
+                   ExecuteQuery("DELETE FROM ContactRappel WHERE crNoContact IN (" & a & "," & b & "," & g & ")")
+                   ExecuteQuery("DELETE FROM Contact WHERE ctNoSeq IN (" & a & "," & b & "," & g & ")")
+                   f.RefreshIGridCON(False, False, False, True, 0, 0, False)
+               End Try
+           End Sub)
+    End Sub
+
 End Class
