@@ -822,6 +822,7 @@ SuiteDesInstruction:
             'Call de la procedure écraser sur grid Arbre des fonctions courantes
             UpdateAffGriTree()
 
+            SplitContainer1.SplitterDistance = g0PosSplitterFrm_Main
             ' Set last, so it is true only once every step above has finished.
             bFormLoadFini = True
 

@@ -104,6 +104,28 @@ Public Class ContactTests
     End Sub
 
     <Fact>
+    Public Sub Search_BySponsorCombo_ShowsInactiveOnlyWhenAsked()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               Dim f As Frm_Main = Defaut(Of Frm_Main)()
+               Dim p As Integer = AjouterContact("PARRAINRECH")
+               Dim a As Integer = AjouterContact("FILLEULACTIF", p)
+               Dim b As Integer = AjouterContact("FILLEULINACTIF", p, Inactif:=1)
+               Try
+                   f.ComboBoxRech5.Text = CStr(Valeur("SELECT " & gsParrain & " FROM Contact WHERE ctNoSeq = " & a))
+                   Assert.Equal({"FILLEULACTIF"}, Noms(f.iGridCON))
+                   Assert.Equal(a, f.NoSeqEnCoursCON)
+                   f.ChkMontrerInactifs.Checked = True
+                   Assert.Equal({"FILLEULACTIF", "FILLEULINACTIF"}, Noms(f.iGridCON).OrderBy(Function(s) s))
+               Finally
+                   f.ChkMontrerInactifs.Checked = False
+                   f.ComboBoxRech5.Text = "*"
+                   Effacer(p, a, b)
+               End Try
+           End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Delete_MovesChildrenToTheSponsor_AndTakesOrdersAlertsRemindersAlong()
         TestProgram.Demarrer()
         Ui(Sub()
@@ -157,7 +179,7 @@ Public Class ContactTests
     End Sub
 
     <Fact>
-    Public Sub HiddenColumn_AndWidthsAndSplitter_AreSavedInTheConfigFiles()
+    Public Sub HiddenColumn_IsSavedInTheConfigFile()
         TestProgram.Demarrer()
         Ui(Sub()
                Dim f As Frm_Main = Defaut(Of Frm_Main)()
@@ -171,14 +193,42 @@ Public Class ContactTests
                End Try
                Assert.True(f.iGridCON.Cols(2).Visible)
                Assert.Equal("1", Fichier("cfgaffcol.cfg")(2))
+           End Sub)
+    End Sub
 
+    <Fact>
+    Public Sub WidthAndSplitter_SavedByTheirHandlers_AreAppliedAtTheNextStart()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               Dim f As Frm_Main = Defaut(Of Frm_Main)()
+               f.RefreshIGridCON(False, False, False, True, 0, 0, False)
                Dim v As DataGridView = f.iGridCON.Controls.OfType(Of DataGridView)().Single()
-               Dim l3 As Integer = v.Columns(3).Width, l4 As Integer = v.Columns(4).Width
-               v.Columns(3).Width = l4 + 37
-               Assert.Equal({CStr(l4 + 37), CStr(l4)}, Fichier("cfglargcol.cfg").Skip(3).Take(2).ToArray())
-               v.Columns(3).Width = l3
-               f.SplitContainer1.SplitterDistance += 10
-               Assert.Equal(f.SplitContainer1.SplitterDistance.ToString, Fichier("config.cfg")(0))
+               Dim l3 As Integer = v.Columns(3).Width, l4 As Integer = v.Columns(4).Width, d As Integer = f.SplitContainer1.SplitterDistance
+               Try
+                   v.Columns(3).Width = l4 + 37
+                   f.SplitContainer1.SplitterDistance = d + 10
+                   Dim d2 As Integer = f.SplitContainer1.SplitterDistance
+                   Assert.Equal({CStr(l4 + 37), CStr(l4)}, Fichier("cfglargcol.cfg").Skip(3).Take(2).ToArray())
+                   Assert.Equal(CStr(d2), Fichier("config.cfg")(0))
+                   ' What a new process holds before it reads the files.
+                   f.bFormLoadFini = False
+                   f.SplitContainer1.SplitterDistance = d
+                   f.iGridCON.Cols(3).Width = l3
+                   g1LColFrm_MainGridCON(3) = l3
+                   f.Hide()
+                   ' Closed, not cleared from the pool (clearing it hangs here after the other tests).
+                   For Each fi As FieldInfo In GetType(Frm_Main).Assembly.GetType("MLMNetworkMarketingHelper.Module1").GetFields().Where(Function(x) x.FieldType.Name = "OleDbConnection")
+                       If fi.GetValue(Nothing) IsNot Nothing Then fi.GetValue(Nothing).Close()
+                   Next
+                   Repondre(Of Frm_Demo)(Sub(x) x.btnContinuer.PerformClick())
+                   f.Show()
+                   Assert.Equal(l4 + 37, v.Columns(3).Width)
+                   Assert.Equal(d2, f.SplitContainer1.SplitterDistance)
+               Finally
+                   f.bFormLoadFini = True
+                   v.Columns(3).Width = l3
+                   f.SplitContainer1.SplitterDistance = d
+               End Try
            End Sub)
     End Sub
 
@@ -211,6 +261,33 @@ Public Class ContactTests
                Finally
                    ExecuteQuery("UPDATE REGLESCOMPIL SET rcCON_UDF2 = " & If(sAvant Is Nothing, "NULL", "'" & CheckApos(sAvant) & "'"))
                    glblUDF2 = sAvant
+               End Try
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Sheet_ShowsThePhoto_OfTheClickedContactOnly()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               Dim f As Frm_Main = Defaut(Of Frm_Main)()
+               Dim sImage As String = IO.Path.Combine(IO.Path.GetTempPath(), "mlm_feuille.png")
+               Using b As New Drawing.Bitmap(5, 3)
+                   b.Save(sImage, Drawing.Imaging.ImageFormat.Png)
+               End Using
+               Dim c As Integer = AjouterContact("FEUILLEPHOTO"), s As Integer = AjouterContact("FEUILLESANS")
+               ExecuteQuery("UPDATE Contact SET ctPhoto1 = '" & sImage & "' WHERE ctNoSeq = " & c)
+               Try
+                   f.RefreshIGridCON(False, False, False, True, 0, 0, False)
+                   For Each n As Integer In {c, s}
+                       Dim i As Integer = Enumerable.Range(0, f.iGridCON.Rows.Count).First(Function(r) f.iGridCON.Rows(r).Type = iGRowType.Normal AndAlso n = CInt(f.iGridCON.Rows(r).Cells("ctNoSeq").Value))
+                       f.iGridCON.PerformAction(iGActions.DeselectAll)
+                       f.iGridCON.Rows(i).Selected = True
+                       f.GetType().GetMethod("iGridCON_CellMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.iGridCON, New iGCellMouseUpEventArgs(i, 4, MouseButtons.Left)})
+                       Assert.Equal(n, f.NoSeqEnCoursCON)
+                       If n = c Then Assert.Equal(New Drawing.Size(5, 3), f.PictureBox31.Image.Size) Else Assert.Null(f.PictureBox31.Image)
+                   Next
+               Finally
+                   Effacer(c, s)
                End Try
            End Sub)
     End Sub
