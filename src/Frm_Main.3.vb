@@ -292,7 +292,7 @@ NEXT_I:
             ' The first row is selected automatically so that a non-empty grid always has a
             ' current record, except right after a header click.
             If iGridCON.Rows.Count > 0 And iGridCON.SelectedRows.Count = 0 And bHeadClickEnCours = False Then
-                iGridCON.Rows(If(iGridCON.Rows(0).Type = iGRowType.Normal, 0, 1)).Selected = True
+                iGridCON.Rows(0).Selected = True
             End If
 
             bHeadClickEnCours = False
