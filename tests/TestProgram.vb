@@ -115,8 +115,9 @@ Public Module TestProgram
 
     ''' <summary>The program's start on a fresh database, once for all tests.</summary>
     Public Sub Demarrer()
-        If bDemarre Then Return
+        ' Checked on the UI thread: test classes run in parallel and must not start it twice.
         Ui(Sub()
+               If bDemarre Then Return
                NouvelleBase(Path.Combine(Application.StartupPath, "MLM_DATA.FDB"))
                RepondreMessages()
                Repondre(Of Frm_Demo)(Sub(f) f.btnContinuer.PerformClick())
@@ -124,8 +125,8 @@ Public Module TestProgram
                fMain.Show()
                ' The embedded engine hangs the test host's exit while connections stay attached.
                AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() fMain.FermerConnexions()
+               bDemarre = True
            End Sub)
-        bDemarre = True
     End Sub
 
     ''' <summary>A contact inserted directly, for the tests' own data; answers its key.</summary>
