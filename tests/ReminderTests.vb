@@ -323,6 +323,7 @@ Public Class ReminderTests
                                                     w.btnEnvoiCourriel.PerformClick()
                                                     Liste()
                                                     w.ChkBox_Reconnues.Checked = bReconnues
+                                                    Taper(w, w.Txt_Rech1, "")
                                                     w.Close()
                                                 End Sub)
                        Defaut(Of Frm_Main).ToolStripButton2.PerformClick()
