@@ -369,13 +369,13 @@ Public Class ReminderTests
                                                   w.btnQuitter.PerformClick()
                                               End Sub)
                    Defaut(Of Frm_Main).ToolStripMenuItem11.PerformClick()
+                   vus.Add(CStr(Valeur("SELECT COUNT(*) FROM Courriels WHERE coSujet LIKE '% GERER'")))
                Finally
                    ExecuteQuery("DELETE FROM Courriels WHERE coSujet LIKE '% GERER'")
                End Try
            End Sub)
-        Assert.Equal({"Bienvenue GERER|Merci|Bienvenue GERER", "Bienvenue GERER|Merci", "Au revoir GERER|Merci|Au revoir GERER", "||"}, vus)
+        Assert.Equal({"Bienvenue GERER|Merci|Bienvenue GERER", "Bienvenue GERER|Merci", "Au revoir GERER|Merci|Au revoir GERER", "||", "0"}, vus)
         Assert.Equal({"Êtes-vous certain de vouloir supprimer l'(les) enregistrement(s) en cours?"}, Messages)
-        Assert.Equal(0, CInt(Valeur("SELECT COUNT(*) FROM Courriels WHERE coSujet LIKE '% GERER'")))
     End Sub
 
     <Fact>
