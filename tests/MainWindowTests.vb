@@ -149,6 +149,28 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub Backup_EqualsDatabase_RestoreBringsBackItsContacts()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               Dim f As Frm_Main = Defaut(Of Frm_Main)()
+               Dim sCopie As String = Path.GetTempFileName()
+               Dim a As Integer = AjouterContact("SAUVE")
+               Try
+                   f.SauvegardeDBase(sCopie)
+                   Assert.Equal(File.ReadAllBytes(Path.Combine(Application.StartupPath, "MLM_DATA.FDB")), File.ReadAllBytes(sCopie))
+                   EffacerContact(a)
+                   f.RestaurationDBase(sCopie)
+                   Assert.Equal(a, CInt(Valeur("SELECT ctNoSeq FROM Contact WHERE ctNom1 = 'SAUVE'")))
+                   Assert.NotNull(Noeud(a))
+               Finally
+                   EffacerContact(a)
+                   f.RefreshIGridCON(False, False, False, True, 0, 0, False)
+                   File.Delete(sCopie)
+               End Try
+           End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Timer_OpensAlertsWhenTheDailyPassFindsUnreadAlerts()
         TestProgram.Demarrer()
         Ui(Sub()

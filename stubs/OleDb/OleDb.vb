@@ -66,6 +66,9 @@ Namespace Global.System.Data.OleDb
                         Else
                             b.ServerType = FbServerType.Embedded
                             b.ClientLibrary = "libfbclient.so.2"
+                            ' The provider's pool detaches on its own threads, which hangs the embedded
+                            ' engine; each Close detaches on the caller's thread instead.
+                            b.Pooling = False
                         End If
                         b.Database = sVal.Replace("\"c, IO.Path.DirectorySeparatorChar)
                 End Select
