@@ -17,7 +17,16 @@ Public Class Frm_Parametres
     Public Function Enregistrer() As Boolean
         If Not IsValidEmail(Trim(txtSMS_Sender.Text)) Then Return False
 
-        ExecuteQuery("UPDATE REGLESCOMPIL SET rcSMS_Sender = '" & CheckApos(Trim(txtSMS_Sender.Text)) & "', rcSMS_MailServer = '" & CheckApos(Trim(txtSMS_MailServer.Text)) & "'")
+        ' As ExecuteQuery does, on its own connection and transaction, with the values as parameters.
+        Dim cn As New OleDbConnection(ConnStr)
+        Dim cmd As New OleDbCommand("UPDATE REGLESCOMPIL SET rcSMS_Sender = ?, rcSMS_MailServer = ?", cn)
+        cmd.Parameters.AddWithValue("rcSMS_Sender", Trim(txtSMS_Sender.Text))
+        cmd.Parameters.AddWithValue("rcSMS_MailServer", Trim(txtSMS_MailServer.Text))
+        cn.Open()
+        cmd.Transaction = cn.BeginTransaction()
+        cmd.ExecuteNonQuery()
+        cmd.Transaction.Commit()
+        cn.Close()
         Return True
     End Function
 

@@ -119,6 +119,8 @@ Namespace Global.System.Data.OleDb
         Public Property CommandText As String = ""
         Public Property Connection As OleDbConnection
         Public Property Transaction As OleDbTransaction
+        ' Values for the "?" markers, in order.
+        Public ReadOnly Property Parameters As New OleDbParameterCollection
 
         Public Sub New()
         End Sub
@@ -129,7 +131,11 @@ Namespace Global.System.Data.OleDb
         End Sub
 
         Friend Function Fb() As FbCommand
-            Return New FbCommand(CommandText, Connection.Fb, If(Transaction Is Nothing, Nothing, Transaction.Fb))
+            Dim cmd As New FbCommand(CommandText, Connection.Fb, If(Transaction Is Nothing, Nothing, Transaction.Fb))
+            For Each oValeur As Object In Parameters
+                cmd.Parameters.Add(New FbParameter With {.Value = oValeur})
+            Next
+            Return cmd
         End Function
 
         Public Function ExecuteReader() As OleDbDataReader
@@ -139,6 +145,14 @@ Namespace Global.System.Data.OleDb
         Public Function ExecuteNonQuery() As Integer
             Return OleDbException.Run(Function() Fb().ExecuteNonQuery())
         End Function
+    End Class
+
+    Public Class OleDbParameterCollection
+        Inherits List(Of Object)
+
+        Public Sub AddWithValue(ByVal sNom As String, ByVal oValeur As Object)
+            Add(oValeur)
+        End Sub
     End Class
 
     Public Class OleDbDataReader
