@@ -29,7 +29,7 @@ Public Class LangueTests
     End Sub
 
     <Fact>
-    Public Sub FrmMain_BuiltUnderEnglish_ShowsEnglishMenuCaptions()
+    Public Sub Windows_BuiltUnderEnglish_ShowEnglishCaptionsAndMessages()
         SousCulture("en", Sub()
                               Using frm As New Frm_Main
                                   Dim menu As MenuStrip = frm.Controls.OfType(Of MenuStrip)().First()
@@ -41,6 +41,10 @@ Public Class LangueTests
                                   Assert.Contains("Language", config.DropDownItems.Cast(Of ToolStripItem)().Select(Function(i) i.Text))
                                   Assert.Contains("Global settings...", config.DropDownItems.Cast(Of ToolStripItem)().Select(Function(i) i.Text))
                               End Using
+                              Using frm As New Frm_Parametres
+                                  Assert.Equal("Global settings", frm.Text)
+                              End Using
+                              Assert.Equal("Backup completed!", MLString.ml_string(530, "Sauvegarde terminée!"))
                           End Sub)
     End Sub
 
