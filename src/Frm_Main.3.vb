@@ -542,4 +542,13 @@ NEXT_I:
         PrintCommandes(" AND comNoContact = " & NoSeqEnCoursCON, True, "", "")
     End Sub
 
+    Private Sub btnPrintBLP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintBLP.Click
+        ' Print dialog for the selected contact's orders.
+        If NoSeqEnCoursCON = 0 Then
+            MsgBox(ml_string(401, "Vous devez sélectionner un enregistrement!"), MsgBoxStyle.Exclamation, ml_string(378, "Attention!"))
+            Exit Sub
+        End If
+        PrintCommandes(" AND comNoContact = " & NoSeqEnCoursCON, False, "", "")
+    End Sub
+
 End Class

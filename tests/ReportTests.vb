@@ -30,8 +30,8 @@ Public Class ReportTests
 
     Private Shared sDialogue As String
 
-    ''' <summary>Cancels the next modal window (the print dialog is Mono's CommonDialog form), noting its type and title.</summary>
-    Private Shared Sub AnnulerDialogue()
+    ''' <summary>Cancels (or answers r to) the next modal window (the print dialog is Mono's CommonDialog form), noting its type and title.</summary>
+    Private Shared Sub AnnulerDialogue(Optional ByVal r As DialogResult = DialogResult.Cancel)
         sDialogue = ""
         Dim tm As New Windows.Forms.Timer With {.Interval = 50}
         AddHandler tm.Tick, Sub()
@@ -40,7 +40,7 @@ Public Class ReportTests
                                         tm.Stop()
                                         tm.Dispose()
                                         sDialogue = frm.GetType().FullName & "|" & frm.Text
-                                        frm.DialogResult = DialogResult.Cancel
+                                        frm.DialogResult = r
                                         Exit For
                                     End If
                                 Next
@@ -332,6 +332,34 @@ Public Class ReportTests
                    ExecuteQuery("DELETE FROM Alertes WHERE alNoContact IN (" & a & "," & b & "," & g & ")")
                    ExecuteQuery("DELETE FROM ContactRappel WHERE crNoContact IN (" & a & "," & b & "," & g & ")")
                    ExecuteQuery("DELETE FROM Contact WHERE ctNoSeq IN (" & a & "," & b & "," & g & ")")
+                   f.RefreshIGridCON(False, False, False, True, 0, 0, False)
+               End Try
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OrdersTabPrint_AsksForARecord_ThenPrintDialog_AndAFailedPrintShowsItsError()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               Dim f As Frm_Main = Defaut(Of Frm_Main)()
+               Dim a As Integer = Contact("ctNom1, ctPrenom1", "'Imprime', 'Ida'")
+               ExecuteQuery("INSERT INTO Commandes (comNoContact, comDate, comNumero, comValeurTotale) VALUES (" & a & ", '2013-01-01', 'I-1', 10)")
+               Dim n As Integer = Messages.Count
+               Try
+                   f.RefreshIGridCON(False, False, False, True, 0, a, False)
+                   f.TabControl1.SelectedTab = f.tpCOM
+                   f.NoSeqEnCoursCON = 0
+                   f.btnPrintBLP.PerformClick()
+                   Assert.Equal({"Vous devez sélectionner un enregistrement!"}, Messages.Skip(n).ToArray())
+                   f.NoSeqEnCoursCON = a
+                   AnnulerDialogue(DialogResult.OK)
+                   f.btnPrintBLP.PerformClick()
+                   Assert.Equal("System.Windows.Forms.CommonDialog+DialogForm|Print", sDialogue)
+                   Assert.Equal({"Vous devez sélectionner un enregistrement!", "No printers are installed."}, Messages.Skip(n).ToArray())
+                   Assert.True(f.Visible)
+               Finally
+                   f.TabControl1.SelectedIndex = 0
+                   EffacerContact(a)
                    f.RefreshIGridCON(False, False, False, True, 0, 0, False)
                End Try
            End Sub)

@@ -269,7 +269,14 @@ Namespace DevExpress.XtraReports.UI
             CreateDocument()
             If PrintingSystem.Pages.Count = 0 Then Return
             Using doc As PrintDocument = PrintingSystem.Document(), dlg As New System.Windows.Forms.PrintDialog With {.Document = doc, .UseEXDialog = True}
-                If dlg.ShowDialog() = DialogResult.OK Then doc.Print()
+                ' A failed print (e.g. no printer installed) is shown in a message box, as the library does; the program goes on.
+                If dlg.ShowDialog() = DialogResult.OK Then
+                    Try
+                        doc.Print()
+                    Catch ex As Exception
+                        MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    End Try
+                End If
             End Using
         End Sub
     End Class
