@@ -370,15 +370,20 @@ Partial Module Module1
     Sub GotoOrderPage()
         'Aller au site web pour lachat online
         Try
-            Process.Start(MLString.ml_string(489, "http://www.vendor.example/fr/order.html#bkmarkBuyMLM"))
+            OuvrirURL(MLString.ml_string(489, "http://www.vendor.example/fr/order.html#bkmarkBuyMLM"))
         Catch ex As Exception
 
         End Try
     End Sub
 
+    ' Mono's Process.Start(url) fails outside Windows, so the URL is handed to xdg-open there.
+    Sub OuvrirURL(ByVal sURL As String)
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then Process.Start(sURL) Else Process.Start("xdg-open", sURL)
+    End Sub
+
     Sub GotoContactPage()
         Try
-            Process.Start(MLString.ml_string(490, "http://www.vendor.example/fr/support.html"))
+            OuvrirURL(MLString.ml_string(490, "http://www.vendor.example/fr/support.html"))
         Catch ex As Exception
 
         End Try

@@ -192,4 +192,28 @@ Public Class MainWindowTests
            End Sub)
     End Sub
 
+    <Fact>
+    Public Sub SoumettreUnProbleme_HandsTheSupportUrlToXdgOpen()
+        TestProgram.Demarrer()
+        Dim d As String = Path.Combine(Path.GetTempPath(), "xdg" & Guid.NewGuid().ToString("N"))
+        Dim sRecu As String = Path.Combine(d, "recu")
+        Directory.CreateDirectory(d)
+        File.WriteAllText(Path.Combine(d, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > " & sRecu & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(d, "xdg-open")).WaitForExit()
+        Dim sPath As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", d & ":" & sPath)
+        Try
+            Ui(Sub() Defaut(Of Frm_Main).SoumettreUnProblèmeToolStripMenuItem.PerformClick())
+            Dim t0 As Date = Now
+            While Not File.Exists(sRecu) AndAlso Now < t0.AddSeconds(10)
+                Threading.Thread.Sleep(50)
+            End While
+            Threading.Thread.Sleep(200)
+            Assert.Matches("^http://www\.vendor\.example/\w+/support\.html$", File.ReadAllText(sRecu).Trim())
+        Finally
+            Environment.SetEnvironmentVariable("PATH", sPath)
+            Directory.Delete(d, True)
+        End Try
+    End Sub
+
 End Class
