@@ -7,7 +7,7 @@ Public Class Frm_Activation
     Public Shared Function ActiverCode(ByVal sCodeIdentification As String, ByVal sCode As String) As Boolean
         Dim sEdition As String = ServiceActivation.Activer(sCodeIdentification, sCode)
         If sEdition = "" Then Return False
-        ExecuteQuery("UPDATE REGLESCOMPIL SET rcCodeActivation = '" & CheckApos(sCode) & "', rcVISION = '" & CheckApos(sEdition) & "', rcACTION = 'Poulet'")
+        ExecuteQueryValeurs("UPDATE REGLESCOMPIL SET rcCodeActivation = ?, rcVISION = ?, rcACTION = 'Poulet'", sCode, sEdition)
         Version_Pro_Home = sEdition
         Return True
     End Function

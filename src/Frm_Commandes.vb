@@ -321,7 +321,7 @@ Public Class Frm_Commandes
         End If
 
         For i = 0 To NB_SelectedRowsEnCoursCOM - 1
-            ExecuteQuery("DELETE FROM Commandes WHERE comNoSeq = " & sTablSelectedRowsCOM(1, i))
+            ExecuteQueryValeurs("DELETE FROM Commandes WHERE comNoSeq = ?", sTablSelectedRowsCOM(1, i))
         Next
 
         RefreshIGridCOM(False, False, False, True)

@@ -18,7 +18,7 @@ Public Class Frm_Demo
         Dim sDateInstall As String = RetUneValeurDBase("rcDateInstall", "REGLESCOMPIL", "", "Date")
         Dim DateInstall As Date = Today
         If sDateInstall = "" Then
-            ExecuteQuery("UPDATE REGLESCOMPIL SET rcDateInstall = " & FormatDateDBase(DateInstall, "d"))
+            ExecuteQueryValeurs("UPDATE REGLESCOMPIL SET rcDateInstall = ?", DateInstall)
         Else
             DateInstall = CDate(sDateInstall)
         End If

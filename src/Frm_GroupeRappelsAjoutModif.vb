@@ -93,8 +93,8 @@ Partial Public Class Frm_GroupeRappelsAjoutModif
 
         Dim sQuery As String
 
-        sQuery = "UPDATE  " & sTable & " SET  " & RetListeValuesUPDATE(Me, sChampsEditable, NB_ChampsEditable, NB_ChampsSpeciaux, sTypeChampsEditable, sValEnCoursChampsEditable, sValChampsSpeciaux, sNomChampsSpeciaux) & " WHERE " & sChampsRef & " = " & gNoSeqEnCours.ToString
-        ExecuteQuery(sQuery)
+        sQuery = "UPDATE  " & sTable & " SET  " & RetListeValuesUPDATE(Me, sChampsEditable, NB_ChampsEditable, NB_ChampsSpeciaux, sTypeChampsEditable, sValEnCoursChampsEditable, sValChampsSpeciaux, sNomChampsSpeciaux) & " WHERE " & sChampsRef & " = ?"
+        ExecuteQueryValeurs(sQuery, gNoSeqEnCours)
 
         Return sQuery
 

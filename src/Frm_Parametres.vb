@@ -17,16 +17,7 @@ Public Class Frm_Parametres
     Public Function Enregistrer() As Boolean
         If Not IsValidEmail(Trim(txtSMS_Sender.Text)) Then Return False
 
-        ' As ExecuteQuery does, on its own connection and transaction, with the values as parameters.
-        Dim cn As New OleDbConnection(ConnStr)
-        Dim cmd As New OleDbCommand("UPDATE REGLESCOMPIL SET rcSMS_Sender = ?, rcSMS_MailServer = ?", cn)
-        cmd.Parameters.AddWithValue("rcSMS_Sender", Trim(txtSMS_Sender.Text))
-        cmd.Parameters.AddWithValue("rcSMS_MailServer", Trim(txtSMS_MailServer.Text))
-        cn.Open()
-        cmd.Transaction = cn.BeginTransaction()
-        cmd.ExecuteNonQuery()
-        cmd.Transaction.Commit()
-        cn.Close()
+        ExecuteQueryValeurs("UPDATE REGLESCOMPIL SET rcSMS_Sender = ?, rcSMS_MailServer = ?", Trim(txtSMS_Sender.Text), Trim(txtSMS_MailServer.Text))
         Return True
     End Function
 

@@ -85,6 +85,29 @@ Partial Module Module1
     End Sub
 
     ''' <summary>
+    ''' As ExecuteQuery, with oValeurs given in order to the "?" markers of sQuery.
+    ''' </summary>
+    Public Sub ExecuteQueryValeurs(ByVal sQuery As String, ByVal ParamArray oValeurs() As Object)
+        Dim cnDisp As OleDbConnection = New OleDbConnection(ConnStr)
+
+        Dim oCmd As New OleDbCommand(sQuery, cnDisp)
+        For Each oValeur As Object In oValeurs
+            oCmd.Parameters.AddWithValue("?", oValeur)
+        Next
+
+        oCmd.Connection.Open()
+        oCmd.Transaction = cnDisp.BeginTransaction()
+
+        gsQueryEnCours = sQuery
+        oCmd.ExecuteNonQuery()
+
+        oCmd.Transaction.Commit()
+
+        oCmd.Connection.Close()
+        cnDisp.Close()
+    End Sub
+
+    ''' <summary>
     ''' Counts the elements of the first dimension. Bounds 0 to 4 give 5.
     ''' </summary>
     Function GetNbreElementTableau(ByVal sTableau As Array) As Integer

@@ -211,7 +211,6 @@ Partial Module Module1
     Public Sub PrintContactsDetail(ByVal sReqWhere As String, ByVal bShowOnly As Boolean, Optional ByVal bShowPreviewOnly As Boolean = False)
         Dim rep As New xrContactsDetail
         Dim dt As New DataTable
-        Dim sAujourdhui As String = "date " & FormatDateDBase(Today.Date, "d")
         rep.lblPrenom.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTPRENOM1")})
         rep.lblNom.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTNOM1")})
         rep.lblEntreprise.DataBindings.AddRange(New DevExpress.XtraReports.UI.XRBinding() {New DevExpress.XtraReports.UI.XRBinding("Text", Nothing, "CTNOMCIE")})
@@ -255,7 +254,7 @@ Partial Module Module1
         rep.lblAffUD3.Text = If(glblUDF3 = "", MLString.ml_string(375, "(N/A) :"), glblUDF3 & MLString.ml_string(425, " :"))
         rep.lblAffUD4.Text = If(glblUDF4 = "", MLString.ml_string(375, "(N/A) :"), glblUDF4 & MLString.ml_string(425, " :"))
         ' Ages are counted as on the main sheet. A phone without a description keeps the report's caption.
-        FillDataGrid(dt, "SELECT Contact.*, DATEDIFF(year, ctDateNaiss1, " & sAujourdhui & ") AS Age1, DATEDIFF(year, ctDateNaiss2, " & sAujourdhui & ") AS Age2, (CASE WHEN ctType = 1 THEN '" & sSTR_Prospect & "' WHEN ctType = 2 THEN '" & sSTR_Downline & "' WHEN ctType = 3 THEN '" & sSTR_Upline & "' WHEN ctType = 4 THEN '" & sSTR_Autres & "' end) AS TypeContact, " & _
+        FillDataGrid(dt, "SELECT Contact.*, DATEDIFF(year, ctDateNaiss1, CURRENT_DATE) AS Age1, DATEDIFF(year, ctDateNaiss2, CURRENT_DATE) AS Age2, (CASE WHEN ctType = 1 THEN '" & sSTR_Prospect & "' WHEN ctType = 2 THEN '" & sSTR_Downline & "' WHEN ctType = 3 THEN '" & sSTR_Upline & "' WHEN ctType = 4 THEN '" & sSTR_Autres & "' end) AS TypeContact, " & _
             "(CASE ctDescrTel1 WHEN '' THEN '" & CheckApos(rep.lblDescrTel1.Text) & "' ELSE ctDescrTel1 || ' :' END) AS DescrTel1, (CASE ctDescrTel2 WHEN '' THEN '" & CheckApos(rep.lblDescrTel2.Text) & "' ELSE ctDescrTel2 || ' :' END) AS DescrTel2, (CASE ctDescrTel3 WHEN '' THEN '" & CheckApos(rep.lblDescrTel3.Text) & "' ELSE ctDescrTel3 || ' :' END) AS DescrTel3, " & _
             "(ctSMS_Phone || ctSMS_Carrier) AS SMS, " & gsParrain & " AS Parrain FROM Contact WHERE ctNoSeq = ctNoSeq " & sReqWhere & " ORDER BY ctNom1", "")
         rep.DataSource = dt
