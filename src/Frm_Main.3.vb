@@ -482,6 +482,11 @@ NEXT_I:
                 Next
             End If
 
+            ' In Arbre the tree is rebuilt on the contact just pointed at (none: the sponsor node).
+            If rbAffichageTree.Checked And Not RefreshVisuelOnly Then
+                NoSeqEnCoursCON = NoSeqAPointer
+                RefreshTreeView()
+            End If
             ' This runs after selection so the sheet shows the newly selected row.
             RefreshFeuille()
             UpdDGVEtatCON()

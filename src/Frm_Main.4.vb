@@ -242,6 +242,7 @@ ByVal e As TenTec.Windows.iGridLib.iGColWidthEventArgs) Handles IGridCOM.ColWidt
             '---- Mettre les états avec les couleurs associées
             UpdDGVEtatCOM()
         End With
+        RefreshNoSeqCOM()
     End Sub
     '------------------------------------------------
     '---- Procedure Groupement par Année/mois des dates
@@ -525,6 +526,7 @@ Optional ByVal bPointeSurPremierEnreg As Boolean = False, Optional ByVal bMiseEn
             '---- Mettre les états avec les couleurs associées
             UpdDGVEtatCR()
         End With
+        RefreshNoSeqCR()
     End Sub
 
     '------------------------------------------------

@@ -816,8 +816,7 @@ SuiteDesInstruction:
             RefreshTreeView()
 
             'Refresh grid losrque l'on refresh les courriels
-            If MAJQuotidienneAlertes(True) = 1 Then
-            End If
+            AlertesDemarrage()
 
             'Call de la procedure écraser sur grid Arbre des fonctions courantes
             UpdateAffGriTree()
@@ -828,6 +827,16 @@ SuiteDesInstruction:
 
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' The start's daily alert pass. Unread alerts open the alerts window as Timer1 does, once the
+    ''' main window is up, so the start does not wait on the dialog.
+    ''' </summary>
+    Public Sub AlertesDemarrage()
+        If MAJQuotidienneAlertes(True) = 1 Then
+            BeginInvoke(New MethodInvoker(Sub() Frm_Alertes.ShowDialog()))
+        End If
     End Sub
 
     Private Sub MnuDemoActivationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuDemoActivationToolStripMenuItem.Click

@@ -308,4 +308,30 @@ Public Class ContactTests
            End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Arbre_SupprimerDeletesTheClickedNodesContact_AndAnAddShowsUnderItsSponsor()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               Dim f As Frm_Main = Defaut(Of Frm_Main)()
+               Dim jean As Integer = AjouterContact("JEANARBRE"), anne As Integer = AjouterContact("ANNEARBRE"), paul As Integer = 0
+               Dim Noeud As Func(Of Integer, TreeNode) = Function(n) f.TreeView1.Nodes.Find(n.ToString, True).FirstOrDefault()
+               Try
+                   f.RefreshIGridCON(False, False, False, True, 0, jean, False)
+                   f.rbAffichageTree.Checked = True
+                   Application.DoEvents()
+                   Dim r As Drawing.Rectangle = Noeud(anne).Bounds
+                   Appeler(f, "TreeView1_MouseUp", New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + r.Height \ 2, 0))
+                   f.btnSupprimerCON.PerformClick()
+                   Assert.Equal("JEANARBRE", CStr(Valeur("SELECT LIST(ctNom1) FROM Contact WHERE ctNoSeq IN (" & jean & "," & anne & ")")))
+                   Assert.Null(Noeud(anne))
+                   paul = Ajouter("PAULARBRE", jean)
+                   Assert.Same(Noeud(jean), Noeud(paul).Parent)
+                   Assert.Same(Noeud(paul), f.TreeView1.SelectedNode)
+               Finally
+                   f.rbAffichageGrid.Checked = True
+                   Effacer(jean, anne, paul)
+               End Try
+           End Sub)
+    End Sub
+
 End Class

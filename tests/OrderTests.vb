@@ -352,4 +352,35 @@ Public Class OrderTests
            End Sub)
     End Sub
 
+    <Fact>
+    Public Sub OrdersTab_AfterTwoAddsModifierOpensTheLastOneAdded()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               Dim f As Frm_Main = Defaut(Of Frm_Main)()
+               Dim ct As Integer = AjouterContact("DEUXCOM")
+               Dim tp As TabPage = f.TabControl1.SelectedTab, sOuvert As String = ""
+               Try
+                   f.RefreshIGridCON(False, False, False, True, 0, ct, False)
+                   f.TabControl1.SelectedTab = f.tpCOM
+                   For Each sNo As String In {"CMD-001", "CMD-002"}
+                       Repondre(Of Frm_COMAjoutModif)(Sub(d)
+                                                          d.Txt_Feuille2.Text = sNo
+                                                          d.btnEnregistrer.PerformClick()
+                                                      End Sub)
+                       f.btnAjouterCOM.PerformClick()
+                   Next
+                   Repondre(Of Frm_COMAjoutModif)(Sub(d)
+                                                      sOuvert = d.Txt_Feuille2.Text
+                                                      d.btnAnnuler.PerformClick()
+                                                  End Sub)
+                   f.btnModifierCOM.PerformClick()
+                   Assert.Equal("CMD-002|Enreg. 2 de 2", sOuvert & "|" & f.lblRecCntCOM.Text)
+               Finally
+                   f.TabControl1.SelectedTab = tp
+                   EffacerContact(ct)
+                   f.RefreshIGridCON(False, False, False, True, 0, 0, False)
+               End Try
+           End Sub)
+    End Sub
+
 End Class

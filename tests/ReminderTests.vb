@@ -468,4 +468,24 @@ Public Class ReminderTests
         Assert.Equal({"2|Appel téléphonique (Appeler GRP13A),Appel téléphonique (Appeler GRP13B)", "1|Appel téléphonique (Appeler GRP13B)", "0|0|2"}, vus)
         Assert.Equal({"Êtes-vous certain de vouloir supprimer l'(les) enregistrement(s) en cours?", "Êtes-vous certain de vouloir supprimer l'(les) enregistrement(s) en cours?"}, Messages)
     End Sub
+    <Fact>
+    Public Sub Start_AlertPassFindingAnOverdueReminderOpensTheAlertsWindowAfterTheStart()
+        TestProgram.Demarrer()
+        Dim ct As Integer, sListe As String = Nothing, bAttendu As Boolean = True
+        Ui(Sub()
+               ct = AjouterContact("ALERTEDEPART")
+               ExecuteQuery("INSERT INTO ContactRappel (crNoContact, crTypeRappel, crFreqNB, crFreqType, crNextDueDate) VALUES (" & ct & ", 3, 1, 2, " & FormatDateDBase(Today.AddDays(-10), "d") & ")")
+               ExecuteQuery("UPDATE REGLESCOMPIL SET rcDateDerniereMAJAlertes = " & FormatDateDBase(Today.AddDays(-1), "d"))
+               Repondre(Of Frm_Alertes)(Sub(w)
+                                            sListe = String.Join(",", Enumerable.Range(0, w.IGridAlertes.Rows.Count).Select(Function(i) CStr(w.IGridAlertes.Rows(i).Cells("ctNom1").Value)))
+                                            w.Close()
+                                        End Sub)
+               ' The start's pass, as Frm_Main's start runs it: it returns before the window opens.
+               Defaut(Of Frm_Main).AlertesDemarrage()
+               bAttendu = sListe IsNot Nothing
+           End Sub)
+        Ui(Sub() EffacerContact(ct))
+        Assert.False(bAttendu)
+        Assert.Contains("ALERTEDEPART", sListe.Split(","c))
+    End Sub
 End Class
