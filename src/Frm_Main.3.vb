@@ -538,22 +538,13 @@ NEXT_I:
         ModifierCON()
     End Sub
 
-    Private Sub btnShowBLP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnShowBLP.Click
-        ' Preview of the selected contact's orders, grouped under the contact like report 4.
+    Private Sub btnShowBLP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnShowBLP.Click, btnPrintBLP.Click
+        ' Preview (Aperçu) or print dialog (Imprimer) of the selected contact's orders, grouped under the contact like report 4.
         If NoSeqEnCoursCON = 0 Then
             MsgBox(ml_string(401, "Vous devez sélectionner un enregistrement!"), MsgBoxStyle.Exclamation, ml_string(378, "Attention!"))
             Exit Sub
         End If
-        PrintCommandes(" AND comNoContact = " & NoSeqEnCoursCON, True, "", "")
-    End Sub
-
-    Private Sub btnPrintBLP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintBLP.Click
-        ' Print dialog for the selected contact's orders.
-        If NoSeqEnCoursCON = 0 Then
-            MsgBox(ml_string(401, "Vous devez sélectionner un enregistrement!"), MsgBoxStyle.Exclamation, ml_string(378, "Attention!"))
-            Exit Sub
-        End If
-        PrintCommandes(" AND comNoContact = " & NoSeqEnCoursCON, False, "", "")
+        PrintCommandes(" AND comNoContact = " & NoSeqEnCoursCON, sender Is btnShowBLP, "", "")
     End Sub
 
 End Class
