@@ -125,15 +125,37 @@ Partial Public Class Frm_Main
                                         lblTmp.Text = Format$(FBReader.GetDateTime(i), "d")
                                     End If
                                 Case "heure"
-                                    lblTmp.Text = Format$(FBReader.GetDateTime(i), "t")
+                                    If FBReader.Item(i) Is System.DBNull.Value Then
+                                        lblTmp.Text = ""
+                                    Else
+                                        lblTmp.Text = Format$(FBReader.GetDateTime(i), "t")
+                                    End If
                                 Case "heure:ss"
-                                    lblTmp.Text = Format$(FBReader.GetDateTime(i), "T")
+                                    If FBReader.Item(i) Is System.DBNull.Value Then
+                                        lblTmp.Text = ""
+                                    Else
+                                        lblTmp.Text = Format$(FBReader.GetDateTime(i), "T")
+                                    End If
+                                Case "date/heure"
+                                    If FBReader.Item(i) Is System.DBNull.Value Then
+                                        lblTmp.Text = ""
+                                    Else
+                                        lblTmp.Text = Format$(FBReader.GetDateTime(i), "g")
+                                    End If
+                                Case "date/heure:ss"
+                                    If FBReader.Item(i) Is System.DBNull.Value Then
+                                        lblTmp.Text = ""
+                                    Else
+                                        lblTmp.Text = Format$(FBReader.GetDateTime(i), "G")
+                                    End If
                                 Case "chemin_image"
                                     lblTmp.Text = FBReader.GetValue(i).ToString
                                 Case "bool"
-                                    ' A value of 1 shows the label and 0 hides it. Any other value
-                                    ' leaves its visibility as it was.
-                                    If CInt(FBReader.GetValue(i)) = 1 Then
+                                    ' A value of 1 shows the label and 0 or NULL hides it. Any other
+                                    ' value leaves its visibility as it was.
+                                    If FBReader.Item(i) Is System.DBNull.Value Then
+                                        lblTmp.Visible = False
+                                    ElseIf CInt(FBReader.GetValue(i)) = 1 Then
                                         lblTmp.Visible = True
                                     ElseIf CInt(FBReader.GetValue(i)) = 0 Then
                                         lblTmp.Visible = False
@@ -171,6 +193,8 @@ NEXT_I:
                 If sTypeChampsFeuilleCON(i) = ml_string(416, "image") Then
                     For Each pTmp In pExistant
                         If Mid$(pTmp.Name, 11, 2) = i.ToString Then
+                            ' The previous contact's image is released before the next is loaded.
+                            If pTmp.Image IsNot Nothing Then pTmp.Image.Dispose()
                             Try
                                 pTmp.Image = System.Drawing.Image.FromFile(FBReader.GetString(i))
                                 pTmp.Visible = True
