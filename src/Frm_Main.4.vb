@@ -420,11 +420,11 @@ ByVal e As TenTec.Windows.iGridLib.iGColWidthEventArgs) Handles IGridCOM.ColWidt
     Private Sub iGridCR_ColumnWidthChanged(ByVal sender As Object, _
 ByVal e As TenTec.Windows.iGridLib.iGColWidthEventArgs) Handles IGridCR.ColWidthEndChange
         Dim i As Integer
-        ' Only columns 0 to 3 are persisted. Column i is stored in slot 35 + i.
+        ' Only columns 0 to 3 are persisted. Column i is stored in slot 39 + i.
         For i = 0 To 3
             If e.ColIndex = i Then
                 g3LColFrm_MainGridCR(i) = IGridCR.Cols(i).Width
-                gTablFichierLargCol(35 + i) = g3LColFrm_MainGridCR(i)
+                gTablFichierLargCol(39 + i) = g3LColFrm_MainGridCR(i)
             End If
         Next
         WriteFile(sCheminApplicationDataFolder & "\MLMHelper\cfglargcol.cfg", gTablFichierLargCol)

@@ -140,7 +140,7 @@ Partial Public Class Frm_Main
             'Chargement des affichages de colonne utilisées par l'application
             FileName = sCheminApplicationDataFolder & "\MLMHelper\cfgaffcol.cfg"
             ' The column display file has 209 slots (0 to 208). Each grid reads its own block at a
-            ' fixed offset: 0, 30, 35, 46, 58, 72, 87, 100, 122, 139. Slots between blocks are
+            ' fixed offset: 0, 30, 39, 46, 58, 72, 87, 100, 122, 139. Slots between blocks are
             ' unused, so a new grid column must stay inside its block's gap or shift every later
             ' offset.
             ReadFile(FileName, gTablFichierAffCol, 209) 'NB de colonnes sur une ligne du fichier.
@@ -168,7 +168,7 @@ Partial Public Class Frm_Main
                 g2AffColFrm_MainGridCOM(i) = gTablFichierAffCol(i + 30)
             Next
             For i = 0 To 3
-                g3AffColFrm_MainGridCR(i) = gTablFichierAffCol(i + 35)
+                g3AffColFrm_MainGridCR(i) = gTablFichierAffCol(i + 39)
             Next
             For i = 0 To 1
                 g4AffColFrm_Courriels(i) = gTablFichierAffCol(i + 46)
@@ -222,7 +222,7 @@ Partial Public Class Frm_Main
                 g2LColFrm_MainGridCOM(i) = gTablFichierLargCol(i + 30)
             Next
             For i = 0 To 3
-                g3LColFrm_MainGridCR(i) = gTablFichierLargCol(i + 35)
+                g3LColFrm_MainGridCR(i) = gTablFichierLargCol(i + 39)
             Next
             For i = 0 To 1
                 g4LColFrm_Courriels(i) = gTablFichierLargCol(i + 46)

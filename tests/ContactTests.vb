@@ -215,6 +215,29 @@ Public Class ContactTests
            End Sub)
     End Sub
 
+    <Fact>
+    Public Sub OrderAndReminderWidths_KeepTheirOwnSlots()
+        TestProgram.Demarrer()
+        Ui(Sub()
+               Dim f As Frm_Main = Defaut(Of Frm_Main)()
+               f.RefreshIGridCOM(, , , True)
+               f.RefreshIGridCR(, , , True)
+               Dim vCOM As DataGridView = f.IGridCOM.Controls.OfType(Of DataGridView)().Single()
+               Dim vCR As DataGridView = f.IGridCR.Controls.OfType(Of DataGridView)().Single()
+               Dim l5 As Integer = vCOM.Columns(5).Width, l0 As Integer = vCR.Columns(0).Width
+               Try
+                   ' The last orders columns and the first reminder columns once shared slots 35 and 36.
+                   vCOM.Columns(5).Width = l5 + 23
+                   vCR.Columns(0).Width = l0 + 41
+                   Assert.Equal(CStr(l5 + 23), Fichier("cfglargcol.cfg")(35))
+                   Assert.Equal(CStr(l0 + 41), Fichier("cfglargcol.cfg")(39))
+               Finally
+                   vCOM.Columns(5).Width = l5
+                   vCR.Columns(0).Width = l0
+               End Try
+           End Sub)
+    End Sub
+
     ''' <summary>Types sText into the next InputBox and accepts it.</summary>
     Private Shared Sub RepondreInputBox(ByVal sTexte As String)
         Dim tm As New Timer With {.Interval = 50}
