@@ -208,8 +208,9 @@ Partial Public Class Frm_Main
             Catch ex As Exception
             End Try
 
-            ' Every blank width slot becomes "80", so a never-saved column opens 80 wide.
-            For i = 0 To 208
+            ' Every blank width slot below 100 becomes "80", so a never-saved column opens 80 wide.
+            ' The alerts, orders and revenue blocks from 100 on get their own defaults below.
+            For i = 0 To 99
                 If gTablFichierLargCol(i) = "" Then
                     gTablFichierLargCol(i) = "80"
                 End If
