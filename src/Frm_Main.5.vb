@@ -778,6 +778,7 @@ SuiteDesInstruction:
             sTodayDate = DateTime.Today
 
             ' 26 entries from the current year down to 25 years back. Index 0 is the current year.
+            cmbPerAnnee.Items.Clear()
             For i = 0 To 25
                 cmbPerAnnee.Items.Add((DateTime.Today.Year - i).ToString)
             Next i
