@@ -188,7 +188,7 @@ Public Class Frm_GestionAffColonnes
                         g1AffColFrm_MainGridCON(k) = "0"
                     End If
                     ' Each grid owns a block of gTablFichierAffCol starting at a fixed offset: CON
-                    ' 0, COM 30, CR 35, Courriels 46, RappelsMaitre 58, ListesRappels 72,
+                    ' 0, COM 30, CR 39, Courriels 46, RappelsMaitre 58, ListesRappels 72,
                     ' GridRappels 87, Alertes 100, Commandes 122, Revenus 139. Column k is stored
                     ' at offset + k, so column 2 of Frm_Commandes lands at 124.
                     gTablFichierAffCol(k) = g1AffColFrm_MainGridCON(k)
@@ -199,8 +199,8 @@ Public Class Frm_GestionAffColonnes
                     Else
                         g2AffColFrm_MainGridCOM(k) = "0"
                     End If
-                    ' NBColEnCours must not exceed the gap to the next grid's offset, here 35 - 30
-                    ' = 5 columns for COM, or the loop writes into the next grid's block.
+                    ' NBColEnCours must not exceed the gap to the next grid's offset, here 39 - 30
+                    ' = 9 columns for COM, or the loop writes into the next grid's block.
                     gTablFichierAffCol(k + 30) = g2AffColFrm_MainGridCOM(k)
 
                 Case "Frm_MainGridCR"
@@ -210,7 +210,7 @@ Public Class Frm_GestionAffColonnes
                     Else
                         g3AffColFrm_MainGridCR(k) = "0"
                     End If
-                    gTablFichierAffCol(k + 35) = g3AffColFrm_MainGridCR(k)
+                    gTablFichierAffCol(k + 39) = g3AffColFrm_MainGridCR(k)
 
                 Case "Frm_Courriels"
 

@@ -164,13 +164,14 @@ Public Class ContactTests
         Return CType(t, String())
     End Function
 
-    Private Shared Sub Colonne(ByVal f As Frm_Main, ByVal bAfficher As Boolean)
+    Private Shared Sub Colonne(ByVal f As Frm_Main, ByVal bAfficher As Boolean, Optional ByVal grille As Control = Nothing, Optional ByVal k As Integer = 2)
         Dim cms As ContextMenuStrip = CType(f.CacherafficherDesColonnesToolStripMenuItem.Owner, ContextMenuStrip)
+        grille = If(grille, f.iGridCON)
         ' What Mono's right-click on the grid does before it shows the menu.
-        GetType(ContextMenuStrip).GetMethod("SetSourceControl", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(cms, {f.iGridCON})
-        cms.Show(f.iGridCON, New Drawing.Point(5, 5))
+        GetType(ContextMenuStrip).GetMethod("SetSourceControl", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(cms, {grille})
+        cms.Show(grille, New Drawing.Point(5, 5))
         Repondre(Of Frm_GestionAffColonnes)(Sub(d)
-                                                d.chkColonne2.Checked = bAfficher
+                                                d.chkColonnes(k).Checked = bAfficher
                                                 d.btnEnregistrer.PerformClick()
                                             End Sub)
         f.CacherafficherDesColonnesToolStripMenuItem.PerformClick()
@@ -231,9 +232,13 @@ Public Class ContactTests
                    vCR.Columns(0).Width = l0 + 41
                    Assert.Equal(CStr(l5 + 23), Fichier("cfglargcol.cfg")(35))
                    Assert.Equal(CStr(l0 + 41), Fichier("cfglargcol.cfg")(39))
+                   ' The display flags likewise: hiding reminder column 0 leaves orders column 5 shown.
+                   Colonne(f, False, f.IGridCR, 0)
+                   Assert.Equal({"1", "0"}, {Fichier("cfgaffcol.cfg")(35), Fichier("cfgaffcol.cfg")(39)})
                Finally
                    vCOM.Columns(5).Width = l5
                    vCR.Columns(0).Width = l0
+                   Colonne(f, True, f.IGridCR, 0)
                End Try
            End Sub)
     End Sub
