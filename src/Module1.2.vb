@@ -137,9 +137,9 @@ Partial Module Module1
         End If
 
         RetTOP = ""
-        ' Zero or a negative value leaves out TOP.
+        ' Zero or a negative value leaves out FIRST (Firebird's row limit; it has no TOP).
         If NbEnregTOP > 0 Then
-            RetTOP = " TOP " & NbEnregTOP.ToString
+            RetTOP = "FIRST " & NbEnregTOP.ToString & " "
         End If
 
         sListeChamps = "SELECT " + RetTOP & sListeChamps & " FROM " & sTable
@@ -307,14 +307,14 @@ DebutRecherche:
             End If
 
         ElseIf sSeparateurDecsMilliers = " " And sSeparateurDecAttendu = "." Then
-            'Si on trouve "$150 606,000" et que cInfo.NumberGroupSeparator = " " alors
-            If InStr(sChaine, ",") < InStr(sChaine, ".") And InStr(sChaine, ".") > 0 Then
+            'Si on trouve "$150.606,000" et que cInfo.NumberGroupSeparator = " " alors
+            If InStr(sChaine, ".") < InStr(sChaine, ",") And InStr(sChaine, ".") > 0 Then
                 sChaine = Replace(sChaine, ".", "")
                 sChaine = Replace(sChaine, ",", ".")
 
             End If
 
-            'Si on trouve "$150.606,000" et que cInfo.NumberGroupSeparator = " " alors
+            'Si on trouve "$150,606.000" et que cInfo.NumberGroupSeparator = " " alors
             If InStr(sChaine, ",") < InStr(sChaine, ".") And InStr(sChaine, ".") > 0 Then
                 sChaine = Replace(sChaine, ",", "")
 
