@@ -73,15 +73,18 @@ Partial Module Module1
         Dim oCmd As New OleDbCommand(sQuery, cnDisp)
 
         oCmd.Connection.Open()
-        oCmd.Transaction = cnDisp.BeginTransaction()
+        Try
+            oCmd.Transaction = cnDisp.BeginTransaction()
 
-        gsQueryEnCours = sQuery
-        oCmd.ExecuteNonQuery()
+            gsQueryEnCours = sQuery
+            oCmd.ExecuteNonQuery()
 
-        oCmd.Transaction.Commit()
-
-        oCmd.Connection.Close()
-        cnDisp.Close()
+            oCmd.Transaction.Commit()
+        Finally
+            ' A failed statement leaves its transaction uncommitted; closing rolls it back.
+            oCmd.Connection.Close()
+            cnDisp.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -96,15 +99,18 @@ Partial Module Module1
         Next
 
         oCmd.Connection.Open()
-        oCmd.Transaction = cnDisp.BeginTransaction()
+        Try
+            oCmd.Transaction = cnDisp.BeginTransaction()
 
-        gsQueryEnCours = sQuery
-        oCmd.ExecuteNonQuery()
+            gsQueryEnCours = sQuery
+            oCmd.ExecuteNonQuery()
 
-        oCmd.Transaction.Commit()
-
-        oCmd.Connection.Close()
-        cnDisp.Close()
+            oCmd.Transaction.Commit()
+        Finally
+            ' A failed statement leaves its transaction uncommitted; closing rolls it back.
+            oCmd.Connection.Close()
+            cnDisp.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -386,7 +392,7 @@ Partial Module Module1
         If sFormat = "d" Then
             Resultat = "'" & Format(DateAConvertir, "dd.MM.yyyy") & "'"
         ElseIf sFormat = "t" Then
-            Resultat = "'" & Format(Now, "HH:mm") & "'"
+            Resultat = "'" & Format(DateAConvertir, "HH:mm") & "'"
         Else
             If DateAConvertir.Hour = 0 And DateAConvertir.Minute = 0 Then
                 Resultat = "'" & Format(DateAConvertir, "dd.MM.yyyy 00:00") & "'"
@@ -729,11 +735,10 @@ Partial Module Module1
         gsQueryEnCours = myCommand
         Dim myAdapterCommand As New OleDbCommand(myCommand, myConnection)
         Dim myAdapter As New OleDbDataAdapter(myAdapterCommand)
+        myData.Tables.Add(myTableData)
         myConnection.Open()
         Dim OleTran As OleDbTransaction = myConnection.BeginTransaction()
         myAdapterCommand.Transaction = OleTran
-
-        myData.Tables.Add(myTableData)
 
         Try
             myAdapter.Fill(myData, myTableData.TableName)
