@@ -52,7 +52,7 @@ Partial Module Module1
                 End If
             End If
         Next
-        If Mid(ValChampsAInserer, Len(ValChampsAInserer) - 1, 1) = "," Then
+        If Len(ValChampsAInserer) - 1 > 0 AndAlso Mid(ValChampsAInserer, Len(ValChampsAInserer) - 1, 1) = "," Then
             ValChampsAInserer = Mid(ValChampsAInserer, 1, Len(ValChampsAInserer) - 2) + " "
         End If
 
@@ -73,7 +73,7 @@ Partial Module Module1
         End If
 
 
-        If Mid(ValChampsAInserer, Len(ValChampsAInserer) - 1, 1) = "," Then
+        If Len(ValChampsAInserer) - 1 > 0 AndAlso Mid(ValChampsAInserer, Len(ValChampsAInserer) - 1, 1) = "," Then
             ValChampsAInserer = Mid(ValChampsAInserer, 1, Len(ValChampsAInserer) - 2) + " "
         End If
         RetListeValuesUPDATE = ValChampsAInserer
@@ -99,7 +99,7 @@ Partial Module Module1
                 End If
             End If
         Next
-        If Mid(ValChampsAInserer, Len(ValChampsAInserer) - 1, 1) = "," Then
+        If Len(ValChampsAInserer) - 1 > 0 AndAlso Mid(ValChampsAInserer, Len(ValChampsAInserer) - 1, 1) = "," Then
             ValChampsAInserer = Mid(ValChampsAInserer, 1, Len(ValChampsAInserer) - 2) + " "
         End If
 
@@ -123,7 +123,7 @@ Partial Module Module1
         End If
 
 
-        If Mid(ValChampsAInserer, Len(ValChampsAInserer) - 1, 1) = "," Then
+        If Len(ValChampsAInserer) - 1 > 0 AndAlso Mid(ValChampsAInserer, Len(ValChampsAInserer) - 1, 1) = "," Then
             ValChampsAInserer = Mid(ValChampsAInserer, 1, Len(ValChampsAInserer) - 2) + " "
         End If
         RetListeValuesUPDATE_GestionNULL = ValChampsAInserer
@@ -205,7 +205,7 @@ Partial Module Module1
                 End If
             End If
         Next
-        If Mid(ValChampsAInserer, Len(ValChampsAInserer) - 1, 1) = "," Then
+        If Len(ValChampsAInserer) - 1 > 0 AndAlso Mid(ValChampsAInserer, Len(ValChampsAInserer) - 1, 1) = "," Then
             ValChampsAInserer = Mid(ValChampsAInserer, 1, Len(ValChampsAInserer) - 2) + " "
         End If
 
@@ -226,7 +226,7 @@ Partial Module Module1
             Next
         End If
 
-        If Mid(ValChampsAInserer, Len(ValChampsAInserer) - 1, 1) = "," Then
+        If Len(ValChampsAInserer) - 1 > 0 AndAlso Mid(ValChampsAInserer, Len(ValChampsAInserer) - 1, 1) = "," Then
             ValChampsAInserer = Mid(ValChampsAInserer, 1, Len(ValChampsAInserer) - 2) + " "
         End If
         RetListeValuesINSERT_GestionNULL = ValChampsAInserer
