@@ -75,7 +75,7 @@ Partial Module Module1
                     If MaskedTextBox1.Name = "MaskEditBox" & NuChpEdit.ToString Then
                         Select Case (FenetreAppelante.sTypeChampsEditable(NuChpEdit))
                             Case "date"
-                                FenetreAppelante.sValEnCoursChampsEditable(NuChpEdit) = FormatDateDBase(CType(MaskedTextBox1.Text, DateTime), "d")
+                                FenetreAppelante.sValEnCoursChampsEditable(NuChpEdit) = If(IsDate(MaskedTextBox1.Text), FormatDateDBase(CType(MaskedTextBox1.Text, DateTime), "d"), "NULL")
                             Case "texte"
                                 FenetreAppelante.sValEnCoursChampsEditable(NuChpEdit) = "'" & CheckApos(MaskedTextBox1.Text) & "'"
                         End Select

@@ -307,14 +307,15 @@ ExitRech:
     End Function
 
     Public Function IsURLValid(ByVal sURL As String) As Boolean
-        ' Create a new Uri object.
-        Dim Uri As New Uri(sURL)
-
-        ' Create a new WebRequest object to the mentioned URL.
-        Dim WebReq As System.Net.WebRequest = System.Net.WebRequest.Create(Uri)
-
-        ' The WebResponse object is assigned the response of the WebRequest.
+        Dim WebReq As System.Net.WebRequest = Nothing
         Try
+            ' Create a new Uri object; an empty or malformed URL throws and gives False.
+            Dim Uri As New Uri(sURL)
+
+            ' Create a new WebRequest object to the mentioned URL.
+            WebReq = System.Net.WebRequest.Create(Uri)
+
+            ' The WebResponse object is assigned the response of the WebRequest.
 
             Dim WebResp As System.Net.WebResponse = WebReq.GetResponse()
 
@@ -369,6 +370,9 @@ ExitRech:
 
         dateTmp0 = CDate(iCmbAnnee.ToString & "-" & "01" & "-" & "01")
         dateTmp20 = CDate(iCmbAnnee.ToString & "-" & "12" & "-" & "31")
+        ' The fiscal year of the selected year starts on iMoisFiscalDebut/iJourFiscalDebut and ends the day before a year later.
+        dateTmp2 = CDate(iCmbAnnee.ToString & "-" & iMoisFiscalDebut & "-" & iJourFiscalDebut)
+        dateTmp21 = dateTmp2.AddYears(1).AddDays(-1)
 
         If sNomChampsDateFin = "" Then
             If iPerSelectionnee = 1 Then
@@ -430,7 +434,8 @@ ExitRech:
 
     Public Sub UnselectAllRows(ByRef iGridEnCours As iGrid)
         Dim iRow As Integer
-        For iRow = 0 To iGridEnCours.SelectedRows.Count - 1
+        ' Backwards, as each unselected row leaves SelectedRows.
+        For iRow = iGridEnCours.SelectedRows.Count - 1 To 0 Step -1
             iGridEnCours.SelectedRows(iRow).Selected = False
         Next
     End Sub
