@@ -36,12 +36,12 @@ Partial Module Module1
             iSendmailRetourne = False
         Else
             Try
-                Dim oMsg As MailMessage = New MailMessage(sFrom, sTo, sSubject, sMsg)
-                Dim oClientMail As SmtpClient = New SmtpClient(sMailServer)
-                ' The message is sent with the current Windows user's credentials (Mono has none and throws), and the server
-                ' comes from sMailServer.
-                oClientMail.UseDefaultCredentials = Type.GetType("Mono.Runtime") Is Nothing
-                oClientMail.Send(oMsg)
+                Using oMsg As MailMessage = New MailMessage(sFrom, sTo, sSubject, sMsg), oClientMail As SmtpClient = New SmtpClient(sMailServer)
+                    ' The message is sent with the current Windows user's credentials (Mono has none and throws), and the server
+                    ' comes from sMailServer.
+                    oClientMail.UseDefaultCredentials = Type.GetType("Mono.Runtime") Is Nothing
+                    oClientMail.Send(oMsg)
+                End Using
             Catch Fmt_Ex As System.FormatException
                 MsgBox(MLString.ml_string(495, "Le message n'a pas pu être envoyé au destinataire ") & sTo & MLString.ml_string(496, " car : ") & Fmt_Ex.Message, MsgBoxStyle.Exclamation)
             Catch SMTP_Ex As System.Net.Mail.SmtpException

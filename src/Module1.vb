@@ -345,7 +345,7 @@ Partial Module Module1
 	''' </summary>
 	Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
 
-    Declare Function GetAsyncKeyState Lib "User32" (ByVal uAction As Long) As Long
+    Declare Function GetAsyncKeyState Lib "User32" (ByVal uAction As Integer) As Short
 
     Private Declare Function GetLocaleInfoA Lib "kernel32" (ByVal intLocale As Integer, ByVal intType As Integer, ByVal strRetour As String, ByVal intLongueurRetour As Integer) As Integer
 
