@@ -160,7 +160,7 @@ Partial Module Module1
     ''' </summary>
     Public Const IndexDepartFichFrm_MainGridCON As Integer = 0
     Public Const IndexDepartFichFrm_MainGridCOM As Integer = 30
-    Public Const IndexDepartFichFrm_MainGridCR As Integer = 35
+    Public Const IndexDepartFichFrm_MainGridCR As Integer = 39
     Public Const IndexDepartFichFrm_Courriels As Integer = 46
     Public Const IndexDepartFichFrm_RappelsMaitre As Integer = 58
     Public Const IndexDepartFichFrm_ListeRappelsGridListesRappels As Integer = 72
