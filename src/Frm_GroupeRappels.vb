@@ -216,7 +216,7 @@ Public Class Frm_GroupeRappels
     End Sub
 
     Private Sub FrmLst_Gabarit_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
-        If FormKeyUp(Me.Controls, 0, sMemChampsRecherche) = True Then RefreshGrid()
+        If FormKeyUp(Me.Controls, 0, sMemChampsRecherche) = True Then RefreshGrid(True)
     End Sub
 
 #End Region
@@ -812,9 +812,9 @@ Public Class Frm_GroupeRappels
             ' RefreshGrid then clamps it to the new last row. For example, deleting the last of 4
             ' rows passes 3, and row 2 gets selected.
             If DataGridView1.RowCount > 1 Then ' Avec un index de plus de un
-                RefreshGrid(False, False, False, False, DataGridView1.SelectedRows.Item(0).Index)
+                RefreshGrid(True, False, False, False, DataGridView1.SelectedRows.Item(0).Index)
             Else 'avec un index de 1 ou moins
-                RefreshGrid()
+                RefreshGrid(True)
             End If
 
 
@@ -851,7 +851,7 @@ Public Class Frm_GroupeRappels
             FormVariableRappels.ShowDialog()
             FormVariableRappels.bAsFenetreSelection = False
             bProvFrm_GroupeRappels = False
-            RefreshDatagridEntretien(NoSeqEnCours) 'refresh le tout selon sequence identifié
+            RefreshDatagridEntretien(NoSeqEnCours, False, False, False, True) 'refresh le tout selon sequence identifié
             RefreshNoSeqEntretien()
         End If
 
@@ -879,9 +879,9 @@ Public Class Frm_GroupeRappels
 
 
             If dgvEntretien.RowCount > 1 Then ' Avec un index de plus de un
-                RefreshDatagridEntretien(NoSeqEnCours, False, True)
+                RefreshDatagridEntretien(NoSeqEnCours, False, True, False, True)
             Else 'avec un index de 1 ou moins
-                RefreshDatagridEntretien(NoSeqEnCours)
+                RefreshDatagridEntretien(NoSeqEnCours, False, False, False, True)
             End If
 
 

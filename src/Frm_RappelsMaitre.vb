@@ -482,7 +482,7 @@ Public Class Frm_RappelsMaitre
         Dim i As Integer
 
         ' Only the first selected row decides whether OK proceeds. The group branch then inserts
-        ' one link per selected row.
+        ' one link per selected reminder row.
         If NoSeqEnCoursRAP > 0 Then
 
             gbOKPressed = True
@@ -491,10 +491,11 @@ Public Class Frm_RappelsMaitre
 
             ElseIf bProvFrm_GroupeRappels = True Then
 
-                ' Each selected row adds one DetailGroupeRappel link. The RetClauseWHERE filter
-                ' has already removed reminders linked to this group.
+                ' Each selected reminder row adds one DetailGroupeRappel link; a selected type
+                ' group row (DBNull lrNoSeq) is skipped. The RetClauseWHERE filter has already
+                ' removed reminders linked to this group.
                 For i = 0 To Me.IGridRAP.SelectedRows.Count - 1
-                    ExecuteQuery("INSERT INTO DetailGroupeRappel " &
+                    If Not Me.IGridRAP.SelectedRows(i).Cells("lrNoSeq").Value Is DBNull.Value Then ExecuteQuery("INSERT INTO DetailGroupeRappel " &
                                  "(dgrNoGroupeRappel, dgrNoRappel) VALUES(" &
                                   Frm_GroupeRappels.NoSeqEnCours.ToString() & ", " &
                                   Me.IGridRAP.SelectedRows(i).Cells("lrNoSeq").Value.ToString & ")")

@@ -469,6 +469,62 @@ Public Class ReminderTests
         Assert.Equal({"Êtes-vous certain de vouloir supprimer l'(les) enregistrement(s) en cours?", "Êtes-vous certain de vouloir supprimer l'(les) enregistrement(s) en cours?"}, Messages)
     End Sub
     <Fact>
+    Public Sub GroupeRappels_TypeRowPickedWithATemplateIsSkippedAndTheGridsKeepTheirColumns()
+        TestProgram.Demarrer()
+        Dim vus As New List(Of String)
+        Ui(Sub()
+               For Each sCode As String In {"GRP4A", "GRP4B"}
+                   ExecuteQuery("INSERT INTO GroupeRappel (grCode, grDescr, grNote) VALUES ('" & sCode & "', 'Groupe 4', '')")
+               Next
+               ExecuteQuery("INSERT INTO ListeRappel (lrTypeRappel, lrFreqRappelActif, lrFreqNB, lrFreqType, lrSujetCourriel, lrCorpsCourriel, lrDescrAppel, lrDescrAutres) VALUES (3, 1, 1, 3, '', '', 'Appeler GRP4', '')")
+               ExecuteQuery("INSERT INTO ListeRappel (lrTypeRappel, lrFreqRappelActif, lrFreqNB, lrFreqType, lrSujetCourriel, lrCorpsCourriel, lrDescrAppel, lrDescrAutres) VALUES (2, 1, 1, 3, 'Relance GRP4', 'Bonjour', '', '')")
+               Try
+                   Repondre(Of Frm_GroupeRappels)(Sub(g)
+                                                      Dim Entetes As Func(Of DataGridView, String) = Function(d) String.Join(",", d.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.HeaderText))
+                                                      Dim Choisir As Action(Of String) = Sub(sCode)
+                                                                                             g.DataGridView1.ClearSelection()
+                                                                                             g.DataGridView1.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("grCode").Value) = sCode).Selected = True
+                                                                                             g.RefreshFeuille()
+                                                                                         End Sub
+                                                      Choisir("GRP4A")
+                                                      vus.Add(Entetes(g.dgvEntretien))
+                                                      ' The first GRP4 template (phone calls come first), then the type row heading the other one.
+                                                      Repondre(Of Frm_RappelsMaitre)(Sub(r)
+                                                                                         Dim t As List(Of Integer) = Enumerable.Range(0, r.IGridRAP.Rows.Count).Where(Function(i) r.IGridRAP.Rows(i).Cells(0).Value.ToString Like "* GRP4*").ToList()
+                                                                                         r.IGridRAP.PerformAction(TenTec.Windows.iGridLib.iGActions.DeselectAll)
+                                                                                         r.IGridRAP.Rows(t(0)).Selected = True
+                                                                                         r.IGridRAP.Rows(Enumerable.Range(0, t(1)).Last(Function(i) r.IGridRAP.Rows(i).Type = TenTec.Windows.iGridLib.iGRowType.AutoGroupRow)).Selected = True
+                                                                                         r.RefreshFeuille()
+                                                                                         Try
+                                                                                             r.btnOK.PerformClick()
+                                                                                         Catch ex As Exception
+                                                                                             vus.Add(ex.GetType().Name)
+                                                                                             r.Close()
+                                                                                         End Try
+                                                                                     End Sub)
+                                                      g.Button2.PerformClick()
+                                                      vus.Add(String.Join(",", g.dgvEntretien.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value).TrimEnd())))
+                                                      vus.Add(Entetes(g.dgvEntretien))
+                                                      Choisir("GRP4B")
+                                                      vus.Add(Entetes(g.DataGridView1))
+                                                      Messages.Clear()
+                                                      g.btnSupprimer.PerformClick()
+                                                      vus.Add(Entetes(g.DataGridView1))
+                                                      g.btnQuitter.PerformClick()
+                                                  End Sub)
+                   Defaut(Of Frm_GroupeRappels).ShowDialog()
+               Finally
+                   ExecuteQuery("DELETE FROM DetailGroupeRappel WHERE dgrNoGroupeRappel IN (SELECT grNoSeq FROM GroupeRappel WHERE grCode LIKE 'GRP4%')")
+                   ExecuteQuery("DELETE FROM GroupeRappel WHERE grCode LIKE 'GRP4%'")
+                   ExecuteQuery("DELETE FROM ListeRappel WHERE lrDescrAppel = 'Appeler GRP4' OR lrSujetCourriel = 'Relance GRP4'")
+               End Try
+           End Sub)
+        ' Only the template is linked; the reminders' headers, and the groups' headers with
+        ' grNoSeq hidden, stay as they were after the add and after the delete.
+        Assert.Equal({vus(0), "Appel téléphonique (Appeler GRP4)", vus(0), vus(3), vus(3)}, vus)
+        Assert.Equal({"Êtes-vous certain de vouloir supprimer l'(les) enregistrement(s) en cours?"}, Messages)
+    End Sub
+    <Fact>
     Public Sub Start_AlertPassFindingAnOverdueReminderOpensTheAlertsWindowAfterTheStart()
         TestProgram.Demarrer()
         Dim ct As Integer, sListe As String = Nothing, bAttendu As Boolean = True
