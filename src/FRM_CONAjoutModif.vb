@@ -239,7 +239,9 @@ Public Class Frm_CONAjoutModif
                     For Each PicBox In BoitesImage 'pour chaque BoitePicture
                         If PicBox.Name = "PictureBox" & y.ToString Then 'Traite les modifs des boites images
                             ' If the file at the stored path cannot be loaded, the picture is
-                            ' cleared and the rest of the record still loads.
+                            ' cleared and the rest of the record still loads. The image shown
+                            ' before is disposed, which frees its file.
+                            If Not PicBox.Image Is Nothing Then PicBox.Image.Dispose()
                             Try
                                 PicBox.Image = System.Drawing.Image.FromFile(FBReader.GetString(y))
                                 Exit For
@@ -820,6 +822,8 @@ Public Class Frm_CONAjoutModif
 
         Txt_Feuille33.Text = ImagePath
 
+        ' The image shown before is disposed, which frees its file.
+        If Not PictureBox31.Image Is Nothing Then PictureBox31.Image.Dispose()
         Try
             PictureBox31.Image = System.Drawing.Image.FromFile(Txt_Feuille33.Text)
 

@@ -304,6 +304,7 @@ Public Class Frm_REVAjoutModif
                 End If
 
             Next I
+            FBReader.Close()
         ElseIf gActionREVEnCours = TypeAction.Ajout Then
             For I = 0 To NB_ChampsEditable - 1
                 For Each ComboBox In ComboBoxes
@@ -404,6 +405,7 @@ Public Class Frm_REVAjoutModif
         Call LectureFBReader(FBReader, "SELECT MAX(" & sChampsRef & ") FROM " & sTableSeule, Nothing)
         FBReader.Read()
         NouvNoSeq = FBReader.GetValue(0)
+        FBReader.Close()
 
     End Function
 #End Region

@@ -402,6 +402,7 @@ Public Class Frm_revenus
             Dim dtLimiteAnnee As Date
             dtLimiteAnnee = Date.Today
 
+            cmbPerAnnee.Items.Clear()
             ' This adds 26 years, from the current year back 25. Index 0 is the current year.
             For i = 0 To 25
                 cmbPerAnnee.Items.Add((Today.Year - i).ToString)
