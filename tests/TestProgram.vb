@@ -4,6 +4,10 @@ Imports System.Reflection
 Imports System.Runtime.ExceptionServices
 Imports System.Threading
 
+' The tests share one database and one UI thread: one test class at a time, so a test's own rows
+' (added and removed over several steps) are never seen by another's counts.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Runs the program as a user starts it: a fresh MLM_DATA.FDB made from src/MLM_DATA.sql beside
 ''' the exe, Frm_Main shown (its start runs the upgrades and opens the trial window, answered with
