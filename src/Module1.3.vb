@@ -68,27 +68,12 @@ Partial Module Module1
     ''' to SQLConn6.
     ''' </summary>
     Public Sub ExecuteQuery(ByVal sQuery As String)
-        Dim cnDisp As OleDbConnection = New OleDbConnection(ConnStr)
-
-        Dim oCmd As New OleDbCommand(sQuery, cnDisp)
-
-        oCmd.Connection.Open()
-        Try
-            oCmd.Transaction = cnDisp.BeginTransaction()
-
-            gsQueryEnCours = sQuery
-            oCmd.ExecuteNonQuery()
-
-            oCmd.Transaction.Commit()
-        Finally
-            ' A failed statement leaves its transaction uncommitted; closing rolls it back.
-            oCmd.Connection.Close()
-            cnDisp.Close()
-        End Try
+        ExecuteQueryValeurs(sQuery)
     End Sub
 
     ''' <summary>
-    ''' As ExecuteQuery, with oValeurs given in order to the "?" markers of sQuery.
+    ''' Runs sQuery on its own connection and transaction, as ExecuteQuery does, with oValeurs given
+    ''' in order to the "?" markers of sQuery.
     ''' </summary>
     Public Sub ExecuteQueryValeurs(ByVal sQuery As String, ByVal ParamArray oValeurs() As Object)
         Dim cnDisp As OleDbConnection = New OleDbConnection(ConnStr)
