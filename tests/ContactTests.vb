@@ -243,20 +243,6 @@ Public Class ContactTests
            End Sub)
     End Sub
 
-    ''' <summary>Types sText into the next InputBox and accepts it.</summary>
-    Private Shared Sub RepondreInputBox(ByVal sTexte As String)
-        Dim tm As New Timer With {.Interval = 50}
-        AddHandler tm.Tick, Sub()
-                                ' Mono's InputBox is a plain Form with a TextBox and an OK button.
-                                Dim d As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso x.GetType() Is GetType(Form))
-                                If d Is Nothing Then Return
-                                tm.Dispose()
-                                d.Controls.OfType(Of TextBox)().Single().Text = sTexte
-                                d.Controls.OfType(Of Button)().First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
-                            End Sub
-        tm.Start()
-    End Sub
-
     <Fact>
     Public Sub CustomFieldCaption_Renamed_ShowsOnSearchAndSheet()
         TestProgram.Demarrer()
@@ -264,7 +250,7 @@ Public Class ContactTests
                Dim f As Frm_Main = Defaut(Of Frm_Main)()
                Dim sAvant As String = CStr(Valeur("SELECT rcCON_UDF2 FROM REGLESCOMPIL"))
                Try
-                   RepondreInputBox("Couleur d'yeux")
+                   Saisir("Couleur d'yeux")
                    Appeler(f, "lblRechUDF2_Click", EventArgs.Empty)
                    Assert.Equal("Couleur d'yeux", CStr(Valeur("SELECT rcCON_UDF2 FROM REGLESCOMPIL")))
                    Assert.Equal("Couleur d'yeux :", f.lblRechUDF2.Text)

@@ -7,27 +7,6 @@ Public Class OrderTests
         Return CType(GetType(TenTec.Windows.iGridLib.iGrid).GetField("Tot", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(g), Dictionary(Of Integer, String))
     End Function
 
-    ''' <summary>Answers the next InputBox with sTexte, noting its title in sBoite.</summary>
-    Private Shared Sub Saisir(ByVal sTexte As String)
-        sBoite = ""
-        Dim tm As New Windows.Forms.Timer With {.Interval = 50}
-        AddHandler tm.Tick, Sub()
-                                For Each w As Form In Application.OpenForms
-                                    If w.Visible AndAlso w.Modal AndAlso w.GetType() Is GetType(Form) Then
-                                        tm.Stop()
-                                        tm.Dispose()
-                                        sBoite = w.Text
-                                        w.Controls.OfType(Of TextBox).Single().Text = sTexte
-                                        w.AcceptButton.PerformClick()
-                                        Exit For
-                                    End If
-                                Next
-                            End Sub
-        tm.Start()
-    End Sub
-
-    Private Shared sBoite As String
-
     Private Shared Sub Cliquer(ByVal c As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub

@@ -96,6 +96,27 @@ Public Module TestProgram
         tm.Start()
     End Sub
 
+    ''' <summary>Answers the next InputBox with sTexte, noting its title in sBoite.</summary>
+    Public Sub Saisir(ByVal sTexte As String)
+        sBoite = ""
+        Dim tm As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler tm.Tick, Sub()
+                                For Each w As Form In Application.OpenForms
+                                    If w.Visible AndAlso w.Modal AndAlso w.GetType() Is GetType(Form) Then
+                                        tm.Stop()
+                                        tm.Dispose()
+                                        sBoite = w.Text
+                                        w.Controls.OfType(Of TextBox).Single().Text = sTexte
+                                        w.AcceptButton.PerformClick()
+                                        Exit For
+                                    End If
+                                Next
+                            End Sub
+        tm.Start()
+    End Sub
+
+    Public sBoite As String
+
     ''' <summary>Makes a fresh database at sFichier from the schema script, as the build does.</summary>
     Public Sub NouvelleBase(ByVal sFichier As String)
         FirebirdSql.Data.FirebirdClient.FbConnection.ClearAllPools()
