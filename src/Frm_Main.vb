@@ -17,8 +17,6 @@ Imports DevExpress.XtraPrinting.Control
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class Frm_Main
-    Inherits System.Windows.Forms.Form
-
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 

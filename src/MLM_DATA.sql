@@ -1,4 +1,4 @@
-/* Base schema of MLM_DATA.FDB (dialect 3, UTF8), before the program's own upgrades (Frm_Main.5.vb).
+/* Base schema of MLM_DATA.FDB (dialect 3, UTF8), before the program's own upgrades (Frm_Main.Demarrage.vb).
    Run by isql after a CREATE DATABASE (see Database.targets). */
 SET AUTODDL ON;
 

@@ -3,8 +3,6 @@ Imports TenTec.Windows.iGridLib
 Imports DevExpress.XtraReports.UI
 
 Partial Public Class Frm_Main
-    Inherits System.Windows.Forms.Form
-
     ''' <summary>
     ''' Enter is filtered out here, but KeyUp below has no such check, so releasing Enter still
     ''' reaches FormKeyUp.

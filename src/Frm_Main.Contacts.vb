@@ -6,8 +6,6 @@ Imports System.Data.OleDb
 Imports System.Collections.Generic
 
 Partial Public Class Frm_Main
-    Inherits System.Windows.Forms.Form
-
     ' ============== VARIABLES RELATIVES À ONGLET CONTACTS ================
 
     '*********************************************************************

@@ -12,8 +12,6 @@ Imports TenTec.Windows.iGridLib
 
 
 Partial Public Class Frm_Main
-    Inherits System.Windows.Forms.Form
-
     ''' <summary>
     ''' Runs each time the main window becomes visible. It does nothing when the window is hidden.
     ''' It loads the three settings files, opens the Firebird database (upgrading the schema if

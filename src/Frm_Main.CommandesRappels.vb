@@ -1,8 +1,6 @@
 Imports TenTec.Windows.iGridLib
 
 Partial Public Class Frm_Main
-    Inherits System.Windows.Forms.Form
-
 #Region "Variables"
 
 

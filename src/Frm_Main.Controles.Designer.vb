@@ -1,6 +1,65 @@
 Partial Class Frm_Main
-    Inherits System.Windows.Forms.Form
-
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton8 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton6 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SauvegardeBaseDeDonnéesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RestaurationBaseDeDonnéesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents QuitterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OutilsToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportationDeDonnéesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConfigurationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem11 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents LangueToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AideToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents VérifierLesMisesÀJourToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SoumettreUnProblèmeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ÀProposToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuDemoActivationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Lbl_RecCnt As System.Windows.Forms.Label
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents btnSupprimerCON As System.Windows.Forms.Button
+    Friend WithEvents btnQuitter As System.Windows.Forms.Button
+    Friend WithEvents btnAjouterCON As System.Windows.Forms.Button
+    Friend WithEvents btnModifierCON As System.Windows.Forms.Button
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Txt_Rech9 As System.Windows.Forms.TextBox
+    Friend WithEvents lblRechUDF4 As System.Windows.Forms.Label
+    Friend WithEvents Txt_Rech6 As System.Windows.Forms.TextBox
+    Friend WithEvents lblRechUDF1 As System.Windows.Forms.Label
+    Friend WithEvents Txt_Rech8 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_Rech7 As System.Windows.Forms.TextBox
+    Friend WithEvents lblRechUDF3 As System.Windows.Forms.Label
+    Friend WithEvents lblRechUDF2 As System.Windows.Forms.Label
+    Friend WithEvents Txt_Rech2 As System.Windows.Forms.TextBox
+    Friend WithEvents LblAff_Rech3 As System.Windows.Forms.Label
+    Friend WithEvents Txt_Rech3 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_Rech0 As System.Windows.Forms.TextBox
+    Friend WithEvents LblAff_Rech4 As System.Windows.Forms.Label
+    Friend WithEvents LblAff_Rech0 As System.Windows.Forms.Label
+    Friend WithEvents Txt_Rech1 As System.Windows.Forms.TextBox
+    Friend WithEvents LblAff_Rech5 As System.Windows.Forms.Label
+    Friend WithEvents LblAff_Rech2 As System.Windows.Forms.Label
+    Friend WithEvents LblAff_Rech1 As System.Windows.Forms.Label
+    Friend WithEvents ToolStripButton5 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents iGridCON As TenTec.Windows.iGridLib.iGrid
+    Friend WithEvents lblRecCntCON As System.Windows.Forms.Label
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents tpGEN As System.Windows.Forms.TabPage
+    Friend WithEvents tpCOM As System.Windows.Forms.TabPage
+    Friend WithEvents tpCR As System.Windows.Forms.TabPage
+    Friend WithEvents IGridCOM As TenTec.Windows.iGridLib.iGrid
+    Friend WithEvents btnShowBLP As System.Windows.Forms.Button
+    Friend WithEvents btnPrintBLP As System.Windows.Forms.Button
     Friend WithEvents btnModifierCOM As System.Windows.Forms.Button
     Friend WithEvents btnSupprimerCOM As System.Windows.Forms.Button
     Friend WithEvents btnAjouterCOM As System.Windows.Forms.Button
