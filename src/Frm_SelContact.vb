@@ -294,7 +294,7 @@ Public Class Frm_SelContact
         iGSubtotalManager.HideSubtotals(iGridCON)
         iGSubtotalManager.ShowSubtotalsInCells = True
 
-        iGSubtotalManager.ShowSubtotals(iGridCON, 1, 2, 3, 4, 5, 6, 7, 8, 9, NB_ChampsRechercheCON, 11, 12, 13, 14, 15, 16, 17)
+        iGSubtotalManager.ShowSubtotals(iGridCON, 1, 2, 3, 4, 5, 6, 7, 8, 9, 10, 11, 12, 13, 14, 15, 16, 17)
     End Sub
 
     Public Function RetClauseWHERE() As String
