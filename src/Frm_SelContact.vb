@@ -138,10 +138,10 @@ Public Class Frm_SelContact
 
     Private Sub iGridCON_ColumnWidthChanged(sender As Object, e As TenTec.Windows.iGridLib.iGColWidthEventArgs) Handles iGridCON.ColWidthEndChange
         Dim i As Integer
-        For i = 0 To 15
+        For i = 0 To NBColFrm_MainGridCON - 1
             If e.ColIndex = i Then
                 g1LColFrm_MainGridCON(i) = iGridCON.Cols(i).Width
-                gTablFichierLargCol(0 + i) = CStr(g1LColFrm_MainGridCON(i))
+                gTablFichierLargCol(IndexDepartFichFrm_MainGridCON + i) = CStr(g1LColFrm_MainGridCON(i))
             End If
 
         Next
@@ -218,7 +218,7 @@ Public Class Frm_SelContact
                 .Cols(16).Visible = False
                 .Cols(17).Visible = False
 
-                For i = 0 To 15
+                For i = 0 To NBColFrm_MainGridCON - 1
                     .Cols(i).Width = g1LColFrm_MainGridCON(i)
                     If g1AffColFrm_MainGridCON(i) = "1" Then
                         iGridCON.Cols(i).Visible = True
@@ -424,7 +424,7 @@ Public Class Frm_SelContact
             sChampsRechercheCON(8) = "ctUDF3"
             sChampsRechercheCON(9) = "ctUDF4"
 
-            For i = 0 To 9
+            For i = 0 To NB_ChampsRechercheCON - 1
                 sChampsRechercheCON(i) = "UPPER(" & sChampsRechercheCON(i) & ")"
             Next i
 
