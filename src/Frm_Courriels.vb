@@ -143,10 +143,10 @@ Public Class Frm_Courriels
 	''' </summary>
 	Private Sub iGridCO_ColumnWidthChanged(ByVal sender As Object, ByVal e As TenTec.Windows.iGridLib.iGColWidthEventArgs) Handles IGridCO.ColWidthEndChange
 		Dim l_Bcl As Integer
-		For l_Bcl = 0 To 1
+		For l_Bcl = 0 To NBColFrm_Courriels - 1
 			If e.ColIndex = l_Bcl Then
 				g4LColFrm_Courriels(l_Bcl) = IGridCO.Cols(l_Bcl).Width
-				gTablFichierLargCol(46 + l_Bcl) = CStr(g4LColFrm_Courriels(l_Bcl))
+				gTablFichierLargCol(IndexDepartFichFrm_Courriels + l_Bcl) = CStr(g4LColFrm_Courriels(l_Bcl))
 			End If
 		Next
 		WriteFile(sCheminApplicationDataFolder & "\MLMHelper\" & "cfglargcol" & ".cfg", gTablFichierLargCol)
@@ -191,7 +191,7 @@ Public Class Frm_Courriels
 				.Header.Cells(0, 1).Value = (ml_string(400, "Corps"))
 				.Cols(1).Visible = False
 				.Cols(2).Visible = False
-				For bCpt = 0 To 1
+				For bCpt = 0 To NBColFrm_Courriels - 1
 					.Cols(bCpt).Width = g4LColFrm_Courriels(bCpt)
 					If g4AffColFrm_Courriels(bCpt) = "1" Then
 						.Cols(bCpt).Visible = True
@@ -403,7 +403,7 @@ Public Class Frm_Courriels
 		If ctx.SourceControl Is IGridCO Then
 			grid = "Frm_Courriels"
 			' Subject and body only; the key column is never offered.
-			nbcol = 2
+			nbcol = NBColFrm_Courriels
 			ReDim tColName(0 To nbcol - 1)
 			For i = 0 To nbcol - 1
 				tColName(i) = Me.IGridCO.Header.Cells(0, i).Value
