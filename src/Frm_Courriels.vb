@@ -161,7 +161,7 @@ Public Class Frm_Courriels
 			Optional ByVal RefreshVisuelOnly As Boolean = False _
 			)
 		'26-10-2006
-		Dim bCpt As Integer
+		Dim iCpt As Integer
 		Dim champIDNoSeq As String = "coNoSeq"
 		Dim TableauTemp As DataTable
 
@@ -191,12 +191,12 @@ Public Class Frm_Courriels
 				.Header.Cells(0, 1).Value = (ml_string(400, "Corps"))
 				.Cols(1).Visible = False
 				.Cols(2).Visible = False
-				For bCpt = 0 To NBColFrm_Courriels - 1
-					.Cols(bCpt).Width = g4LColFrm_Courriels(bCpt)
-					If g4AffColFrm_Courriels(bCpt) = "1" Then
-						.Cols(bCpt).Visible = True
+				For iCpt = 0 To NBColFrm_Courriels - 1
+					.Cols(iCpt).Width = g4LColFrm_Courriels(iCpt)
+					If g4AffColFrm_Courriels(iCpt) = "1" Then
+						.Cols(iCpt).Visible = True
 					Else
-						.Cols(bCpt).Visible = False
+						.Cols(iCpt).Visible = False
 					End If
 				Next
 			End If
@@ -205,8 +205,8 @@ Public Class Frm_Courriels
 			If bPointeSurEnregModifie Then
 				' These indexes were captured before the reload, so they assume the row order did
 				' not change.
-				For bCpt = 0 To NB_SelectedRowsEnCoursCO - 1
-					.Rows(iTablSelectedRowsCO(0, bCpt)).Selected = True
+				For iCpt = 0 To NB_SelectedRowsEnCoursCO - 1
+					.Rows(iTablSelectedRowsCO(0, iCpt)).Selected = True
 				Next
 			End If
 			If bPointeSurDernierEnreg Then
@@ -227,11 +227,11 @@ Public Class Frm_Courriels
 			End If
 			' Skips non-normal rows and null keys, and stops at the first match.
 			If NoSeqAPointer > 0 And .Rows.Count > 0 Then
-				For bCpt = 0 To .Rows.Count - 1
-					If .Rows(bCpt).Type = iGRowType.Normal And Not .Rows(bCpt).Cells(champIDNoSeq).Value Is DBNull.Value Then
-						If CInt(.Rows(bCpt).Cells(champIDNoSeq).Value) = NoSeqAPointer Then
-							.Rows(bCpt).Selected = True
-							.Rows(bCpt).EnsureVisible()
+				For iCpt = 0 To .Rows.Count - 1
+					If .Rows(iCpt).Type = iGRowType.Normal And Not .Rows(iCpt).Cells(champIDNoSeq).Value Is DBNull.Value Then
+						If CInt(.Rows(iCpt).Cells(champIDNoSeq).Value) = NoSeqAPointer Then
+							.Rows(iCpt).Selected = True
+							.Rows(iCpt).EnsureVisible()
 							Exit For
 						End If
 					End If
