@@ -57,8 +57,8 @@ Public Class Frm_Courriels
 	End Sub
 	Private Sub btnSupprimerCO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSupprimerCO.Click
 		Dim l_cpt As Integer
-		Dim l_Desc As String
-		l_Desc = ""
+		Dim l_Reponse As String
+		l_Reponse = ""
 
 
 		If Not bAsFenetreSelection Then
@@ -68,8 +68,8 @@ Public Class Frm_Courriels
 			If NB_SelectedRowsEnCoursCO > 0 Then
 				' Only a "No" answer stops the delete; with nothing selected the loop below runs
 				' zero times.
-				l_Desc = MsgBox(ml_string(396, "Êtes-vous certain de vouloir supprimer l'(les) enregistrement(s) en cours?"), MsgBoxStyle.YesNo, "MLM Network Marketing Helper").ToString
-				Select Case l_Desc
+				l_Reponse = MsgBox(ml_string(396, "Êtes-vous certain de vouloir supprimer l'(les) enregistrement(s) en cours?"), MsgBoxStyle.YesNo, "MLM Network Marketing Helper").ToString
+				Select Case l_Reponse
 					Case MsgBoxResult.No.ToString
 						Exit Sub
 					Case MsgBoxResult.Cancel.ToString
