@@ -201,7 +201,7 @@ Public Class Frm_GestionAffColonnes
                     End If
                     ' NBColEnCours must not exceed the gap to the next grid's offset, here 39 - 30
                     ' = 9 columns for COM, or the loop writes into the next grid's block.
-                    gTablFichierAffCol(k + 30) = g2AffColFrm_MainGridCOM(k)
+                    gTablFichierAffCol(k + IndexDepartFichFrm_MainGridCOM) = g2AffColFrm_MainGridCOM(k)
 
                 Case "Frm_MainGridCR"
 
@@ -210,7 +210,7 @@ Public Class Frm_GestionAffColonnes
                     Else
                         g3AffColFrm_MainGridCR(k) = "0"
                     End If
-                    gTablFichierAffCol(k + 39) = g3AffColFrm_MainGridCR(k)
+                    gTablFichierAffCol(k + IndexDepartFichFrm_MainGridCR) = g3AffColFrm_MainGridCR(k)
 
                 Case "Frm_Courriels"
 
@@ -219,7 +219,7 @@ Public Class Frm_GestionAffColonnes
                     Else
                         g4AffColFrm_Courriels(k) = "0"
                     End If
-                    gTablFichierAffCol(k + 46) = g4AffColFrm_Courriels(k)
+                    gTablFichierAffCol(k + IndexDepartFichFrm_Courriels) = g4AffColFrm_Courriels(k)
 
 
                 Case "Frm_RappelsMaitre"
@@ -229,7 +229,7 @@ Public Class Frm_GestionAffColonnes
                     Else
                         g5AffColFrm_RappelsMaitre(k) = "0"
                     End If
-                    gTablFichierAffCol(k + 58) = g5AffColFrm_RappelsMaitre(k)
+                    gTablFichierAffCol(k + IndexDepartFichFrm_RappelsMaitre) = g5AffColFrm_RappelsMaitre(k)
 
 
                 Case "Frm_GroupeRappelsGridListesRappels"
@@ -239,7 +239,7 @@ Public Class Frm_GestionAffColonnes
                     Else
                         g6AffColFrm_ListeRappelsGridListesRappels(k) = "0"
                     End If
-                    gTablFichierAffCol(k + 72) = g6AffColFrm_ListeRappelsGridListesRappels(k)
+                    gTablFichierAffCol(k + IndexDepartFichFrm_ListeRappelsGridListesRappels) = g6AffColFrm_ListeRappelsGridListesRappels(k)
 
 
                 Case "Frm_GroupeRappelsGridRappels"
@@ -249,7 +249,7 @@ Public Class Frm_GestionAffColonnes
                     Else
                         g7AffColFrm_ListeRappelsGridRappels(k) = "0"
                     End If
-                    gTablFichierAffCol(k + 87) = g7AffColFrm_ListeRappelsGridRappels(k)
+                    gTablFichierAffCol(k + IndexDepartFichFrm_ListeRappelsGridRappels) = g7AffColFrm_ListeRappelsGridRappels(k)
 
 
                 Case "Frm_Alertes"
@@ -259,7 +259,7 @@ Public Class Frm_GestionAffColonnes
                     Else
                         g8AffColFrm_Alertes(k) = "0"
                     End If
-                    gTablFichierAffCol(k + 100) = g8AffColFrm_Alertes(k)
+                    gTablFichierAffCol(k + IndexDepartFichFrm_Alertes) = g8AffColFrm_Alertes(k)
 
 
                 Case "Frm_Commandes"
@@ -269,7 +269,7 @@ Public Class Frm_GestionAffColonnes
                     Else
                         g9AffColFrm_Commandes(k) = "0"
                     End If
-                    gTablFichierAffCol(k + 122) = g9AffColFrm_Commandes(k)
+                    gTablFichierAffCol(k + IndexDepartFichFrm_Commandes) = g9AffColFrm_Commandes(k)
 
 
                 Case "Frm_Revenus"
@@ -279,7 +279,7 @@ Public Class Frm_GestionAffColonnes
                     Else
                         g10AffColFrm_Revenus(k) = "0"
                     End If
-                    gTablFichierAffCol(k + 139) = g10AffColFrm_Revenus(k)
+                    gTablFichierAffCol(k + IndexDepartFichFrm_Revenus) = g10AffColFrm_Revenus(k)
 
 
             End Select
