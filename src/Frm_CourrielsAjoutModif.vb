@@ -433,7 +433,6 @@ Partial Public Class Frm_CourrielsAjoutModif
 
         Dim sQuery As String
         Dim ListeValuesEtChamps As String
-        Dim bModifArmLiterillesImprimables As Boolean
 
         ListeValuesEtChamps = RetListeValuesUPDATE(Me, sChampsEditable, NB_ChampsEditable, NB_ChampsSpeciaux, sTypeChampsEditable, sValEnCoursChampsEditable, sValChampsSpeciaux, sNomChampsSpeciaux)
 
