@@ -94,13 +94,13 @@ Public Class Frm_RappelsMaitre
         'Remplacement de la légende par les champs de Recherche
         If e.KeyData = Keys.Enter Then
         Else
-            FormKeyDown(Me.Controls, 1, sMemChampsRecherche)
+            FormKeyDown(Me.Controls, NB_ChampsRecherche, sMemChampsRecherche)
         End If
     End Sub
 
     Private Sub FrmLst_Gabarit_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
         '        Remplacement de la légende par les champs de Recherche
-        If FormKeyUp(Me.Controls, 1, sMemChampsRecherche) = True Then
+        If FormKeyUp(Me.Controls, NB_ChampsRecherche, sMemChampsRecherche) = True Then
             ' FormKeyUp returns True when the search criteria changed. Only then is the list
             ' queried again with the same header and width setup.
             RefreshIGridRAP(False, False, False, True)
@@ -146,9 +146,9 @@ Public Class Frm_RappelsMaitre
         End If
 
         'Pour recherche avec String ajoute cette possibilité
-        RetTexteRech(Me, sTxt_Rech, 1, sChampsRecherche, True, GroupBox1) ' Txt GroupBox1 pour Frm rappelMaitre
+        RetTexteRech(Me, sTxt_Rech, NB_ChampsRecherche, sChampsRecherche, True, GroupBox1) ' Txt GroupBox1 pour Frm rappelMaitre
         ' Retourne la clause WHERE selon les valeurs nécessaires de l'objet
-        Cette = RetClauseWHERESelonRech(sTxt_Rech, 1, sChampsRecherche, sEtat) + sCritFiltreSpecial
+        Cette = RetClauseWHERESelonRech(sTxt_Rech, NB_ChampsRecherche, sChampsRecherche, sEtat) + sCritFiltreSpecial
 
         RetClauseWHERE = Cette
     End Function
@@ -256,7 +256,7 @@ Public Class Frm_RappelsMaitre
                 ' This grid's widths sit in slots 58 and 59 of the width file, so column 1 goes to
                 ' slot 59. Only columns 0 and 1 (NB_ChampsGrid) are stored, and a width change on
                 ' the type column is not saved.
-                gTablFichierLargCol(58 + i) = g5LColFrm_RappelsMaitre(i)
+                gTablFichierLargCol(IndexDepartFichFrm_RappelsMaitre + i) = g5LColFrm_RappelsMaitre(i)
             End If
         Next
 
@@ -603,10 +603,9 @@ Public Class Frm_RappelsMaitre
 
         If cms.SourceControl Is IGridRAP Then
             sDGVName = "Frm_RappelsMaitre"
-            ' Must match NB_ChampsGrid: only the first two captions are offered for hiding. If the
-            ' menu came from another control, the name stays empty, the count stays 0, and no
-            ' refresh follows.
-            iTotalCols = 2
+            ' Only the first NB_ChampsGrid captions are offered for hiding. If the menu came from
+            ' another control, the name stays empty, the count stays 0, and no refresh follows.
+            iTotalCols = NB_ChampsGrid
             ReDim sTableauColsNames(iTotalCols - 1)
 
             For i = 0 To iTotalCols - 1
