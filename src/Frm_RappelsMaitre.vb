@@ -129,7 +129,7 @@ Public Class Frm_RappelsMaitre
 
     Function RetClauseWHERE() As String
 
-        Dim sEtat, Cette, sCritFiltreSpecial As String
+        Dim sEtat, sCritFiltreSpecial As String
 
         sEtat = ""
         sCritFiltreSpecial = ""
@@ -148,9 +148,7 @@ Public Class Frm_RappelsMaitre
         'Pour recherche avec String ajoute cette possibilité
         RetTexteRech(Me, sTxt_Rech, NB_ChampsRecherche, sChampsRecherche, True, GroupBox1) ' Txt GroupBox1 pour Frm rappelMaitre
         ' Retourne la clause WHERE selon les valeurs nécessaires de l'objet
-        Cette = RetClauseWHERESelonRech(sTxt_Rech, NB_ChampsRecherche, sChampsRecherche, sEtat) + sCritFiltreSpecial
-
-        RetClauseWHERE = Cette
+        RetClauseWHERE = RetClauseWHERESelonRech(sTxt_Rech, NB_ChampsRecherche, sChampsRecherche, sEtat) + sCritFiltreSpecial
     End Function
 
     Private Sub btnAjouterRAP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAjouterRAP.Click
