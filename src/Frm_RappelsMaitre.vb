@@ -70,7 +70,7 @@ Public Class Frm_RappelsMaitre
     Dim FBReader As OleDb.OleDbDataReader
     Dim FbComm As New OleDb.OleDbCommand
 
-    Private Sub Frm_Entretiens_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub Frm_RappelsMaitre_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' On mémorise les dimensions du formulaire
         g4LargFrm_RappelsMaitre = Me.Width
         g5HautFrm_RappelsMaitre = Me.Height
@@ -108,17 +108,17 @@ Public Class Frm_RappelsMaitre
 
     End Sub
 
-    Private Sub iGridCON_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles IGridRAP.KeyUp
+    Private Sub iGridRAP_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles IGridRAP.KeyUp
         ' The grid key and mouse handlers keep the record counter and NoSeqEnCoursRAP in step with
         ' the selection.
         RefreshFeuille()
     End Sub
 
-    Private Sub iGridCON_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles IGridRAP.MouseUp
+    Private Sub iGridRAP_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles IGridRAP.MouseUp
         RefreshFeuille()
     End Sub
 
-    Private Sub iGridCON_CellMouseUp(ByVal sender As Object, ByVal e As TenTec.Windows.iGridLib.iGCellMouseUpEventArgs) Handles IGridRAP.CellMouseUp
+    Private Sub iGridRAP_CellMouseUp(ByVal sender As Object, ByVal e As TenTec.Windows.iGridLib.iGCellMouseUpEventArgs) Handles IGridRAP.CellMouseUp
         RefreshFeuille()
     End Sub
 
@@ -531,7 +531,7 @@ Public Class Frm_RappelsMaitre
         Frm_GroupeRappels.ShowDialog()
     End Sub
 
-    Private Sub Frm_Entretiens_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+    Private Sub Frm_RappelsMaitre_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
 
 
         If Me.Visible = True Then
