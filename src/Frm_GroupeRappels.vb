@@ -172,7 +172,7 @@ Public Class Frm_GroupeRappels
                 g7LColFrm_ListeRappelsGridRappels(i) = LargeurCol
 
                 ' Mise a jour du fichier de config 
-                gTablFichierLargCol(87 + i) = g7LColFrm_ListeRappelsGridRappels(i)
+                gTablFichierLargCol(IndexDepartFichFrm_ListeRappelsGridRappels + i) = g7LColFrm_ListeRappelsGridRappels(i)
             End If
         Next
 
@@ -190,7 +190,7 @@ Public Class Frm_GroupeRappels
         ' Column i of this grid is stored in slot 72 + i. For example, column 2 goes to slot 74.
         ' The widths assigned in RefreshGrid also raise this event whenever they change a width,
         ' so a formatted refresh can rewrite the file.
-        For i As Integer = 0 To 2
+        For i As Integer = 0 To NB_ChampsGrid - 1
             Dim LargeurCol As Integer
             If e.Column.Index = i Then
                 LargeurCol = DataGridView1.Columns(i).Width
@@ -198,7 +198,7 @@ Public Class Frm_GroupeRappels
                 g6LColFrm_ListeRappelsGridListesRappels(i) = LargeurCol
 
                 ' Mise a jour du fichier de config 
-                gTablFichierLargCol(72 + i) = g6LColFrm_ListeRappelsGridListesRappels(i)
+                gTablFichierLargCol(IndexDepartFichFrm_ListeRappelsGridListesRappels + i) = g6LColFrm_ListeRappelsGridListesRappels(i)
             End If
         Next
 
@@ -211,12 +211,12 @@ Public Class Frm_GroupeRappels
 #Region "Fonction de recherche de raccourci de clavier"
 
     Private Sub FrmLst_Gabarit_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        FormKeyDown(Me.Controls, 0, sMemChampsRecherche)
+        FormKeyDown(Me.Controls, NB_ChampsRecherche, sMemChampsRecherche)
 
     End Sub
 
     Private Sub FrmLst_Gabarit_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
-        If FormKeyUp(Me.Controls, 0, sMemChampsRecherche) = True Then RefreshGrid(True)
+        If FormKeyUp(Me.Controls, NB_ChampsRecherche, sMemChampsRecherche) = True Then RefreshGrid(True)
     End Sub
 
 #End Region
@@ -234,7 +234,7 @@ Public Class Frm_GroupeRappels
     End Function
 
     Public Function RetClauseWHERE() As String
-        Dim sTxtQuery As String = RetClauseWHERESelonRech(sTxt_Rech, 0, sChampsRecherche, sClauseGroupBy)
+        Dim sTxtQuery As String = RetClauseWHERESelonRech(sTxt_Rech, NB_ChampsRecherche, sChampsRecherche, sClauseGroupBy)
 
         Return sTxtQuery
     End Function
@@ -338,7 +338,7 @@ Public Class Frm_GroupeRappels
 
                 '---------------
                 ' En premier lieu on met la bonne longueur de colonne selon le ficher de config
-                For iX As Integer = 0 To 2
+                For iX As Integer = 0 To NB_ChampsGrid - 1
                     ' This runs after the type-based widths set in the loop above, so the widths
                     ' saved in the configuration win for columns 0 to 2. Visibility comes from the
                     ' matching "1"/other flag per column.
@@ -440,7 +440,7 @@ Public Class Frm_GroupeRappels
         'S'il y a une sélection
         If DataGridView1.SelectedRows.Count > 0 Then
             'Aller chercher les valeurs de l'enregistrement sélectionné
-            LectureFBReader(FBReader, RetQuerySelonNoSeq(CLng(DataGridView1.SelectedRows.Item(0).Cells("grNoSeq").Value), 0, sChampsFeuille, sTable, sChampsRef), Nothing)
+            LectureFBReader(FBReader, RetQuerySelonNoSeq(CLng(DataGridView1.SelectedRows.Item(0).Cells("grNoSeq").Value), NB_ChampsFeuille, sChampsFeuille, sTable, sChampsRef), Nothing)
 
             'Lecture des données: Lecture de chacun des éléments
             FBReader.Read()
@@ -912,7 +912,7 @@ Public Class Frm_GroupeRappels
         If mnuStrip.SourceControl Is DataGridView1 Then
             sNomGrilleAConfigurer = "Frm_GroupeRappelsGridListesRappels"
 
-            nbColonnes = 3
+            nbColonnes = NB_ChampsGrid
             ReDim TitreColonnes(nbColonnes - 1)
             For iX As Integer = 0 To nbColonnes - 1
                 TitreColonnes(iX) = DataGridView1.Columns(iX).HeaderCell.Value
