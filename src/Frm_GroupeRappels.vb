@@ -234,9 +234,7 @@ Public Class Frm_GroupeRappels
     End Function
 
     Public Function RetClauseWHERE() As String
-        Dim sTxtQuery As String = RetClauseWHERESelonRech(sTxt_Rech, NB_ChampsRecherche, sChampsRecherche, sClauseGroupBy)
-
-        Return sTxtQuery
+        Return RetClauseWHERESelonRech(sTxt_Rech, NB_ChampsRecherche, sChampsRecherche, sClauseGroupBy)
     End Function
 
 #End Region
