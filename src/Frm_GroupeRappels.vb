@@ -87,7 +87,7 @@ Public Class Frm_GroupeRappels
     ''' The arrays are sized from the constants before they are filled. RefreshGrid must run after
     ''' this, since it reads the titles, types and widths.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Frm_GroupeRappels_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Redimensioner les tableaux
         ReDim sChampsGrid(NB_ChampsGrid - 1)
         ReDim sTitreChampsGrid(NB_ChampsGrid - 1)
@@ -143,11 +143,11 @@ Public Class Frm_GroupeRappels
 
 #Region "Sélection par clic droit"
 
-    Private Sub DataGridView_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridView1.MouseDown
+    Private Sub DataGridView1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridView1.MouseDown
         dgvRightClickSel(sender, e, DataGridView1)
     End Sub
 
-    Private Sub DataGridView1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgvEntretien.MouseDown
+    Private Sub dgvEntretien_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgvEntretien.MouseDown
         dgvRightClickSel(sender, e, dgvEntretien)
     End Sub
 
