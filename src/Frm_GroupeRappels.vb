@@ -691,12 +691,12 @@ Public Class Frm_GroupeRappels
         ReDim sTablSelectedRows(1, NB_SelectedRowsEnCours - 1) 'L'index 0 est l'index de ligne, l'index 1 est le NoSeq
 
         'Assigner les index et NoSeq au tableau
-        Dim YY As Integer = 0 'Débuter le numéro de ligne
+        Dim iCompteLigneSelected As Integer = 0 'Débuter le numéro de ligne
         For i = 0 To DataGridView1.RowCount - 1
             If DataGridView1.Rows(i).Selected = True Then
-                sTablSelectedRows(0, YY) = i ' Index ligne
-                sTablSelectedRows(1, YY) = CInt(DataGridView1.Rows(i).Cells("grNoSeq").Value) 'NoSeq
-                YY += 1
+                sTablSelectedRows(0, iCompteLigneSelected) = i ' Index ligne
+                sTablSelectedRows(1, iCompteLigneSelected) = CInt(DataGridView1.Rows(i).Cells("grNoSeq").Value) 'NoSeq
+                iCompteLigneSelected += 1
             End If
         Next
     End Sub
@@ -723,12 +723,12 @@ Public Class Frm_GroupeRappels
         ReDim sTablSelectedRowsRappel(1, NB_SelectedRowsEnCoursRappel - 1) 'L'index 0 est l'index de ligne, l'index 1 est le NoSeq
 
         'Assigner les index et NoSeq au tableau
-        Dim YY As Integer = 0 'Débuter le numéro de ligne
+        Dim iCompteLigneSelected As Integer = 0 'Débuter le numéro de ligne
         For i = 0 To dgvEntretien.RowCount - 1
             If dgvEntretien.Rows(i).Selected = True Then
-                sTablSelectedRowsRappel(0, YY) = i ' Index ligne
-                sTablSelectedRowsRappel(1, YY) = CInt(dgvEntretien.Rows(i).Cells("dgrNoSeq").Value) 'NoSeq
-                YY += 1
+                sTablSelectedRowsRappel(0, iCompteLigneSelected) = i ' Index ligne
+                sTablSelectedRowsRappel(1, iCompteLigneSelected) = CInt(dgvEntretien.Rows(i).Cells("dgrNoSeq").Value) 'NoSeq
+                iCompteLigneSelected += 1
             End If
         Next
     End Sub
