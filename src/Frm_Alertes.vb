@@ -84,7 +84,7 @@ Public Class Frm_Alertes
             If e.ColIndex = q Then
 
                 g8LColFrm_Alertes(q) = IGridAlertes.Cols(q).Width
-                gTablFichierLargCol(100 + q) = g8LColFrm_Alertes(q)
+                gTablFichierLargCol(IndexDepartFichFrm_Alertes + q) = g8LColFrm_Alertes(q)
                 Exit For
             End If
         Next
