@@ -119,13 +119,13 @@ Public Class Frm_Alertes
 
     End Sub
 
-    Private Sub iGridCOM_CellDoubleClick(ByVal sender As Object, ByVal e As TenTec.Windows.iGridLib.iGCellDoubleClickEventArgs) Handles IGridAlertes.CellDoubleClick
+    Private Sub IGridAlertes_CellDoubleClick(ByVal sender As Object, ByVal e As TenTec.Windows.iGridLib.iGCellDoubleClickEventArgs) Handles IGridAlertes.CellDoubleClick
         ' This stores the double-clicked column's key before the alert is edited.
         gChampsAModifier = IGridAlertes.Cols(e.ColIndex).Key
         ModifierEtatAlerte()
     End Sub
 
-    Private Sub iGridCOM_CellMouseUp(ByVal sender As Object, ByVal e As TenTec.Windows.iGridLib.iGCellMouseUpEventArgs) Handles IGridAlertes.CellMouseUp
+    Private Sub IGridAlertes_CellMouseUp(ByVal sender As Object, ByVal e As TenTec.Windows.iGridLib.iGCellMouseUpEventArgs) Handles IGridAlertes.CellMouseUp
         RefreshNoSeqAlertes()
     End Sub
 
