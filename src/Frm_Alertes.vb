@@ -923,13 +923,13 @@ Public Class Frm_Alertes
 
 
         For i = 0 To NB_SelectedRowsEnCours - 1
-            Dim sTypeRappeltemp As Integer = RetUneValeurDBase("crTypeRappel", "ContactRappel", "WHERE crNoSeq = " & sTablSelectedRows(1, i), "INT")
+            Dim iTypeRappel As Integer = RetUneValeurDBase("crTypeRappel", "ContactRappel", "WHERE crNoSeq = " & sTablSelectedRows(1, i), "INT")
             ' Only reminder types 1 and 2 are sent, the same types for which RefreshNoSeqAlertes
             ' enables this button. Other selected rows are skipped silently.
-            If (sTypeRappeltemp = 2 Or sTypeRappeltemp = 1) Then
+            If (iTypeRappel = 2 Or iTypeRappel = 1) Then
                 NoContactProspect = RetUneValeurDBase("crNoContact", "ContactRappel", "WHERE crNoSeq = " & sTablSelectedRows(1, i).ToString, "INT")
                 Dim sFromSMS As String
-                Dim sFromCourriel As String
+                Dim sServeurCourriel As String
                 Dim sToSMS As String = RetUneValeurDBase("CTCOURRIEL", _
                                 "Contact JOIN ContactRappel ON ctNoSeq = crNoContact", _
                                       "WHERE crNoSeq = " & sTablSelectedRows(1, i), "String")
@@ -938,18 +938,18 @@ Public Class Frm_Alertes
                 Dim bResultatEnvoi As Boolean
 
                 sFromSMS = RetUneValeurDBase("rcSMS_Sender", "REGLESCOMPIL", "", "String")
-                sFromCourriel = RetUneValeurDBase("rcSMS_MailServer", "REGLESCOMPIL", "", "String")
+                sServeurCourriel = RetUneValeurDBase("rcSMS_MailServer", "REGLESCOMPIL", "", "String")
 
                 ' Type 1 takes subject and body from the Courriels row linked by crNoCourriels.
                 ' Type 2 takes them from the reminder's own columns.
-                If (sTypeRappeltemp = 1) Then
+                If (iTypeRappel = 1) Then
                     sSujet = RetUneValeurDBase("coSujet", _
                                                  "Courriels JOIN ContactRappel ON coNoSeq = crNoCourriels", _
                                                        "WHERE crNoSeq = " & sTablSelectedRows(1, i), "String")
                     sMsg = RetUneValeurDBase("coCorps", _
                                                  "Courriels JOIN ContactRappel ON coNoSeq = crNoCourriels", _
                                                        "WHERE crNoSeq = " & sTablSelectedRows(1, i), "String")
-                ElseIf (sTypeRappeltemp = 2) Then
+                ElseIf (iTypeRappel = 2) Then
                     sSujet = RetUneValeurDBase("crSujetCourriel", _
                                                 "ContactRappel", _
                                                        "WHERE crNoSeq = " & sTablSelectedRows(1, i), "String")
@@ -958,7 +958,7 @@ Public Class Frm_Alertes
                                                        "WHERE crNoSeq = " & sTablSelectedRows(1, i), "String")
                 End If
 
-                bResultatEnvoi = SendSMS(sToSMS, sFromSMS, sSujet, sFromCourriel, sMsg, 0)
+                bResultatEnvoi = SendSMS(sToSMS, sFromSMS, sSujet, sServeurCourriel, sMsg, 0)
 
                 ' A failed send leaves crLastPerformed, crNextDueDate and the alert untouched, so
                 ' the reminder stays due.
