@@ -851,8 +851,8 @@ Public Class Frm_Alertes
 
     Private Sub CacherafficherDesColonnesToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CacherafficherDesColonnesToolStripMenuItem.Click
         Dim sNomFormDeColonne As String = ""
-        Dim nbvariables As Integer
-        Dim nbchampsdanscevariable As Integer
+        Dim nbColonnes As Integer
+        Dim iDerniereColonne As Integer
         Dim ChampTitleATransmettreAuFormColonne() As Object = Nothing
         Dim tsmi As ToolStripMenuItem = DirectCast(sender, ToolStripMenuItem)
         Dim cms As ContextMenuStrip = DirectCast(tsmi.Owner, ContextMenuStrip)
@@ -864,17 +864,17 @@ Public Class Frm_Alertes
             sNomFormDeColonne = "Frm_Alertes"
             ' NB_ChampsRecherche is 10, the same as the number of columns 0 to 9 that can be shown
             ' or hidden.
-            nbvariables = NB_ChampsRecherche
-            nbchampsdanscevariable = nbvariables - 1
+            nbColonnes = NB_ChampsRecherche
+            iDerniereColonne = nbColonnes - 1
 
-            ReDim ChampTitleATransmettreAuFormColonne(0 To nbchampsdanscevariable)
-            For xp = 0 To nbchampsdanscevariable
+            ReDim ChampTitleATransmettreAuFormColonne(0 To iDerniereColonne)
+            For xp = 0 To iDerniereColonne
                 ChampTitleATransmettreAuFormColonne(xp) = IGridAlertes.Header.Cells(0, xp).Value
             Next
 
         End If
 
-        Frm_GestionAffColonnes.GestionColonnes(sNomFormDeColonne, nbvariables, ChampTitleATransmettreAuFormColonne, Me)
+        Frm_GestionAffColonnes.GestionColonnes(sNomFormDeColonne, nbColonnes, ChampTitleATransmettreAuFormColonne, Me)
         Frm_GestionAffColonnes.ShowDialog()
 
         Select Case (sNomFormDeColonne)
