@@ -601,9 +601,10 @@ Public Class Frm_RappelsMaitre
 
         If cms.SourceControl Is IGridRAP Then
             sDGVName = "Frm_RappelsMaitre"
-            ' Only the first NB_ChampsGrid captions are offered for hiding. If the menu came from
-            ' another control, the name stays empty, the count stays 0, and no refresh follows.
-            iTotalCols = NB_ChampsGrid
+            ' Only the first NBColFrm_RappelsMaitre captions are offered for hiding. If the menu
+            ' came from another control, the name stays empty, the count stays 0, and no refresh
+            ' follows.
+            iTotalCols = NBColFrm_RappelsMaitre
             ReDim sTableauColsNames(iTotalCols - 1)
 
             For i = 0 To iTotalCols - 1
