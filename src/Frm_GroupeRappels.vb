@@ -163,7 +163,7 @@ Public Class Frm_GroupeRappels
     ''' RefreshDatagridEntretien also raise this event when they change a width.
     ''' </summary>
     Private Sub dgvEntretien_ColumnWidthChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs) Handles dgvEntretien.ColumnWidthChanged
-        For i As Integer = 0 To 1
+        For i As Integer = 0 To NBColFrm_ListeRappelsGridRappels - 1
             Dim LargeurCol As Integer
             If e.Column.Index = i Then
                 LargeurCol = dgvEntretien.Columns(i).Width
@@ -190,7 +190,7 @@ Public Class Frm_GroupeRappels
         ' Column i of this grid is stored in slot 72 + i. For example, column 2 goes to slot 74.
         ' The widths assigned in RefreshGrid also raise this event whenever they change a width,
         ' so a formatted refresh can rewrite the file.
-        For i As Integer = 0 To NB_ChampsGrid - 1
+        For i As Integer = 0 To NBColFrm_ListeRappelsGridListesRappels - 1
             Dim LargeurCol As Integer
             If e.Column.Index = i Then
                 LargeurCol = DataGridView1.Columns(i).Width
@@ -336,7 +336,7 @@ Public Class Frm_GroupeRappels
 
                 '---------------
                 ' En premier lieu on met la bonne longueur de colonne selon le ficher de config
-                For iX As Integer = 0 To NB_ChampsGrid - 1
+                For iX As Integer = 0 To NBColFrm_ListeRappelsGridListesRappels - 1
                     ' This runs after the type-based widths set in the loop above, so the widths
                     ' saved in the configuration win for columns 0 to 2. Visibility comes from the
                     ' matching "1"/other flag per column.
@@ -627,7 +627,7 @@ Public Class Frm_GroupeRappels
                 .Columns(2).Visible = False 'Pas visible mais utilisé en interne
                 ' Only the two visible columns have width and visibility entries in the
                 ' configuration tables.
-                For iX As Integer = 0 To 1
+                For iX As Integer = 0 To NBColFrm_ListeRappelsGridRappels - 1
                     .Columns(iX).Width = g7LColFrm_ListeRappelsGridRappels(iX)
 
                     ' Avoir l'affichage des colonnes selon le tableau 
@@ -910,7 +910,7 @@ Public Class Frm_GroupeRappels
         If mnuStrip.SourceControl Is DataGridView1 Then
             sNomGrilleAConfigurer = "Frm_GroupeRappelsGridListesRappels"
 
-            nbColonnes = NB_ChampsGrid
+            nbColonnes = NBColFrm_ListeRappelsGridListesRappels
             ReDim TitreColonnes(nbColonnes - 1)
             For iX As Integer = 0 To nbColonnes - 1
                 TitreColonnes(iX) = DataGridView1.Columns(iX).HeaderCell.Value
@@ -922,7 +922,7 @@ Public Class Frm_GroupeRappels
         ElseIf mnuStrip.SourceControl Is dgvEntretien Then
             sNomGrilleAConfigurer = "Frm_GroupeRappelsGridRappels"
 
-            nbColonnes = 2
+            nbColonnes = NBColFrm_ListeRappelsGridRappels
             ReDim TitreColonnes(nbColonnes - 1)
             For iX As Integer = 0 To nbColonnes - 1
                 TitreColonnes(iX) = dgvEntretien.Columns(iX).HeaderCell.Value
