@@ -80,7 +80,7 @@ Public Class Frm_Alertes
 
         ' Only columns 0 to 9 are saved. Their widths go to slots 100 to 109 of the width file,
         ' for example column 3 goes to slot 103.
-        For q = 0 To 9
+        For q = 0 To NBColFrm_Alertes - 1
             If e.ColIndex = q Then
 
                 g8LColFrm_Alertes(q) = IGridAlertes.Cols(q).Width
@@ -399,7 +399,7 @@ Public Class Frm_Alertes
 
                 ' Widths and visibility for columns 0 to 9 come from the saved settings. A
                 ' visibility flag other than "1" hides the column.
-                For xp = 0 To 9
+                For xp = 0 To NBColFrm_Alertes - 1
                     .Cols(xp).Width = g8LColFrm_Alertes(xp)
                     If (g8AffColFrm_Alertes(xp) = "1") Then
                         .Cols(xp).Visible = True
@@ -862,9 +862,8 @@ Public Class Frm_Alertes
         If cms.SourceControl Is IGridAlertes Then
 
             sNomFormDeColonne = "Frm_Alertes"
-            ' NB_ChampsRecherche is 10, the same as the number of columns 0 to 9 that can be shown
-            ' or hidden.
-            nbColonnes = NB_ChampsRecherche
+            ' Columns 0 to 9 can be shown or hidden.
+            nbColonnes = NBColFrm_Alertes
             iDerniereColonne = nbColonnes - 1
 
             ReDim ChampTitleATransmettreAuFormColonne(0 To iDerniereColonne)
