@@ -492,7 +492,7 @@ Public Class Frm_CRAjoutModif
     Public Sub Enregistrer()
         'L'enregistrement est appelé lorsqu'on fait Ok ou un Enter dans un champ d'UNE LIGNE
 
-        Dim i, j, k As Integer
+        Dim iFreqRappelActif, iNoCourriel, iFreqType As Integer
 
         Dim sReponse As String = ""
 
@@ -522,11 +522,11 @@ Public Class Frm_CRAjoutModif
                     Select Case sReponse
                         ' évaluation de la valeur de la réponse.
                         Case MsgBoxResult.Yes.ToString
-                            ' i is reused as the 0/1 value for LRFREQRAPPELACTIF.
+                            ' The 0/1 value for LRFREQRAPPELACTIF.
                             If ChkBox9.Checked Then
-                                i = 1
+                                iFreqRappelActif = 1
                             Else
-                                i = 0
+                                iFreqRappelActif = 0
                             End If
 
                             ' Stays 0 if no radio button is checked.
@@ -540,18 +540,18 @@ Public Class Frm_CRAjoutModif
                             ElseIf RadioButton1_4.Checked Then
                                 typerappel = 4
                             End If
-                            If ComboBox2.SelectedIndex >= 0 Then j = CInt(CType(ComboBox2.Items(ComboBox2.SelectedIndex), ValueDescriptionPair).Value)
+                            If ComboBox2.SelectedIndex >= 0 Then iNoCourriel = CInt(CType(ComboBox2.Items(ComboBox2.SelectedIndex), ValueDescriptionPair).Value)
                             ' LRFREQTYPE receives the item value of ComboBox7 (1 days to 4 years),
                             ' as the template window writes it and its list shows it.
-                            k = CInt(CType(ComboBox7.SelectedItem, ValueDescriptionPair).Value)
+                            iFreqType = CInt(CType(ComboBox7.SelectedItem, ValueDescriptionPair).Value)
                             'On peut enregistrer le rappel maître
                             ExecuteQuery("INSERT INTO ListeRappel (lrNoCourriels, LRTYPERAPPEL, LRFREQTYPE, LRFREQNB, LRFREQRAPPELACTIF, LRSUJETCOURRIEL, LRCorpsCOURRIEL, LRDESCRAPPEL, LRDESCRAUTRES) " _
                             & "VALUES(" _
-                            & FormatValMoneyDBase(j.ToString) & ", " _
+                            & FormatValMoneyDBase(iNoCourriel.ToString) & ", " _
                             & FormatValMoneyDBase(typerappel.ToString) & ", " _
-                            & FormatValMoneyDBase(k.ToString) & ", " _
+                            & FormatValMoneyDBase(iFreqType.ToString) & ", " _
                             & FormatValMoneyDBase(Txt_Feuille8.Text) & ", " _
-                            & FormatValMoneyDBase(i.ToString) & ", '" _
+                            & FormatValMoneyDBase(iFreqRappelActif.ToString) & ", '" _
                             & CheckApos(Txt_Feuille3.Text) & "', '" _
                             & CheckApos(Txt_Feuille4.Text) & "', '" _
                             & CheckApos(Txt_Feuille5.Text) & "', '" _
