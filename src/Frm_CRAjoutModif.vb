@@ -587,7 +587,7 @@ Public Class Frm_CRAjoutModif
     ''' Runs on every activation, including after a child dialog closes, so SetFocusControle is
     ''' called again each time.
     ''' </summary>
-    Private Sub Frm_AcheteursAjoutModif_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub Frm_CRAjoutModif_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
 
         'Mettre le focus au dernier champ modifié ou au premier si un ajout
         SetFocusControle(DateTimePicker10, NB_ChampsEditable, sChampsEditable, sTypeControleChampsEditable, gActionCREnCours, CasesTexte, DateTimePicks, ComboBoxes)
@@ -600,7 +600,7 @@ Public Class Frm_CRAjoutModif
     ''' neither flag is set, the table settings keep their previous values and field names get no
     ''' prefix.
     ''' </summary>
-    Private Sub Frm_AFAjoutModif_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+    Private Sub Frm_CRAjoutModif_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
 
         Dim i, j As Integer
         Dim sNomContactConcate As String
@@ -923,7 +923,7 @@ Public Class Frm_CRAjoutModif
     End Sub
 
 
-    Private Sub btnSelParrain_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSelContact.Click
+    Private Sub btnSelContact_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSelContact.Click
 
         'Mettre le contact sélectionné
         gNoCONSelEnCours = 9999999 'rien sélectionné
