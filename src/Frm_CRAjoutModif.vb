@@ -1001,7 +1001,6 @@ Public Class Frm_CRAjoutModif
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim sQuery As String = ""
         Dim j As Integer
 
         ' Cleared first so that a key left over from an earlier dialog cannot select an item.
@@ -1019,8 +1018,7 @@ Public Class Frm_CRAjoutModif
             ComboBox2.Items.Clear()
             ' Reloads from row 1 of the combo box definitions (Courriels), then selects the email
             ' given back in gNoCOSelEnCours. With no match, the first item stays selected.
-            sQuery = "SELECT " & sChampsComboBox(1, 0) & " FROM " & sTableComboBox(1, 0)
-            LectureFBReader(FBReader, sQuery, Nothing)
+            LectureFBReader(FBReader, "SELECT " & sChampsComboBox(1, 0) & " FROM " & sTableComboBox(1, 0), Nothing)
             While FBReader.Read()
                 ComboBox2.Items.Add(New ValueDescriptionPair(CInt(FBReader.GetValue(1)), FBReader.GetString(0)))
             End While
