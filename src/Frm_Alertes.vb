@@ -80,11 +80,11 @@ Public Class Frm_Alertes
 
         ' Only columns 0 to 9 are saved. Their widths go to slots 100 to 109 of the width file,
         ' for example column 3 goes to slot 103.
-        For q = 0 To 9
+        For q = 0 To NBColFrm_Alertes - 1
             If e.ColIndex = q Then
 
                 g8LColFrm_Alertes(q) = IGridAlertes.Cols(q).Width
-                gTablFichierLargCol(100 + q) = g8LColFrm_Alertes(q)
+                gTablFichierLargCol(IndexDepartFichFrm_Alertes + q) = g8LColFrm_Alertes(q)
                 Exit For
             End If
         Next
@@ -119,13 +119,13 @@ Public Class Frm_Alertes
 
     End Sub
 
-    Private Sub iGridCOM_CellDoubleClick(ByVal sender As Object, ByVal e As TenTec.Windows.iGridLib.iGCellDoubleClickEventArgs) Handles IGridAlertes.CellDoubleClick
+    Private Sub IGridAlertes_CellDoubleClick(ByVal sender As Object, ByVal e As TenTec.Windows.iGridLib.iGCellDoubleClickEventArgs) Handles IGridAlertes.CellDoubleClick
         ' This stores the double-clicked column's key before the alert is edited.
         gChampsAModifier = IGridAlertes.Cols(e.ColIndex).Key
         ModifierEtatAlerte()
     End Sub
 
-    Private Sub iGridCOM_CellMouseUp(ByVal sender As Object, ByVal e As TenTec.Windows.iGridLib.iGCellMouseUpEventArgs) Handles IGridAlertes.CellMouseUp
+    Private Sub IGridAlertes_CellMouseUp(ByVal sender As Object, ByVal e As TenTec.Windows.iGridLib.iGCellMouseUpEventArgs) Handles IGridAlertes.CellMouseUp
         RefreshNoSeqAlertes()
     End Sub
 
@@ -399,7 +399,7 @@ Public Class Frm_Alertes
 
                 ' Widths and visibility for columns 0 to 9 come from the saved settings. A
                 ' visibility flag other than "1" hides the column.
-                For xp = 0 To 9
+                For xp = 0 To NBColFrm_Alertes - 1
                     .Cols(xp).Width = g8LColFrm_Alertes(xp)
                     If (g8AffColFrm_Alertes(xp) = "1") Then
                         .Cols(xp).Visible = True
@@ -851,8 +851,8 @@ Public Class Frm_Alertes
 
     Private Sub CacherafficherDesColonnesToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CacherafficherDesColonnesToolStripMenuItem.Click
         Dim sNomFormDeColonne As String = ""
-        Dim nbvariables As Integer
-        Dim nbchampsdanscevariable As Integer
+        Dim nbColonnes As Integer
+        Dim iDerniereColonne As Integer
         Dim ChampTitleATransmettreAuFormColonne() As Object = Nothing
         Dim tsmi As ToolStripMenuItem = DirectCast(sender, ToolStripMenuItem)
         Dim cms As ContextMenuStrip = DirectCast(tsmi.Owner, ContextMenuStrip)
@@ -862,19 +862,18 @@ Public Class Frm_Alertes
         If cms.SourceControl Is IGridAlertes Then
 
             sNomFormDeColonne = "Frm_Alertes"
-            ' NB_ChampsRecherche is 10, the same as the number of columns 0 to 9 that can be shown
-            ' or hidden.
-            nbvariables = NB_ChampsRecherche
-            nbchampsdanscevariable = nbvariables - 1
+            ' Columns 0 to 9 can be shown or hidden.
+            nbColonnes = NBColFrm_Alertes
+            iDerniereColonne = nbColonnes - 1
 
-            ReDim ChampTitleATransmettreAuFormColonne(0 To nbchampsdanscevariable)
-            For xp = 0 To nbchampsdanscevariable
+            ReDim ChampTitleATransmettreAuFormColonne(0 To iDerniereColonne)
+            For xp = 0 To iDerniereColonne
                 ChampTitleATransmettreAuFormColonne(xp) = IGridAlertes.Header.Cells(0, xp).Value
             Next
 
         End If
 
-        Frm_GestionAffColonnes.GestionColonnes(sNomFormDeColonne, nbvariables, ChampTitleATransmettreAuFormColonne, Me)
+        Frm_GestionAffColonnes.GestionColonnes(sNomFormDeColonne, nbColonnes, ChampTitleATransmettreAuFormColonne, Me)
         Frm_GestionAffColonnes.ShowDialog()
 
         Select Case (sNomFormDeColonne)
@@ -923,13 +922,13 @@ Public Class Frm_Alertes
 
 
         For i = 0 To NB_SelectedRowsEnCours - 1
-            Dim sTypeRappeltemp As Integer = RetUneValeurDBase("crTypeRappel", "ContactRappel", "WHERE crNoSeq = " & sTablSelectedRows(1, i), "INT")
+            Dim iTypeRappel As Integer = RetUneValeurDBase("crTypeRappel", "ContactRappel", "WHERE crNoSeq = " & sTablSelectedRows(1, i), "INT")
             ' Only reminder types 1 and 2 are sent, the same types for which RefreshNoSeqAlertes
             ' enables this button. Other selected rows are skipped silently.
-            If (sTypeRappeltemp = 2 Or sTypeRappeltemp = 1) Then
+            If (iTypeRappel = 2 Or iTypeRappel = 1) Then
                 NoContactProspect = RetUneValeurDBase("crNoContact", "ContactRappel", "WHERE crNoSeq = " & sTablSelectedRows(1, i).ToString, "INT")
                 Dim sFromSMS As String
-                Dim sFromCourriel As String
+                Dim sServeurCourriel As String
                 Dim sToSMS As String = RetUneValeurDBase("CTCOURRIEL", _
                                 "Contact JOIN ContactRappel ON ctNoSeq = crNoContact", _
                                       "WHERE crNoSeq = " & sTablSelectedRows(1, i), "String")
@@ -938,18 +937,18 @@ Public Class Frm_Alertes
                 Dim bResultatEnvoi As Boolean
 
                 sFromSMS = RetUneValeurDBase("rcSMS_Sender", "REGLESCOMPIL", "", "String")
-                sFromCourriel = RetUneValeurDBase("rcSMS_MailServer", "REGLESCOMPIL", "", "String")
+                sServeurCourriel = RetUneValeurDBase("rcSMS_MailServer", "REGLESCOMPIL", "", "String")
 
                 ' Type 1 takes subject and body from the Courriels row linked by crNoCourriels.
                 ' Type 2 takes them from the reminder's own columns.
-                If (sTypeRappeltemp = 1) Then
+                If (iTypeRappel = 1) Then
                     sSujet = RetUneValeurDBase("coSujet", _
                                                  "Courriels JOIN ContactRappel ON coNoSeq = crNoCourriels", _
                                                        "WHERE crNoSeq = " & sTablSelectedRows(1, i), "String")
                     sMsg = RetUneValeurDBase("coCorps", _
                                                  "Courriels JOIN ContactRappel ON coNoSeq = crNoCourriels", _
                                                        "WHERE crNoSeq = " & sTablSelectedRows(1, i), "String")
-                ElseIf (sTypeRappeltemp = 2) Then
+                ElseIf (iTypeRappel = 2) Then
                     sSujet = RetUneValeurDBase("crSujetCourriel", _
                                                 "ContactRappel", _
                                                        "WHERE crNoSeq = " & sTablSelectedRows(1, i), "String")
@@ -958,7 +957,7 @@ Public Class Frm_Alertes
                                                        "WHERE crNoSeq = " & sTablSelectedRows(1, i), "String")
                 End If
 
-                bResultatEnvoi = SendSMS(sToSMS, sFromSMS, sSujet, sFromCourriel, sMsg, 0)
+                bResultatEnvoi = SendSMS(sToSMS, sFromSMS, sSujet, sServeurCourriel, sMsg, 0)
 
                 ' A failed send leaves crLastPerformed, crNextDueDate and the alert untouched, so
                 ' the reminder stays due.

@@ -492,7 +492,7 @@ Public Class Frm_CRAjoutModif
     Public Sub Enregistrer()
         'L'enregistrement est appelé lorsqu'on fait Ok ou un Enter dans un champ d'UNE LIGNE
 
-        Dim i, j, k As Integer
+        Dim iFreqRappelActif, iNoCourriel, iFreqType As Integer
 
         Dim sReponse As String = ""
 
@@ -522,11 +522,11 @@ Public Class Frm_CRAjoutModif
                     Select Case sReponse
                         ' évaluation de la valeur de la réponse.
                         Case MsgBoxResult.Yes.ToString
-                            ' i is reused as the 0/1 value for LRFREQRAPPELACTIF.
+                            ' The 0/1 value for LRFREQRAPPELACTIF.
                             If ChkBox9.Checked Then
-                                i = 1
+                                iFreqRappelActif = 1
                             Else
-                                i = 0
+                                iFreqRappelActif = 0
                             End If
 
                             ' Stays 0 if no radio button is checked.
@@ -540,18 +540,18 @@ Public Class Frm_CRAjoutModif
                             ElseIf RadioButton1_4.Checked Then
                                 typerappel = 4
                             End If
-                            If ComboBox2.SelectedIndex >= 0 Then j = CInt(CType(ComboBox2.Items(ComboBox2.SelectedIndex), ValueDescriptionPair).Value)
+                            If ComboBox2.SelectedIndex >= 0 Then iNoCourriel = CInt(CType(ComboBox2.Items(ComboBox2.SelectedIndex), ValueDescriptionPair).Value)
                             ' LRFREQTYPE receives the item value of ComboBox7 (1 days to 4 years),
                             ' as the template window writes it and its list shows it.
-                            k = CInt(CType(ComboBox7.SelectedItem, ValueDescriptionPair).Value)
+                            iFreqType = CInt(CType(ComboBox7.SelectedItem, ValueDescriptionPair).Value)
                             'On peut enregistrer le rappel maître
                             ExecuteQuery("INSERT INTO ListeRappel (lrNoCourriels, LRTYPERAPPEL, LRFREQTYPE, LRFREQNB, LRFREQRAPPELACTIF, LRSUJETCOURRIEL, LRCorpsCOURRIEL, LRDESCRAPPEL, LRDESCRAUTRES) " _
                             & "VALUES(" _
-                            & FormatValMoneyDBase(j.ToString) & ", " _
+                            & FormatValMoneyDBase(iNoCourriel.ToString) & ", " _
                             & FormatValMoneyDBase(typerappel.ToString) & ", " _
-                            & FormatValMoneyDBase(k.ToString) & ", " _
+                            & FormatValMoneyDBase(iFreqType.ToString) & ", " _
                             & FormatValMoneyDBase(Txt_Feuille8.Text) & ", " _
-                            & FormatValMoneyDBase(i.ToString) & ", '" _
+                            & FormatValMoneyDBase(iFreqRappelActif.ToString) & ", '" _
                             & CheckApos(Txt_Feuille3.Text) & "', '" _
                             & CheckApos(Txt_Feuille4.Text) & "', '" _
                             & CheckApos(Txt_Feuille5.Text) & "', '" _
@@ -587,7 +587,7 @@ Public Class Frm_CRAjoutModif
     ''' Runs on every activation, including after a child dialog closes, so SetFocusControle is
     ''' called again each time.
     ''' </summary>
-    Private Sub Frm_AcheteursAjoutModif_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub Frm_CRAjoutModif_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
 
         'Mettre le focus au dernier champ modifié ou au premier si un ajout
         SetFocusControle(DateTimePicker10, NB_ChampsEditable, sChampsEditable, sTypeControleChampsEditable, gActionCREnCours, CasesTexte, DateTimePicks, ComboBoxes)
@@ -600,7 +600,7 @@ Public Class Frm_CRAjoutModif
     ''' neither flag is set, the table settings keep their previous values and field names get no
     ''' prefix.
     ''' </summary>
-    Private Sub Frm_AFAjoutModif_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+    Private Sub Frm_CRAjoutModif_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
 
         Dim i, j As Integer
         Dim sNomContactConcate As String
@@ -923,7 +923,7 @@ Public Class Frm_CRAjoutModif
     End Sub
 
 
-    Private Sub btnSelParrain_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSelContact.Click
+    Private Sub btnSelContact_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSelContact.Click
 
         'Mettre le contact sélectionné
         gNoCONSelEnCours = 9999999 'rien sélectionné
@@ -1001,7 +1001,6 @@ Public Class Frm_CRAjoutModif
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim sQuery As String = ""
         Dim j As Integer
 
         ' Cleared first so that a key left over from an earlier dialog cannot select an item.
@@ -1019,8 +1018,7 @@ Public Class Frm_CRAjoutModif
             ComboBox2.Items.Clear()
             ' Reloads from row 1 of the combo box definitions (Courriels), then selects the email
             ' given back in gNoCOSelEnCours. With no match, the first item stays selected.
-            sQuery = "SELECT " & sChampsComboBox(1, 0) & " FROM " & sTableComboBox(1, 0)
-            LectureFBReader(FBReader, sQuery, Nothing)
+            LectureFBReader(FBReader, "SELECT " & sChampsComboBox(1, 0) & " FROM " & sTableComboBox(1, 0), Nothing)
             While FBReader.Read()
                 ComboBox2.Items.Add(New ValueDescriptionPair(CInt(FBReader.GetValue(1)), FBReader.GetString(0)))
             End While

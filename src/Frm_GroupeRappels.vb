@@ -87,7 +87,7 @@ Public Class Frm_GroupeRappels
     ''' The arrays are sized from the constants before they are filled. RefreshGrid must run after
     ''' this, since it reads the titles, types and widths.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Frm_GroupeRappels_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Redimensioner les tableaux
         ReDim sChampsGrid(NB_ChampsGrid - 1)
         ReDim sTitreChampsGrid(NB_ChampsGrid - 1)
@@ -143,11 +143,11 @@ Public Class Frm_GroupeRappels
 
 #Region "Sélection par clic droit"
 
-    Private Sub DataGridView_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridView1.MouseDown
+    Private Sub DataGridView1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridView1.MouseDown
         dgvRightClickSel(sender, e, DataGridView1)
     End Sub
 
-    Private Sub DataGridView1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgvEntretien.MouseDown
+    Private Sub dgvEntretien_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgvEntretien.MouseDown
         dgvRightClickSel(sender, e, dgvEntretien)
     End Sub
 
@@ -163,7 +163,7 @@ Public Class Frm_GroupeRappels
     ''' RefreshDatagridEntretien also raise this event when they change a width.
     ''' </summary>
     Private Sub dgvEntretien_ColumnWidthChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs) Handles dgvEntretien.ColumnWidthChanged
-        For i As Integer = 0 To 1
+        For i As Integer = 0 To NBColFrm_ListeRappelsGridRappels - 1
             Dim LargeurCol As Integer
             If e.Column.Index = i Then
                 LargeurCol = dgvEntretien.Columns(i).Width
@@ -172,7 +172,7 @@ Public Class Frm_GroupeRappels
                 g7LColFrm_ListeRappelsGridRappels(i) = LargeurCol
 
                 ' Mise a jour du fichier de config 
-                gTablFichierLargCol(87 + i) = g7LColFrm_ListeRappelsGridRappels(i)
+                gTablFichierLargCol(IndexDepartFichFrm_ListeRappelsGridRappels + i) = g7LColFrm_ListeRappelsGridRappels(i)
             End If
         Next
 
@@ -190,7 +190,7 @@ Public Class Frm_GroupeRappels
         ' Column i of this grid is stored in slot 72 + i. For example, column 2 goes to slot 74.
         ' The widths assigned in RefreshGrid also raise this event whenever they change a width,
         ' so a formatted refresh can rewrite the file.
-        For i As Integer = 0 To 2
+        For i As Integer = 0 To NBColFrm_ListeRappelsGridListesRappels - 1
             Dim LargeurCol As Integer
             If e.Column.Index = i Then
                 LargeurCol = DataGridView1.Columns(i).Width
@@ -198,7 +198,7 @@ Public Class Frm_GroupeRappels
                 g6LColFrm_ListeRappelsGridListesRappels(i) = LargeurCol
 
                 ' Mise a jour du fichier de config 
-                gTablFichierLargCol(72 + i) = g6LColFrm_ListeRappelsGridListesRappels(i)
+                gTablFichierLargCol(IndexDepartFichFrm_ListeRappelsGridListesRappels + i) = g6LColFrm_ListeRappelsGridListesRappels(i)
             End If
         Next
 
@@ -211,12 +211,12 @@ Public Class Frm_GroupeRappels
 #Region "Fonction de recherche de raccourci de clavier"
 
     Private Sub FrmLst_Gabarit_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        FormKeyDown(Me.Controls, 0, sMemChampsRecherche)
+        FormKeyDown(Me.Controls, NB_ChampsRecherche, sMemChampsRecherche)
 
     End Sub
 
     Private Sub FrmLst_Gabarit_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
-        If FormKeyUp(Me.Controls, 0, sMemChampsRecherche) = True Then RefreshGrid(True)
+        If FormKeyUp(Me.Controls, NB_ChampsRecherche, sMemChampsRecherche) = True Then RefreshGrid(True)
     End Sub
 
 #End Region
@@ -234,9 +234,7 @@ Public Class Frm_GroupeRappels
     End Function
 
     Public Function RetClauseWHERE() As String
-        Dim sTxtQuery As String = RetClauseWHERESelonRech(sTxt_Rech, 0, sChampsRecherche, sClauseGroupBy)
-
-        Return sTxtQuery
+        Return RetClauseWHERESelonRech(sTxt_Rech, NB_ChampsRecherche, sChampsRecherche, sClauseGroupBy)
     End Function
 
 #End Region
@@ -338,7 +336,7 @@ Public Class Frm_GroupeRappels
 
                 '---------------
                 ' En premier lieu on met la bonne longueur de colonne selon le ficher de config
-                For iX As Integer = 0 To 2
+                For iX As Integer = 0 To NBColFrm_ListeRappelsGridListesRappels - 1
                     ' This runs after the type-based widths set in the loop above, so the widths
                     ' saved in the configuration win for columns 0 to 2. Visibility comes from the
                     ' matching "1"/other flag per column.
@@ -440,7 +438,7 @@ Public Class Frm_GroupeRappels
         'S'il y a une sélection
         If DataGridView1.SelectedRows.Count > 0 Then
             'Aller chercher les valeurs de l'enregistrement sélectionné
-            LectureFBReader(FBReader, RetQuerySelonNoSeq(CLng(DataGridView1.SelectedRows.Item(0).Cells("grNoSeq").Value), 0, sChampsFeuille, sTable, sChampsRef), Nothing)
+            LectureFBReader(FBReader, RetQuerySelonNoSeq(CLng(DataGridView1.SelectedRows.Item(0).Cells("grNoSeq").Value), NB_ChampsFeuille, sChampsFeuille, sTable, sChampsRef), Nothing)
 
             'Lecture des données: Lecture de chacun des éléments
             FBReader.Read()
@@ -629,7 +627,7 @@ Public Class Frm_GroupeRappels
                 .Columns(2).Visible = False 'Pas visible mais utilisé en interne
                 ' Only the two visible columns have width and visibility entries in the
                 ' configuration tables.
-                For iX As Integer = 0 To 1
+                For iX As Integer = 0 To NBColFrm_ListeRappelsGridRappels - 1
                     .Columns(iX).Width = g7LColFrm_ListeRappelsGridRappels(iX)
 
                     ' Avoir l'affichage des colonnes selon le tableau 
@@ -693,12 +691,12 @@ Public Class Frm_GroupeRappels
         ReDim sTablSelectedRows(1, NB_SelectedRowsEnCours - 1) 'L'index 0 est l'index de ligne, l'index 1 est le NoSeq
 
         'Assigner les index et NoSeq au tableau
-        Dim YY As Integer = 0 'Débuter le numéro de ligne
+        Dim iCompteLigneSelected As Integer = 0 'Débuter le numéro de ligne
         For i = 0 To DataGridView1.RowCount - 1
             If DataGridView1.Rows(i).Selected = True Then
-                sTablSelectedRows(0, YY) = i ' Index ligne
-                sTablSelectedRows(1, YY) = CInt(DataGridView1.Rows(i).Cells("grNoSeq").Value) 'NoSeq
-                YY += 1
+                sTablSelectedRows(0, iCompteLigneSelected) = i ' Index ligne
+                sTablSelectedRows(1, iCompteLigneSelected) = CInt(DataGridView1.Rows(i).Cells("grNoSeq").Value) 'NoSeq
+                iCompteLigneSelected += 1
             End If
         Next
     End Sub
@@ -725,12 +723,12 @@ Public Class Frm_GroupeRappels
         ReDim sTablSelectedRowsRappel(1, NB_SelectedRowsEnCoursRappel - 1) 'L'index 0 est l'index de ligne, l'index 1 est le NoSeq
 
         'Assigner les index et NoSeq au tableau
-        Dim YY As Integer = 0 'Débuter le numéro de ligne
+        Dim iCompteLigneSelected As Integer = 0 'Débuter le numéro de ligne
         For i = 0 To dgvEntretien.RowCount - 1
             If dgvEntretien.Rows(i).Selected = True Then
-                sTablSelectedRowsRappel(0, YY) = i ' Index ligne
-                sTablSelectedRowsRappel(1, YY) = CInt(dgvEntretien.Rows(i).Cells("dgrNoSeq").Value) 'NoSeq
-                YY += 1
+                sTablSelectedRowsRappel(0, iCompteLigneSelected) = i ' Index ligne
+                sTablSelectedRowsRappel(1, iCompteLigneSelected) = CInt(dgvEntretien.Rows(i).Cells("dgrNoSeq").Value) 'NoSeq
+                iCompteLigneSelected += 1
             End If
         Next
     End Sub
@@ -912,7 +910,7 @@ Public Class Frm_GroupeRappels
         If mnuStrip.SourceControl Is DataGridView1 Then
             sNomGrilleAConfigurer = "Frm_GroupeRappelsGridListesRappels"
 
-            nbColonnes = 3
+            nbColonnes = NBColFrm_ListeRappelsGridListesRappels
             ReDim TitreColonnes(nbColonnes - 1)
             For iX As Integer = 0 To nbColonnes - 1
                 TitreColonnes(iX) = DataGridView1.Columns(iX).HeaderCell.Value
@@ -924,7 +922,7 @@ Public Class Frm_GroupeRappels
         ElseIf mnuStrip.SourceControl Is dgvEntretien Then
             sNomGrilleAConfigurer = "Frm_GroupeRappelsGridRappels"
 
-            nbColonnes = 2
+            nbColonnes = NBColFrm_ListeRappelsGridRappels
             ReDim TitreColonnes(nbColonnes - 1)
             For iX As Integer = 0 To nbColonnes - 1
                 TitreColonnes(iX) = dgvEntretien.Columns(iX).HeaderCell.Value

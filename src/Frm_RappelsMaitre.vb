@@ -70,7 +70,7 @@ Public Class Frm_RappelsMaitre
     Dim FBReader As OleDb.OleDbDataReader
     Dim FbComm As New OleDb.OleDbCommand
 
-    Private Sub Frm_Entretiens_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub Frm_RappelsMaitre_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' On mémorise les dimensions du formulaire
         g4LargFrm_RappelsMaitre = Me.Width
         g5HautFrm_RappelsMaitre = Me.Height
@@ -94,13 +94,13 @@ Public Class Frm_RappelsMaitre
         'Remplacement de la légende par les champs de Recherche
         If e.KeyData = Keys.Enter Then
         Else
-            FormKeyDown(Me.Controls, 1, sMemChampsRecherche)
+            FormKeyDown(Me.Controls, NB_ChampsRecherche, sMemChampsRecherche)
         End If
     End Sub
 
     Private Sub FrmLst_Gabarit_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
         '        Remplacement de la légende par les champs de Recherche
-        If FormKeyUp(Me.Controls, 1, sMemChampsRecherche) = True Then
+        If FormKeyUp(Me.Controls, NB_ChampsRecherche, sMemChampsRecherche) = True Then
             ' FormKeyUp returns True when the search criteria changed. Only then is the list
             ' queried again with the same header and width setup.
             RefreshIGridRAP(False, False, False, True)
@@ -108,17 +108,17 @@ Public Class Frm_RappelsMaitre
 
     End Sub
 
-    Private Sub iGridCON_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles IGridRAP.KeyUp
+    Private Sub iGridRAP_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles IGridRAP.KeyUp
         ' The grid key and mouse handlers keep the record counter and NoSeqEnCoursRAP in step with
         ' the selection.
         RefreshFeuille()
     End Sub
 
-    Private Sub iGridCON_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles IGridRAP.MouseUp
+    Private Sub iGridRAP_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles IGridRAP.MouseUp
         RefreshFeuille()
     End Sub
 
-    Private Sub iGridCON_CellMouseUp(ByVal sender As Object, ByVal e As TenTec.Windows.iGridLib.iGCellMouseUpEventArgs) Handles IGridRAP.CellMouseUp
+    Private Sub iGridRAP_CellMouseUp(ByVal sender As Object, ByVal e As TenTec.Windows.iGridLib.iGCellMouseUpEventArgs) Handles IGridRAP.CellMouseUp
         RefreshFeuille()
     End Sub
 
@@ -129,7 +129,7 @@ Public Class Frm_RappelsMaitre
 
     Function RetClauseWHERE() As String
 
-        Dim sEtat, Cette, sCritFiltreSpecial As String
+        Dim sEtat, sCritFiltreSpecial As String
 
         sEtat = ""
         sCritFiltreSpecial = ""
@@ -146,11 +146,9 @@ Public Class Frm_RappelsMaitre
         End If
 
         'Pour recherche avec String ajoute cette possibilité
-        RetTexteRech(Me, sTxt_Rech, 1, sChampsRecherche, True, GroupBox1) ' Txt GroupBox1 pour Frm rappelMaitre
+        RetTexteRech(Me, sTxt_Rech, NB_ChampsRecherche, sChampsRecherche, True, GroupBox1) ' Txt GroupBox1 pour Frm rappelMaitre
         ' Retourne la clause WHERE selon les valeurs nécessaires de l'objet
-        Cette = RetClauseWHERESelonRech(sTxt_Rech, 1, sChampsRecherche, sEtat) + sCritFiltreSpecial
-
-        RetClauseWHERE = Cette
+        RetClauseWHERE = RetClauseWHERESelonRech(sTxt_Rech, NB_ChampsRecherche, sChampsRecherche, sEtat) + sCritFiltreSpecial
     End Function
 
     Private Sub btnAjouterRAP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAjouterRAP.Click
@@ -256,7 +254,7 @@ Public Class Frm_RappelsMaitre
                 ' This grid's widths sit in slots 58 and 59 of the width file, so column 1 goes to
                 ' slot 59. Only columns 0 and 1 (NB_ChampsGrid) are stored, and a width change on
                 ' the type column is not saved.
-                gTablFichierLargCol(58 + i) = g5LColFrm_RappelsMaitre(i)
+                gTablFichierLargCol(IndexDepartFichFrm_RappelsMaitre + i) = g5LColFrm_RappelsMaitre(i)
             End If
         Next
 
@@ -533,7 +531,7 @@ Public Class Frm_RappelsMaitre
         Frm_GroupeRappels.ShowDialog()
     End Sub
 
-    Private Sub Frm_Entretiens_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+    Private Sub Frm_RappelsMaitre_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
 
 
         If Me.Visible = True Then
@@ -603,10 +601,10 @@ Public Class Frm_RappelsMaitre
 
         If cms.SourceControl Is IGridRAP Then
             sDGVName = "Frm_RappelsMaitre"
-            ' Must match NB_ChampsGrid: only the first two captions are offered for hiding. If the
-            ' menu came from another control, the name stays empty, the count stays 0, and no
-            ' refresh follows.
-            iTotalCols = 2
+            ' Only the first NBColFrm_RappelsMaitre captions are offered for hiding. If the menu
+            ' came from another control, the name stays empty, the count stays 0, and no refresh
+            ' follows.
+            iTotalCols = NBColFrm_RappelsMaitre
             ReDim sTableauColsNames(iTotalCols - 1)
 
             For i = 0 To iTotalCols - 1
