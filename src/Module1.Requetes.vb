@@ -154,11 +154,11 @@ Partial Module Module1
     ''' </summary>
     Public Function FormatValMoneyDBase(ByVal valeur As String) As String
         Dim i As Integer
-        Dim Propearator As String = ""
-        Dim Notspearator As String = ""
+        Dim sPremierSeparateur As String = ""
+        Dim sSecondSeparateur As String = ""
 
         valeur = Replace(valeur, " ", "")
-        valeur = ConvertNombreValide(valeur).ToString()
+        valeur = ConvertNombreValide(valeur)
         ' Accounting-style parentheses mean a negative amount.
         If Mid(valeur, 1, 1) = "(" And Mid(valeur, Len(valeur), 1) = ")" Then
             valeur = Replace(valeur, "(", "")
@@ -172,15 +172,15 @@ Partial Module Module1
         ' Only the first two separators are noted. When they differ, the first one is taken as
         ' grouping and removed.
         For i = 0 To Len(valeur) - 1
-            If (Mid(valeur, i + 1, 1) = "," Or Mid(valeur, i + 1, 1) = ".") And Propearator = "" Then
-                Propearator = Mid(valeur, i + 1, 1)
-            ElseIf (Mid(valeur, i + 1, 1) = "," Or Mid(valeur, i + 1, 1) = ".") And Notspearator = "" Then
-                Notspearator = Mid(valeur, i + 1, 1)
+            If (Mid(valeur, i + 1, 1) = "," Or Mid(valeur, i + 1, 1) = ".") And sPremierSeparateur = "" Then
+                sPremierSeparateur = Mid(valeur, i + 1, 1)
+            ElseIf (Mid(valeur, i + 1, 1) = "," Or Mid(valeur, i + 1, 1) = ".") And sSecondSeparateur = "" Then
+                sSecondSeparateur = Mid(valeur, i + 1, 1)
             End If
         Next i
-        If Propearator = "," And Notspearator = "." Then
+        If sPremierSeparateur = "," And sSecondSeparateur = "." Then
             valeur = Replace(valeur, ",", "")
-        ElseIf Propearator = "." And Notspearator = "," Then
+        ElseIf sPremierSeparateur = "." And sSecondSeparateur = "," Then
             valeur = Replace(valeur, ".", "")
         End If
         valeur = Replace(valeur, ",", ".")
@@ -194,23 +194,23 @@ Partial Module Module1
     Public Function ConvertNombreValide(ByVal sChaine As String) As String
 
 
-        Dim sInd As Integer
+        Dim iPos As Integer
         Dim iI As Integer
         Dim i As Integer
         Dim sSeparateurDecAttendu As String
-        Dim sSeparateurDecsMilliers As String
+        Dim sSeparateurMilliersAttendu As String
 
         Dim cInfo As NumberFormatInfo = CultureInfo.CurrentCulture.NumberFormat
         sSeparateurDecAttendu = cInfo.NumberDecimalSeparator
-        sSeparateurDecsMilliers = cInfo.NumberGroupSeparator
+        sSeparateurMilliersAttendu = cInfo.NumberGroupSeparator
 
         sChaine = Replace(sChaine, sSymboleMonetaire, "")
 
         ' Each rejected character is swapped for "X", which keeps the length the same while the
         ' loop runs. All of them are removed after the loop.
-        For sInd = 1 To Len(sChaine)
-            If (Not IsNumeric(Mid(sChaine, sInd, 1))) And (Mid(sChaine, sInd, 1) <> ".") And (Mid(sChaine, sInd, 1) <> ",") And (Mid(sChaine, sInd, 1) <> "-") And (Mid(sChaine, sInd, 1) <> "(") And Mid(sChaine, sInd, 1) <> ")" Then
-                sChaine = Replace(sChaine, Mid(sChaine, sInd, 1), "X")
+        For iPos = 1 To Len(sChaine)
+            If (Not IsNumeric(Mid(sChaine, iPos, 1))) And (Mid(sChaine, iPos, 1) <> ".") And (Mid(sChaine, iPos, 1) <> ",") And (Mid(sChaine, iPos, 1) <> "-") And (Mid(sChaine, iPos, 1) <> "(") And Mid(sChaine, iPos, 1) <> ")" Then
+                sChaine = Replace(sChaine, Mid(sChaine, iPos, 1), "X")
             End If
         Next
         sChaine = Replace(sChaine, "X", "")
@@ -234,7 +234,7 @@ DebutRecherche:
         For iI = 1 To Len(sChaine)
             iNbreCarac = 0
             ' Si c'est une virgule, alors...
-            If sSeparateurDecsMilliers = "," And Mid(sChaine, iI, 1) = "," Then
+            If sSeparateurMilliersAttendu = "," And Mid(sChaine, iI, 1) = "," Then
                 Trace.Write(Len(Right(sChaine, Len(sChaine) - iI)))
 
                 ' Digits are counted anywhere after the separator, not only next to it. Once three
@@ -254,7 +254,7 @@ DebutRecherche:
             End If
 
             ' Si c'est un point, alors...
-            If sSeparateurDecsMilliers = "." And Mid(sChaine, iI, 1) = "." Then
+            If sSeparateurMilliersAttendu = "." And Mid(sChaine, iI, 1) = "." Then
                 Trace.Write(Len(Right(sChaine, Len(sChaine) - iI)))
 
                 For i = iI To Len(Right(sChaine, Len(sChaine) - iI)) + iI
@@ -274,14 +274,14 @@ DebutRecherche:
 
         ' The string is put into the current culture's own separators so that IsNumeric below can
         ' read it.
-        If sSeparateurDecsMilliers = "." And sSeparateurDecAttendu = "," Then
+        If sSeparateurMilliersAttendu = "." And sSeparateurDecAttendu = "," Then
             ' Si on trouve "$150,606.000" et que cInfo.NumberGroupSeparator = "." alors
             If InStr(sChaine, ",") < InStr(sChaine, ".") And InStr(sChaine, ",") > 0 Then
                 sChaine = Replace(sChaine, ",", "")
                 sChaine = Replace(sChaine, ".", ",")
             End If
 
-        ElseIf sSeparateurDecsMilliers = "," And sSeparateurDecAttendu = "." Then
+        ElseIf sSeparateurMilliersAttendu = "," And sSeparateurDecAttendu = "." Then
             ' Si on trouve "$150.606,000" et que cInfo.NumberGroupSeparator = "," alors
             If InStr(sChaine, ".") < InStr(sChaine, ",") And InStr(sChaine, ",") > 0 Then
                 sChaine = Replace(sChaine, ".", "")
@@ -289,7 +289,7 @@ DebutRecherche:
 
             End If
 
-        ElseIf sSeparateurDecsMilliers = ChrW(160) And sSeparateurDecAttendu = "," Then
+        ElseIf sSeparateurMilliersAttendu = ChrW(160) And sSeparateurDecAttendu = "," Then
             'Si on trouve "$150 606,000" et que cInfo.NumberGroupSeparator = " " alors
             If InStr(sChaine, ",") < InStr(sChaine, ".") And InStr(sChaine, ",") > 0 Then
                 sChaine = Replace(sChaine, ",", "")
@@ -306,7 +306,7 @@ DebutRecherche:
                 sChaine = Replace(sChaine, ".", ",")
             End If
 
-        ElseIf sSeparateurDecsMilliers = " " And sSeparateurDecAttendu = "." Then
+        ElseIf sSeparateurMilliersAttendu = " " And sSeparateurDecAttendu = "." Then
             'Si on trouve "$150.606,000" et que cInfo.NumberGroupSeparator = " " alors
             If InStr(sChaine, ".") < InStr(sChaine, ",") And InStr(sChaine, ".") > 0 Then
                 sChaine = Replace(sChaine, ".", "")
