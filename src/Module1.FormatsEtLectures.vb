@@ -141,12 +141,12 @@ Partial Module Module1
         Dim i As Integer
 
         While Not System.IO.File.Exists(sFilePathAndName)
-            Dim sTemp2(iNbElementSiFichierExistePas) As String
+            Dim sValeursVides(iNbElementSiFichierExistePas) As String
 
             For i = 0 To iNbElementSiFichierExistePas - 1
-                sTemp2(i) = ""
+                sValeursVides(i) = ""
             Next
-            WriteFile(sFilePathAndName, sTemp2)
+            WriteFile(sFilePathAndName, sValeursVides)
         End While
 
         ObjStreamReader = New System.IO.StreamReader(sFilePathAndName)
@@ -171,7 +171,6 @@ Partial Module Module1
     Public Function VerifSiEnregPeutEtreSupprime(ByVal sRequete As String, Optional ByVal NoSeqEnCoursDeSuppr As Integer = 0, Optional ByVal sTableEnCoursSuppr As String = "", Optional ByVal sChampsAffEnCoursSuppr As String = "", Optional ByVal sChampsNoSeqEnCoursSuppr As String = "", Optional ByVal sTexteDescrTableReference As String = "") As Boolean
 
         Dim FBReader As OleDbDataReader = Nothing
-        Dim FBCmd As New OleDbCommand
         Dim bResult As Boolean
 
         LectureFBReader(FBReader, sRequete)
@@ -396,15 +395,12 @@ Partial Module Module1
         Dim iHeure As Integer
         Dim iMinute As Integer
         Dim iSeconde As Integer
-        Dim iTotalS As Integer
 
         iHeure = Temps.Hour
         iMinute = Temps.Minute
         iSeconde = Temps.Second
 
-        iTotalS = (iHeure * 3600) + (iMinute * 60) + iSeconde
-
-        ConvTimeInt = iTotalS
+        ConvTimeInt = (iHeure * 3600) + (iMinute * 60) + iSeconde
 
     End Function
 
@@ -422,17 +418,11 @@ Partial Module Module1
     ''' 25 hours gives "01:00:00", and 90 minutes gives "01:30:00".
     ''' </summary>
     Public Function ConvIntTime(ByVal H As Integer, ByVal m As Integer, ByVal s As Integer, Optional ByVal TypeTemps24hres As Boolean = False) As String
-        Dim ParamH As Integer
-        Dim ParamMi As Integer
-        Dim ParamS As Integer
         Dim sTime As String
-        ParamH = H
-        ParamMi = m
-        ParamS = s
         sTime = "00:00:00"
-        sTime = Format(DateAdd("h", ParamH, sTime), "HH:mm:ss")
-        sTime = Format(DateAdd("n", ParamMi, sTime), "HH:mm:ss")
-        sTime = Format(DateAdd("s", ParamS, sTime), "HH:mm:ss")
+        sTime = Format(DateAdd("h", H, sTime), "HH:mm:ss")
+        sTime = Format(DateAdd("n", m, sTime), "HH:mm:ss")
+        sTime = Format(DateAdd("s", s, sTime), "HH:mm:ss")
 
         ConvIntTime = sTime
 
