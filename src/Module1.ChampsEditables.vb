@@ -71,16 +71,16 @@ Partial Module Module1
                 Next DateTimePck
             End If
             If FenetreAppelante.sTypeControleChampsEditable(NuChpEdit) = "maskeditbox" Then
-                For Each MaskedTextBox1 As MaskedTextBox In FenetreAppelante.MaskEditBoxes
-                    If MaskedTextBox1.Name = "MaskEditBox" & NuChpEdit.ToString Then
+                For Each MskBox As MaskedTextBox In FenetreAppelante.MaskEditBoxes
+                    If MskBox.Name = "MaskEditBox" & NuChpEdit.ToString Then
                         Select Case (FenetreAppelante.sTypeChampsEditable(NuChpEdit))
                             Case "date"
-                                FenetreAppelante.sValEnCoursChampsEditable(NuChpEdit) = If(IsDate(MaskedTextBox1.Text), FormatDateDBase(CType(MaskedTextBox1.Text, DateTime), "d"), "NULL")
+                                FenetreAppelante.sValEnCoursChampsEditable(NuChpEdit) = If(IsDate(MskBox.Text), FormatDateDBase(CType(MskBox.Text, DateTime), "d"), "NULL")
                             Case "texte"
-                                FenetreAppelante.sValEnCoursChampsEditable(NuChpEdit) = "'" & CheckApos(MaskedTextBox1.Text) & "'"
+                                FenetreAppelante.sValEnCoursChampsEditable(NuChpEdit) = "'" & CheckApos(MskBox.Text) & "'"
                         End Select
                     End If
-                Next MaskedTextBox1
+                Next MskBox
             End If
             If FenetreAppelante.sTypeControleChampsEditable(NuChpEdit) = "case_a_cocher" Then
                 For Each ChkBox As CheckBox In FenetreAppelante.CasesACocher
@@ -106,8 +106,6 @@ Partial Module Module1
                 Next ChkBox
             End If
             If FenetreAppelante.sTypeControleChampsEditable(NuChpEdit) Like "boutons_radio*" Then
-                Dim i As Integer
-                i = NuChpEdit
                 For Each GrpBox As GroupBox In FenetreAppelante.GroupBoxes
                     If GrpBox.Name = "GroupBox" & NuChpEdit.ToString Then
                         For Each RadButton As RadioButton In FenetreAppelante.BoutonsRadio
