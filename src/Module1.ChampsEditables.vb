@@ -111,8 +111,8 @@ Partial Module Module1
                         For Each RadButton As RadioButton In FenetreAppelante.BoutonsRadio
                             If RadButton.Checked = True And RadButton.Name Like "RadioButton" & NuChpEdit.ToString & "_*" Then
 
-                                If Val(Mid(RadButton.Name, NBColonneDeSpareParGrid, 2)).ToString > 0 Then
-                                    FenetreAppelante.sValEnCoursChampsEditable(NuChpEdit) = Val(Mid(RadButton.Name, NBColonneDeSpareParGrid, 2)).ToString
+                                If Val(Mid(RadButton.Name, 14, 2)).ToString > 0 Then
+                                    FenetreAppelante.sValEnCoursChampsEditable(NuChpEdit) = Val(Mid(RadButton.Name, 14, 2)).ToString
 
                                 Else
 
