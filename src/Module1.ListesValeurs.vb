@@ -36,7 +36,7 @@ Partial Module Module1
 
     Function RetListeValuesUPDATE(ByVal FeuilleAppelante As Object, ByVal sChampsEditable As Array, ByVal NB_ChampsEditable As Integer, ByVal NB_ChampsSpeciaux As Integer, ByVal sTypeChampsEditable As Array, ByVal sValEnCoursChampsEditable As Array, ByVal sValChampsSpeciaux As Array, ByVal sNomChampsSpeciaux As Array) As String
 
-        Dim i As Integer, ValChampsAInserer As String = "", champsEnCours As String = ""
+        Dim i As Integer, ValChampsAInserer As String = ""
 
         'REMARQUE  avant chaque UPDATE ou INSERT, il y a un appel a une procedure remplissant une Array contenant les valeurs de champsEditables
 
@@ -57,7 +57,6 @@ Partial Module Module1
         End If
 
         'gestion champs speciaux
-        champsEnCours = ""
         If NB_ChampsSpeciaux > 0 Then
             ValChampsAInserer = ValChampsAInserer & ","
 
@@ -81,7 +80,7 @@ Partial Module Module1
 
     Function RetListeValuesUPDATE_GestionNULL(ByVal FeuilleAppelante As Object, ByVal sChampsEditable As Array, ByVal NB_ChampsEditable As Integer, ByVal NB_ChampsSpeciaux As Integer, ByVal sTypeChampsEditable As Array, ByVal sValEnCoursChampsEditable As Array, ByVal sValChampsSpeciaux As Array, ByVal sNomChampsSpeciaux As Array) As String
 
-        Dim i As Integer, ValChampsAInserer As String = "", champsEnCours As String = ""
+        Dim i As Integer, ValChampsAInserer As String = ""
 
         'REMARQUE  avant chaque UPDATE ou INSERT, il y a un appel a une procedure remplissant une Array contenant les valeurs de champsEditables
 
@@ -104,7 +103,6 @@ Partial Module Module1
         End If
 
         'gestion champs speciaux
-        champsEnCours = ""
         If NB_ChampsSpeciaux > 0 Then
             ValChampsAInserer = ValChampsAInserer & ","
 
