@@ -351,46 +351,46 @@ ExitRech:
         'iCmbPerMois (entier) = le mois sélectionnée dans le combobox de période par mois
         'iCmbPerMoisAnnee = l'année du mois selectionnée dans le combobox de période par mois
 
-        Dim dateTmp As Date
-        Dim dateTmp2 As Date
-        Dim dateTmp0 As Date
-        Dim dateTmp20 As Date
-        Dim dateTmp21 As Date
+        Dim DatePremierJourDuMois As Date
+        Dim DateDebutAnneeFiscale As Date
+        Dim DateDebutAnnee As Date
+        Dim DateFinAnnee As Date
+        Dim DateFinAnneeFiscale As Date
         Dim NbJoursDansLeMois As Integer
         Dim DateDernierJourDuMois As Date
-        Dim iMoisFiscalDebut As String
-        Dim iJourFiscalDebut As String
+        Dim sMoisFiscalDebut As String
+        Dim sJourFiscalDebut As String
 
-        iMoisFiscalDebut = "05"
-        iJourFiscalDebut = "01"
-        dateTmp = CDate(iCmbPerMoisAnnee.ToString & "-" & iCmbPerMois.ToString & "-" & "01")
+        sMoisFiscalDebut = "05"
+        sJourFiscalDebut = "01"
+        DatePremierJourDuMois = CDate(iCmbPerMoisAnnee.ToString & "-" & iCmbPerMois.ToString & "-" & "01")
 
-        NbJoursDansLeMois = System.DateTime.DaysInMonth(dateTmp.Year, dateTmp.Month)
-        DateDernierJourDuMois = dateTmp.AddDays(NbJoursDansLeMois - dateTmp.Day)
+        NbJoursDansLeMois = System.DateTime.DaysInMonth(DatePremierJourDuMois.Year, DatePremierJourDuMois.Month)
+        DateDernierJourDuMois = DatePremierJourDuMois.AddDays(NbJoursDansLeMois - DatePremierJourDuMois.Day)
 
-        dateTmp0 = CDate(iCmbAnnee.ToString & "-" & "01" & "-" & "01")
-        dateTmp20 = CDate(iCmbAnnee.ToString & "-" & "12" & "-" & "31")
-        ' The fiscal year of the selected year starts on iMoisFiscalDebut/iJourFiscalDebut and ends the day before a year later.
-        dateTmp2 = CDate(iCmbAnnee.ToString & "-" & iMoisFiscalDebut & "-" & iJourFiscalDebut)
-        dateTmp21 = dateTmp2.AddYears(1).AddDays(-1)
+        DateDebutAnnee = CDate(iCmbAnnee.ToString & "-" & "01" & "-" & "01")
+        DateFinAnnee = CDate(iCmbAnnee.ToString & "-" & "12" & "-" & "31")
+        ' The fiscal year of the selected year starts on sMoisFiscalDebut/sJourFiscalDebut and ends the day before a year later.
+        DateDebutAnneeFiscale = CDate(iCmbAnnee.ToString & "-" & sMoisFiscalDebut & "-" & sJourFiscalDebut)
+        DateFinAnneeFiscale = DateDebutAnneeFiscale.AddYears(1).AddDays(-1)
 
         If sNomChampsDateFin = "" Then
             If iPerSelectionnee = 1 Then
-                sReqPeriode = " AND " & sNomChampsDate & " >= " & FormatDateDBase(dateTmp0, "d") & " AND " & sNomChampsDate & " < " & FormatDateDBase(dateTmp20.AddDays(1), "d") & " "
+                sReqPeriode = " AND " & sNomChampsDate & " >= " & FormatDateDBase(DateDebutAnnee, "d") & " AND " & sNomChampsDate & " < " & FormatDateDBase(DateFinAnnee.AddDays(1), "d") & " "
                 sTexteReqPeriode = ml_string(480, "Année : ") & iCmbAnnee.ToString
 
 
             ElseIf iPerSelectionnee = 2 Then
-                sReqPeriode = " AND " & sNomChampsDate & " >= " & FormatDateDBase(dateTmp, "d") & " AND " & sNomChampsDate & " < " & FormatDateDBase(DateDernierJourDuMois.AddDays(1), "d") & ""
-                sTexteReqPeriode = ml_string(481, "Mois : ") & Format(dateTmp, "d").ToString
+                sReqPeriode = " AND " & sNomChampsDate & " >= " & FormatDateDBase(DatePremierJourDuMois, "d") & " AND " & sNomChampsDate & " < " & FormatDateDBase(DateDernierJourDuMois.AddDays(1), "d") & ""
+                sTexteReqPeriode = ml_string(481, "Mois : ") & Format(DatePremierJourDuMois, "d").ToString
 
             ElseIf iPerSelectionnee = 3 Then
                 sReqPeriode = " AND " & sNomChampsDate & " >= " & FormatDateDBase(DatePerDebut, "d") & " AND " & sNomChampsDate & " < " & FormatDateDBase(DatePerFin.AddDays(1), "d") & " "
                 sTexteReqPeriode = ml_string(482, "Période : ") & Format(DatePerDebut, "d").ToString & " au " & Format(DatePerFin, "d").ToString
 
             ElseIf iPerSelectionnee = 5 Then
-                sReqPeriode = " AND " & sNomChampsDate & " BETWEEN " & FormatDateDBase(dateTmp2, "d") & " AND " & FormatDateDBase(dateTmp21, "d") & " "
-                sTexteReqPeriode = ml_string(483, "Année fiscale : ") & Format(dateTmp2, "d").ToString & " au " & Format(dateTmp21, "d").ToString
+                sReqPeriode = " AND " & sNomChampsDate & " BETWEEN " & FormatDateDBase(DateDebutAnneeFiscale, "d") & " AND " & FormatDateDBase(DateFinAnneeFiscale, "d") & " "
+                sTexteReqPeriode = ml_string(483, "Année fiscale : ") & Format(DateDebutAnneeFiscale, "d").ToString & " au " & Format(DateFinAnneeFiscale, "d").ToString
 
 
             ElseIf iPerSelectionnee = 6 Then
@@ -407,15 +407,15 @@ ExitRech:
             End If
         Else
             If iPerSelectionnee = 1 Then
-                sReqPeriode = " AND (" & sNomChampsDate & " BETWEEN " & FormatDateDBase(dateTmp0, "d") & " AND " & FormatDateDBase(dateTmp20.AddDays(1), "d") & _
-                              " OR " & sNomChampsDateFin & " BETWEEN " & FormatDateDBase(dateTmp0, "d") & " AND " & FormatDateDBase(dateTmp20.AddDays(1), "d") & ") "
+                sReqPeriode = " AND (" & sNomChampsDate & " BETWEEN " & FormatDateDBase(DateDebutAnnee, "d") & " AND " & FormatDateDBase(DateFinAnnee.AddDays(1), "d") & _
+                              " OR " & sNomChampsDateFin & " BETWEEN " & FormatDateDBase(DateDebutAnnee, "d") & " AND " & FormatDateDBase(DateFinAnnee.AddDays(1), "d") & ") "
                 sTexteReqPeriode = ml_string(480, "Année : ") & iCmbAnnee.ToString
 
 
             ElseIf iPerSelectionnee = 2 Then
-                sReqPeriode = " AND (" & sNomChampsDate & " BETWEEN " & FormatDateDBase(dateTmp, "d") & " AND " & FormatDateDBase(DateDernierJourDuMois.AddDays(1), "d") & _
-                              " OR " & sNomChampsDateFin & " BETWEEN " & FormatDateDBase(dateTmp, "d") & " AND " & FormatDateDBase(DateDernierJourDuMois.AddDays(1), "d") & ") "
-                sTexteReqPeriode = ml_string(481, "Mois : ") & Format(dateTmp, "d").ToString
+                sReqPeriode = " AND (" & sNomChampsDate & " BETWEEN " & FormatDateDBase(DatePremierJourDuMois, "d") & " AND " & FormatDateDBase(DateDernierJourDuMois.AddDays(1), "d") & _
+                              " OR " & sNomChampsDateFin & " BETWEEN " & FormatDateDBase(DatePremierJourDuMois, "d") & " AND " & FormatDateDBase(DateDernierJourDuMois.AddDays(1), "d") & ") "
+                sTexteReqPeriode = ml_string(481, "Mois : ") & Format(DatePremierJourDuMois, "d").ToString
 
             ElseIf iPerSelectionnee = 3 Then
                 sReqPeriode = " AND (" & sNomChampsDate & " BETWEEN " & FormatDateDBase(DatePerDebut, "d") & " AND " & FormatDateDBase(DatePerFin.AddDays(1), "d") & _
