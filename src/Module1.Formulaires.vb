@@ -278,21 +278,21 @@ ExitRech:
         iNBChampsIGridRows = dgv.SelectedRows.Count
         If dgv.SelectedRows.Count <= 0 Then
             'Dans le cas des rubriques, aucun produit ne sera associé, donc on aura 0 row
-            sReqItem = " AND " & sNomChamps.ToString & " = 999999 "
+            sReqItem = " AND " & sNomChamps & " = 999999 "
             sTexteReqItem = sNomChampsLong & ml_string(478, " : Aucun")
         Else
             sReqItem = RetReqListeValIGrid(dgv, NB_ChampsGrid)
 
             If sReqItem = "" And bSelTous = False Then
-                sReqItem = " AND " & sNomChamps.ToString & " = 999999 "
+                sReqItem = " AND " & sNomChamps & " = 999999 "
                 sTexteReqItem = sNomChampsLong & ml_string(478, " : Aucun")
             Else
                 sTexteReqItem = sNomChampsLong & " : " & Mid(RetReqListeValIGrid(dgv, iNoChampsTexte), 2)
                 If sReqItem = "" Then
-                    sReqItem = " AND " & sNomChamps.ToString & " = 999999 "
+                    sReqItem = " AND " & sNomChamps & " = 999999 "
                     sTexteReqItem = sNomChampsLong & ml_string(478, " : Aucun")
                 Else
-                    sReqItem = Replace(sReqItem, ",", " OR " & sNomChamps.ToString & " = ")
+                    sReqItem = Replace(sReqItem, ",", " OR " & sNomChamps & " = ")
                     sReqItem = " AND (" & Mid(sReqItem, 4, Len(sReqItem) - 3) & ") "
                 End If
                 If bSelTous = True Then
@@ -382,15 +382,15 @@ ExitRech:
 
             ElseIf iPerSelectionnee = 2 Then
                 sReqPeriode = " AND " & sNomChampsDate & " >= " & FormatDateDBase(DatePremierJourDuMois, "d") & " AND " & sNomChampsDate & " < " & FormatDateDBase(DateDernierJourDuMois.AddDays(1), "d") & ""
-                sTexteReqPeriode = ml_string(481, "Mois : ") & Format(DatePremierJourDuMois, "d").ToString
+                sTexteReqPeriode = ml_string(481, "Mois : ") & Format(DatePremierJourDuMois, "d")
 
             ElseIf iPerSelectionnee = 3 Then
                 sReqPeriode = " AND " & sNomChampsDate & " >= " & FormatDateDBase(DatePerDebut, "d") & " AND " & sNomChampsDate & " < " & FormatDateDBase(DatePerFin.AddDays(1), "d") & " "
-                sTexteReqPeriode = ml_string(482, "Période : ") & Format(DatePerDebut, "d").ToString & " au " & Format(DatePerFin, "d").ToString
+                sTexteReqPeriode = ml_string(482, "Période : ") & Format(DatePerDebut, "d") & " au " & Format(DatePerFin, "d")
 
             ElseIf iPerSelectionnee = 5 Then
                 sReqPeriode = " AND " & sNomChampsDate & " BETWEEN " & FormatDateDBase(DateDebutAnneeFiscale, "d") & " AND " & FormatDateDBase(DateFinAnneeFiscale, "d") & " "
-                sTexteReqPeriode = ml_string(483, "Année fiscale : ") & Format(DateDebutAnneeFiscale, "d").ToString & " au " & Format(DateFinAnneeFiscale, "d").ToString
+                sTexteReqPeriode = ml_string(483, "Année fiscale : ") & Format(DateDebutAnneeFiscale, "d") & " au " & Format(DateFinAnneeFiscale, "d")
 
 
             ElseIf iPerSelectionnee = 6 Then
@@ -415,12 +415,12 @@ ExitRech:
             ElseIf iPerSelectionnee = 2 Then
                 sReqPeriode = " AND (" & sNomChampsDate & " BETWEEN " & FormatDateDBase(DatePremierJourDuMois, "d") & " AND " & FormatDateDBase(DateDernierJourDuMois.AddDays(1), "d") & _
                               " OR " & sNomChampsDateFin & " BETWEEN " & FormatDateDBase(DatePremierJourDuMois, "d") & " AND " & FormatDateDBase(DateDernierJourDuMois.AddDays(1), "d") & ") "
-                sTexteReqPeriode = ml_string(481, "Mois : ") & Format(DatePremierJourDuMois, "d").ToString
+                sTexteReqPeriode = ml_string(481, "Mois : ") & Format(DatePremierJourDuMois, "d")
 
             ElseIf iPerSelectionnee = 3 Then
                 sReqPeriode = " AND (" & sNomChampsDate & " BETWEEN " & FormatDateDBase(DatePerDebut, "d") & " AND " & FormatDateDBase(DatePerFin.AddDays(1), "d") & _
                               " OR " & sNomChampsDateFin & " BETWEEN " & FormatDateDBase(DatePerDebut, "d") & " AND " & FormatDateDBase(DatePerFin.AddDays(1), "d") & ") "
-                sTexteReqPeriode = ml_string(482, "Période : ") & Format(DatePerDebut, "d").ToString & " au " & Format(DatePerFin, "d").ToString
+                sTexteReqPeriode = ml_string(482, "Période : ") & Format(DatePerDebut, "d") & " au " & Format(DatePerFin, "d")
 
             Else
                 sReqPeriode = " "
