@@ -16,7 +16,7 @@ Partial Module Module1
 
         Dim oRead As OleDbDataReader = Nothing
         Dim sNomComplet As String
-        Dim iSendmailRetourne As Boolean = True
+        Dim bSendmailRetourne As Boolean = True
 
         ' The recipient is checked first. When NoEmpl is given, the error message names the
         ' employee looked up by that number.
@@ -30,10 +30,10 @@ Partial Module Module1
             Else
                 MsgBox(MLString.ml_string(493, "Le message n'a pu être envoyé car l'adresse du destinataire est invalide."), MsgBoxStyle.Exclamation)
             End If
-            iSendmailRetourne = False
+            bSendmailRetourne = False
         ElseIf Not IsValidEmail(sFrom) Then
             MsgBox(MLString.ml_string(494, "Le message n'a pas pu être envoyé car l'adresse de l'envoyeur est invalide. Vérifiez les paramètres de votre serveur de messagerie en vous rendant dans la fenêtre des paramètres via le menu 'Configuration - Paramètres globaux'."), MsgBoxStyle.Exclamation)
-            iSendmailRetourne = False
+            bSendmailRetourne = False
         Else
             Try
                 Using oMsg As MailMessage = New MailMessage(sFrom, sTo, sSubject, sMsg), oClientMail As SmtpClient = New SmtpClient(sMailServer)
@@ -46,14 +46,14 @@ Partial Module Module1
                 MsgBox(MLString.ml_string(495, "Le message n'a pas pu être envoyé au destinataire ") & sTo & MLString.ml_string(496, " car : ") & Fmt_Ex.Message, MsgBoxStyle.Exclamation)
             Catch SMTP_Ex As System.Net.Mail.SmtpException
                 MsgBox(SMTP_Ex.Message & MLString.ml_string(497, ". Vérifiez les paramètres de votre serveur de messagerie en vous rendant dans la fenêtre des paramètres via le menu 'Configuration - Paramètres globaux'."), MsgBoxStyle.Exclamation)
-                iSendmailRetourne = False
+                bSendmailRetourne = False
             Catch Ex As Exception
                 MsgBox(Ex.Message & MLString.ml_string(497, ". Vérifiez les paramètres de votre serveur de messagerie en vous rendant dans la fenêtre des paramètres via le menu 'Configuration - Paramètres globaux'."), MsgBoxStyle.Exclamation)
-                iSendmailRetourne = False
+                bSendmailRetourne = False
             End Try
         End If
 
-        Return iSendmailRetourne
+        Return bSendmailRetourne
 
     End Function
 
