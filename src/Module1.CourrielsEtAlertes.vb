@@ -157,7 +157,6 @@ Partial Module Module1
     Sub UpdateAlertes(Optional ByVal NoContact As Integer = 0)
 
         Dim oRead As OleDbDataReader = Nothing
-        Dim oRead2 As OleDbDataReader = Nothing
         Dim iEtatRappel As Integer
         Dim sqlContactsRappel As String
 
@@ -231,17 +230,16 @@ Partial Module Module1
         Dim dDateDerniereMAJAlertes As Date
         Dim iNbContacts As Integer
         Dim oRead As OleDbDataReader = Nothing
-        Dim oRead2 As OleDbDataReader = Nothing
 
         ' The result is 1 only when the daily pass ran, the check was requested and unread alerts
         ' exist. Otherwise it is 0, even if unread alerts exist on a day already updated.
         MAJQuotidienneAlertes = 0
 
         'Lecture de la date de la dernière mise à jour des alertes d'entretiens
-        LectureFBReader(oRead2, "SELECT rcDateDerniereMAJAlertes FROM REGLESCOMPIL", FbConnResUpdateAlertes)
-        oRead2.Read()
-        dDateDerniereMAJAlertes = oRead2.GetDateTime(0)
-        oRead2.Close()
+        LectureFBReader(oRead, "SELECT rcDateDerniereMAJAlertes FROM REGLESCOMPIL", FbConnResUpdateAlertes)
+        oRead.Read()
+        dDateDerniereMAJAlertes = oRead.GetDateTime(0)
+        oRead.Close()
 
         FbConnResUpdateAlertes.Close()
 
@@ -262,17 +260,17 @@ Partial Module Module1
             Frm_PrgBar.ProgressBar1.Value = 0
 
             'Parcours des contacts actifs
-            LectureFBReader(oRead2, "SELECT ctNoSeq FROM Contact WHERE ctInactif = 0", FbConnResUpdateAlertes)
-            While oRead2.Read()
+            LectureFBReader(oRead, "SELECT ctNoSeq FROM Contact WHERE ctInactif = 0", FbConnResUpdateAlertes)
+            While oRead.Read()
 
-                UpdateAlertes(oRead2.GetInt32(0))
+                UpdateAlertes(oRead.GetInt32(0))
 
                 Frm_PrgBar.ProgressBar1.Value += 1
                 Frm_PrgBar.Refresh()
 
             End While
 
-            oRead2.Close()
+            oRead.Close()
 
             FbConnResUpdateAlertes.Close()
 
@@ -281,12 +279,12 @@ Partial Module Module1
             ExecuteQuery("UPDATE REGLESCOMPIL SET rcDateDerniereMAJAlertes = " & FormatDateDBase(Date.Today, "d"))
 
             If bVerifSiAlerteNonLuExiste Then
-                LectureFBReader(oRead2, "SELECT COUNT(alNoSeq) FROM Alertes WHERE alLu = 0", FbConnResUpdateAlertes)
-                oRead2.Read()
-                If oRead2.GetInt32(0) > 0 Then
+                LectureFBReader(oRead, "SELECT COUNT(alNoSeq) FROM Alertes WHERE alLu = 0", FbConnResUpdateAlertes)
+                oRead.Read()
+                If oRead.GetInt32(0) > 0 Then
                     MAJQuotidienneAlertes = 1
                 End If
-                oRead2.Close()
+                oRead.Close()
 
                 FbConnResUpdateAlertes.Close()
             End If
