@@ -177,10 +177,10 @@ Partial Module Module1
     Public g1LColFrm_MainGridCON(IndexDepartFichFrm_MainGridCOM - 1) As Integer
     Public g2LColFrm_MainGridCOM(NBColFrm_MainGridCOM + 13) As Integer
     Public g3LColFrm_MainGridCR(NBColFrm_MainGridCR + 13) As Integer
-    Public g4LColFrm_Courriels(NBColFrm_MainGridCON - 1) As Integer
-    Public g5LColFrm_RappelsMaitre(NBColFrm_MainGridCON - 1) As Integer
+    Public g4LColFrm_Courriels(NBColFrm_Courriels + 13) As Integer
+    Public g5LColFrm_RappelsMaitre(NBColFrm_RappelsMaitre + 13) As Integer
     Public g6LColFrm_ListeRappelsGridListesRappels(NBColFrm_ListeRappelsGridListesRappels + 13) As Integer
-    Public g7LColFrm_ListeRappelsGridRappels(NBColFrm_MainGridCON - 1) As Integer
+    Public g7LColFrm_ListeRappelsGridRappels(NBColFrm_ListeRappelsGridRappels + 13) As Integer
     Public g8LColFrm_Alertes(NBColFrm_Alertes + 13) As Integer
     Public g9LColFrm_Commandes(NBColFrm_Commandes + 13) As Integer
     Public g10LColFrm_Revenus(NBColFrm_Revenus + 13) As Integer
@@ -194,10 +194,10 @@ Partial Module Module1
     Public g1AffColFrm_MainGridCON(IndexDepartFichFrm_MainGridCOM - 1) As Integer
     Public g2AffColFrm_MainGridCOM(NBColFrm_MainGridCOM + 13) As Integer
     Public g3AffColFrm_MainGridCR(NBColFrm_MainGridCR + 13) As Integer
-    Public g4AffColFrm_Courriels(NBColFrm_MainGridCON - 1) As Integer
-    Public g5AffColFrm_RappelsMaitre(NBColFrm_MainGridCON - 1) As Integer
+    Public g4AffColFrm_Courriels(NBColFrm_Courriels + 13) As Integer
+    Public g5AffColFrm_RappelsMaitre(NBColFrm_RappelsMaitre + 13) As Integer
     Public g6AffColFrm_ListeRappelsGridListesRappels(NBColFrm_ListeRappelsGridListesRappels + 13) As Integer
-    Public g7AffColFrm_ListeRappelsGridRappels(NBColFrm_MainGridCON - 1) As Integer
+    Public g7AffColFrm_ListeRappelsGridRappels(NBColFrm_ListeRappelsGridRappels + 13) As Integer
     Public g8AffColFrm_Alertes(NBColFrm_Alertes + 13) As Integer
     Public g9AffColFrm_Commandes(NBColFrm_Commandes + 13) As Integer
     Public g10AffColFrm_Revenus(NBColFrm_Revenus + 13) As Integer
