@@ -499,13 +499,9 @@ Partial Module Module1
 
     Public Function CheckApos(ByVal strAVerifier As String) As String
 
-        Dim strReponse As String = "" 'STRING A RETOURNER
-
         ' Doubles each single quote so the text can sit inside an SQL string literal, e.g. O'Neil
         ' becomes O''Neil.
-        strReponse = Replace(strAVerifier, "'", "''")
-
-        Return strReponse
+        Return Replace(strAVerifier, "'", "''")
 
     End Function
 
