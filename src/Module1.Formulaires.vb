@@ -236,24 +236,21 @@ ExitRech:
     Public Function RetReqListeValIGrid(ByVal Grid As iGrid, ByVal ColARetourner As Integer, Optional ByVal NoColCaseACocher As Integer = -1) As String
         Dim sValeurARetourner As String = ""
         Dim iRow As Integer
-        Dim lsiG As New List(Of iGrid)
-        lsiG.Clear()
-        lsiG.Add(Grid)
-        For iRow = 0 To lsiG(0).Rows.Count - 1
+        For iRow = 0 To Grid.Rows.Count - 1
             If NoColCaseACocher = -1 Then
                 'Aucune case à cocher : récupérer la valeur des rows sélectionnées
-                If lsiG(0).Rows(iRow).Selected Then
-                    If lsiG(0).Rows(iRow).Cells(ColARetourner).Value.ToString <> "" Then
+                If Grid.Rows(iRow).Selected Then
+                    If Grid.Rows(iRow).Cells(ColARetourner).Value.ToString <> "" Then
 
-                        sValeurARetourner = sValeurARetourner & ", " & lsiG(0).Rows(iRow).Cells(ColARetourner).Value.ToString
+                        sValeurARetourner = sValeurARetourner & ", " & Grid.Rows(iRow).Cells(ColARetourner).Value.ToString
                     End If
 
                 End If
             Else
                 'Avec case à cocher : Si la case à cocher est cochée, récupérer la valeur
-                If lsiG(0).Rows(iRow).Cells(NoColCaseACocher).Value IsNot DBNull.Value Then
-                    If CInt(lsiG(0).Rows(iRow).Cells(NoColCaseACocher).Value) = 1 Then
-                        sValeurARetourner = sValeurARetourner & ", " & lsiG(0).Rows(iRow).Cells(ColARetourner).Value.ToString
+                If Grid.Rows(iRow).Cells(NoColCaseACocher).Value IsNot DBNull.Value Then
+                    If CInt(Grid.Rows(iRow).Cells(NoColCaseACocher).Value) = 1 Then
+                        sValeurARetourner = sValeurARetourner & ", " & Grid.Rows(iRow).Cells(ColARetourner).Value.ToString
                     End If
                 End If
             End If

@@ -512,22 +512,18 @@ Partial Module Module1
 	''' </summary>
 	Public Function RetReqListeValGrid(ByVal Grid As Windows.Forms.DataGridView, ByVal ColARetourner As Integer) As String
 
-		Dim No As Integer 'INDEX DES GRID
-		Dim Grids As List(Of DataGridView)
+		Dim iRow As Integer
 		Dim cReponse As String = "" 'CHAINE A RETOURNER
-		Grids = New List(Of DataGridView)
-		Grids.Clear()
-		Grids.Add(Grid)
 
 		' Rows are walked in index order, so the output follows grid order rather than the order
 		' of selection.
-		For No = 0 To Grids(0).Rows.Count - 1
+		For iRow = 0 To Grid.Rows.Count - 1
 
-			If Grids(0).Rows(No).Selected = True Then
+			If Grid.Rows(iRow).Selected = True Then
 
 				' A selected row whose cell Value is Nothing, such as the new-row placeholder,
 				' throws a NullReferenceException on ToString.
-				cReponse = cReponse & ", " & Grids(0).Rows(No).Cells(ColARetourner).Value.ToString()
+				cReponse = cReponse & ", " & Grid.Rows(iRow).Cells(ColARetourner).Value.ToString()
 
 			End If
 
