@@ -203,49 +203,49 @@ Partial Module Module1
     ''' still open on the same connection stops working. A caller must be done with the previous
     ''' reader from a given connection before asking for a new one.
     ''' </summary>
-    Public Sub LectureFBReader(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal mConn As OleDbConnection = Nothing)
-        If mConn Is Nothing Then
-            mConn = SQLConn
+    Public Sub LectureFBReader(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal oConn As OleDbConnection = Nothing)
+        If oConn Is Nothing Then
+            oConn = SQLConn
         End If
 
         ' Close on a connection that is already closed raises no error, so this is safe on the
         ' first call.
-        mConn.Close()
+        oConn.Close()
         ' The shared connection string is filled in on first use.
-        If mConn.ConnectionString = "" Then
-            mConn.ConnectionString = ConnStr
+        If oConn.ConnectionString = "" Then
+            oConn.ConnectionString = ConnStr
         End If
 
         Dim FBCmd As New OleDbCommand
 
-        If mConn.State = ConnectionState.Closed Then
-            mConn.Open()
+        If oConn.State = ConnectionState.Closed Then
+            oConn.Open()
         End If
 
-        FBCmd = mConn.CreateCommand
-        FBCmd.Transaction = mConn.BeginTransaction
+        FBCmd = oConn.CreateCommand
+        FBCmd.Transaction = oConn.BeginTransaction
         FBCmd.CommandText = sRequete
         gsQueryEnCours = sRequete
         ReaderFB = FBCmd.ExecuteReader
     End Sub
-    Public Sub LectureFBReaderResRetUneVal(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal mConn As OleDbConnection = Nothing)
-        If mConn Is Nothing Then
-            mConn = SQLConn
+    Public Sub LectureFBReaderResRetUneVal(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal oConn As OleDbConnection = Nothing)
+        If oConn Is Nothing Then
+            oConn = SQLConn
         End If
 
-        mConn.Close()
-        If mConn.ConnectionString = "" Then
-            mConn.ConnectionString = ConnStr
+        oConn.Close()
+        If oConn.ConnectionString = "" Then
+            oConn.ConnectionString = ConnStr
         End If
 
         Dim FBCmd As New OleDbCommand
 
-        If mConn.State = ConnectionState.Closed Then
-            mConn.Open()
+        If oConn.State = ConnectionState.Closed Then
+            oConn.Open()
         End If
 
-        FBCmd = mConn.CreateCommand
-        FBCmd.Transaction = mConn.BeginTransaction
+        FBCmd = oConn.CreateCommand
+        FBCmd.Transaction = oConn.BeginTransaction
         FBCmd.CommandText = sRequete
         gsQueryEnCours = sRequete
         ReaderFB = FBCmd.ExecuteReader
@@ -254,115 +254,115 @@ Partial Module Module1
     ''' <summary>
     ''' A reader taken here from SQLConn2 stays open across calls to LectureFBReader.
     ''' </summary>
-    Public Sub LectureFBReader2(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal mConn As OleDbConnection = Nothing)
-        If mConn Is Nothing Then
-            mConn = SQLConn2
+    Public Sub LectureFBReader2(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal oConn As OleDbConnection = Nothing)
+        If oConn Is Nothing Then
+            oConn = SQLConn2
         End If
 
-        mConn.Close()
+        oConn.Close()
 
-        If mConn.ConnectionString = "" Then
-            mConn.ConnectionString = ConnStr
+        If oConn.ConnectionString = "" Then
+            oConn.ConnectionString = ConnStr
         End If
 
         Dim FBCmd As New OleDbCommand
 
-        If mConn.State = ConnectionState.Closed Then
-            mConn.Open()
+        If oConn.State = ConnectionState.Closed Then
+            oConn.Open()
         End If
-        FBCmd = mConn.CreateCommand
-        FBCmd.Transaction = mConn.BeginTransaction()
+        FBCmd = oConn.CreateCommand
+        FBCmd.Transaction = oConn.BeginTransaction()
         FBCmd.CommandText = sRequete
         gsQueryEnCours = sRequete
         ReaderFB = FBCmd.ExecuteReader
     End Sub
-    Public Sub LectureFBReader3(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal mConn As OleDbConnection = Nothing)
-        If mConn Is Nothing Then
-            mConn = SQLConn3
+    Public Sub LectureFBReader3(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal oConn As OleDbConnection = Nothing)
+        If oConn Is Nothing Then
+            oConn = SQLConn3
         End If
 
-        mConn.Close()
+        oConn.Close()
 
-        If mConn.ConnectionString = "" Then
-            mConn.ConnectionString = ConnStr
-        End If
-
-        Dim FBCmd As New OleDbCommand
-
-        If mConn.State = ConnectionState.Closed Then
-            mConn.Open()
-        End If
-        FBCmd = mConn.CreateCommand
-        FBCmd.Transaction = mConn.BeginTransaction()
-        FBCmd.CommandText = sRequete
-        gsQueryEnCours = sRequete
-        ReaderFB = FBCmd.ExecuteReader
-    End Sub
-
-    Public Sub LectureFBReader4(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal mConn As OleDbConnection = Nothing)
-        If mConn Is Nothing Then
-            mConn = SQLConn4
-        End If
-
-        mConn.Close()
-
-        If mConn.ConnectionString = "" Then
-            mConn.ConnectionString = ConnStr
+        If oConn.ConnectionString = "" Then
+            oConn.ConnectionString = ConnStr
         End If
 
         Dim FBCmd As New OleDbCommand
 
-        If mConn.State = ConnectionState.Closed Then
-            mConn.Open()
+        If oConn.State = ConnectionState.Closed Then
+            oConn.Open()
         End If
-        FBCmd = mConn.CreateCommand
-        FBCmd.Transaction = mConn.BeginTransaction()
+        FBCmd = oConn.CreateCommand
+        FBCmd.Transaction = oConn.BeginTransaction()
         FBCmd.CommandText = sRequete
         gsQueryEnCours = sRequete
         ReaderFB = FBCmd.ExecuteReader
     End Sub
 
-    Public Sub LectureFBReader5(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal mConn As OleDbConnection = Nothing)
-        If mConn Is Nothing Then
-            mConn = SQLConn5
+    Public Sub LectureFBReader4(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal oConn As OleDbConnection = Nothing)
+        If oConn Is Nothing Then
+            oConn = SQLConn4
         End If
 
-        mConn.Close()
+        oConn.Close()
 
-        If mConn.ConnectionString = "" Then
-            mConn.ConnectionString = ConnStr
+        If oConn.ConnectionString = "" Then
+            oConn.ConnectionString = ConnStr
         End If
 
         Dim FBCmd As New OleDbCommand
 
-        If mConn.State = ConnectionState.Closed Then
-            mConn.Open()
+        If oConn.State = ConnectionState.Closed Then
+            oConn.Open()
         End If
-        FBCmd = mConn.CreateCommand
-        FBCmd.Transaction = mConn.BeginTransaction()
+        FBCmd = oConn.CreateCommand
+        FBCmd.Transaction = oConn.BeginTransaction()
         FBCmd.CommandText = sRequete
         gsQueryEnCours = sRequete
         ReaderFB = FBCmd.ExecuteReader
     End Sub
 
-    Public Sub LectureFBReader6(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal mConn As OleDbConnection = Nothing)
-        If mConn Is Nothing Then
-            mConn = SQLConn6
+    Public Sub LectureFBReader5(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal oConn As OleDbConnection = Nothing)
+        If oConn Is Nothing Then
+            oConn = SQLConn5
         End If
 
-        mConn.Close()
+        oConn.Close()
 
-        If mConn.ConnectionString = "" Then
-            mConn.ConnectionString = ConnStr
+        If oConn.ConnectionString = "" Then
+            oConn.ConnectionString = ConnStr
         End If
 
         Dim FBCmd As New OleDbCommand
 
-        If mConn.State = ConnectionState.Closed Then
-            mConn.Open()
+        If oConn.State = ConnectionState.Closed Then
+            oConn.Open()
         End If
-        FBCmd = mConn.CreateCommand
-        FBCmd.Transaction = mConn.BeginTransaction()
+        FBCmd = oConn.CreateCommand
+        FBCmd.Transaction = oConn.BeginTransaction()
+        FBCmd.CommandText = sRequete
+        gsQueryEnCours = sRequete
+        ReaderFB = FBCmd.ExecuteReader
+    End Sub
+
+    Public Sub LectureFBReader6(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal oConn As OleDbConnection = Nothing)
+        If oConn Is Nothing Then
+            oConn = SQLConn6
+        End If
+
+        oConn.Close()
+
+        If oConn.ConnectionString = "" Then
+            oConn.ConnectionString = ConnStr
+        End If
+
+        Dim FBCmd As New OleDbCommand
+
+        If oConn.State = ConnectionState.Closed Then
+            oConn.Open()
+        End If
+        FBCmd = oConn.CreateCommand
+        FBCmd.Transaction = oConn.BeginTransaction()
         FBCmd.CommandText = sRequete
         gsQueryEnCours = sRequete
         ReaderFB = FBCmd.ExecuteReader
