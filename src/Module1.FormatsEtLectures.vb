@@ -141,12 +141,12 @@ Partial Module Module1
         Dim i As Integer
 
         While Not System.IO.File.Exists(sFilePathAndName)
-            Dim sTemp2(iNbElementSiFichierExistePas) As String
+            Dim sValeursVides(iNbElementSiFichierExistePas) As String
 
             For i = 0 To iNbElementSiFichierExistePas - 1
-                sTemp2(i) = ""
+                sValeursVides(i) = ""
             Next
-            WriteFile(sFilePathAndName, sTemp2)
+            WriteFile(sFilePathAndName, sValeursVides)
         End While
 
         ObjStreamReader = New System.IO.StreamReader(sFilePathAndName)
@@ -171,7 +171,6 @@ Partial Module Module1
     Public Function VerifSiEnregPeutEtreSupprime(ByVal sRequete As String, Optional ByVal NoSeqEnCoursDeSuppr As Integer = 0, Optional ByVal sTableEnCoursSuppr As String = "", Optional ByVal sChampsAffEnCoursSuppr As String = "", Optional ByVal sChampsNoSeqEnCoursSuppr As String = "", Optional ByVal sTexteDescrTableReference As String = "") As Boolean
 
         Dim FBReader As OleDbDataReader = Nothing
-        Dim FBCmd As New OleDbCommand
         Dim bResult As Boolean
 
         LectureFBReader(FBReader, sRequete)
@@ -204,49 +203,49 @@ Partial Module Module1
     ''' still open on the same connection stops working. A caller must be done with the previous
     ''' reader from a given connection before asking for a new one.
     ''' </summary>
-    Public Sub LectureFBReader(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal mConn As OleDbConnection = Nothing)
-        If mConn Is Nothing Then
-            mConn = SQLConn
+    Public Sub LectureFBReader(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal oConn As OleDbConnection = Nothing)
+        If oConn Is Nothing Then
+            oConn = SQLConn
         End If
 
         ' Close on a connection that is already closed raises no error, so this is safe on the
         ' first call.
-        mConn.Close()
+        oConn.Close()
         ' The shared connection string is filled in on first use.
-        If mConn.ConnectionString = "" Then
-            mConn.ConnectionString = ConnStr
+        If oConn.ConnectionString = "" Then
+            oConn.ConnectionString = ConnStr
         End If
 
         Dim FBCmd As New OleDbCommand
 
-        If mConn.State = ConnectionState.Closed Then
-            mConn.Open()
+        If oConn.State = ConnectionState.Closed Then
+            oConn.Open()
         End If
 
-        FBCmd = mConn.CreateCommand
-        FBCmd.Transaction = mConn.BeginTransaction
+        FBCmd = oConn.CreateCommand
+        FBCmd.Transaction = oConn.BeginTransaction
         FBCmd.CommandText = sRequete
         gsQueryEnCours = sRequete
         ReaderFB = FBCmd.ExecuteReader
     End Sub
-    Public Sub LectureFBReaderResRetUneVal(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal mConn As OleDbConnection = Nothing)
-        If mConn Is Nothing Then
-            mConn = SQLConn
+    Public Sub LectureFBReaderResRetUneVal(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal oConn As OleDbConnection = Nothing)
+        If oConn Is Nothing Then
+            oConn = SQLConn
         End If
 
-        mConn.Close()
-        If mConn.ConnectionString = "" Then
-            mConn.ConnectionString = ConnStr
+        oConn.Close()
+        If oConn.ConnectionString = "" Then
+            oConn.ConnectionString = ConnStr
         End If
 
         Dim FBCmd As New OleDbCommand
 
-        If mConn.State = ConnectionState.Closed Then
-            mConn.Open()
+        If oConn.State = ConnectionState.Closed Then
+            oConn.Open()
         End If
 
-        FBCmd = mConn.CreateCommand
-        FBCmd.Transaction = mConn.BeginTransaction
+        FBCmd = oConn.CreateCommand
+        FBCmd.Transaction = oConn.BeginTransaction
         FBCmd.CommandText = sRequete
         gsQueryEnCours = sRequete
         ReaderFB = FBCmd.ExecuteReader
@@ -255,115 +254,115 @@ Partial Module Module1
     ''' <summary>
     ''' A reader taken here from SQLConn2 stays open across calls to LectureFBReader.
     ''' </summary>
-    Public Sub LectureFBReader2(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal mConn As OleDbConnection = Nothing)
-        If mConn Is Nothing Then
-            mConn = SQLConn2
+    Public Sub LectureFBReader2(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal oConn As OleDbConnection = Nothing)
+        If oConn Is Nothing Then
+            oConn = SQLConn2
         End If
 
-        mConn.Close()
+        oConn.Close()
 
-        If mConn.ConnectionString = "" Then
-            mConn.ConnectionString = ConnStr
+        If oConn.ConnectionString = "" Then
+            oConn.ConnectionString = ConnStr
         End If
 
         Dim FBCmd As New OleDbCommand
 
-        If mConn.State = ConnectionState.Closed Then
-            mConn.Open()
+        If oConn.State = ConnectionState.Closed Then
+            oConn.Open()
         End If
-        FBCmd = mConn.CreateCommand
-        FBCmd.Transaction = mConn.BeginTransaction()
+        FBCmd = oConn.CreateCommand
+        FBCmd.Transaction = oConn.BeginTransaction()
         FBCmd.CommandText = sRequete
         gsQueryEnCours = sRequete
         ReaderFB = FBCmd.ExecuteReader
     End Sub
-    Public Sub LectureFBReader3(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal mConn As OleDbConnection = Nothing)
-        If mConn Is Nothing Then
-            mConn = SQLConn3
+    Public Sub LectureFBReader3(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal oConn As OleDbConnection = Nothing)
+        If oConn Is Nothing Then
+            oConn = SQLConn3
         End If
 
-        mConn.Close()
+        oConn.Close()
 
-        If mConn.ConnectionString = "" Then
-            mConn.ConnectionString = ConnStr
-        End If
-
-        Dim FBCmd As New OleDbCommand
-
-        If mConn.State = ConnectionState.Closed Then
-            mConn.Open()
-        End If
-        FBCmd = mConn.CreateCommand
-        FBCmd.Transaction = mConn.BeginTransaction()
-        FBCmd.CommandText = sRequete
-        gsQueryEnCours = sRequete
-        ReaderFB = FBCmd.ExecuteReader
-    End Sub
-
-    Public Sub LectureFBReader4(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal mConn As OleDbConnection = Nothing)
-        If mConn Is Nothing Then
-            mConn = SQLConn4
-        End If
-
-        mConn.Close()
-
-        If mConn.ConnectionString = "" Then
-            mConn.ConnectionString = ConnStr
+        If oConn.ConnectionString = "" Then
+            oConn.ConnectionString = ConnStr
         End If
 
         Dim FBCmd As New OleDbCommand
 
-        If mConn.State = ConnectionState.Closed Then
-            mConn.Open()
+        If oConn.State = ConnectionState.Closed Then
+            oConn.Open()
         End If
-        FBCmd = mConn.CreateCommand
-        FBCmd.Transaction = mConn.BeginTransaction()
+        FBCmd = oConn.CreateCommand
+        FBCmd.Transaction = oConn.BeginTransaction()
         FBCmd.CommandText = sRequete
         gsQueryEnCours = sRequete
         ReaderFB = FBCmd.ExecuteReader
     End Sub
 
-    Public Sub LectureFBReader5(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal mConn As OleDbConnection = Nothing)
-        If mConn Is Nothing Then
-            mConn = SQLConn5
+    Public Sub LectureFBReader4(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal oConn As OleDbConnection = Nothing)
+        If oConn Is Nothing Then
+            oConn = SQLConn4
         End If
 
-        mConn.Close()
+        oConn.Close()
 
-        If mConn.ConnectionString = "" Then
-            mConn.ConnectionString = ConnStr
+        If oConn.ConnectionString = "" Then
+            oConn.ConnectionString = ConnStr
         End If
 
         Dim FBCmd As New OleDbCommand
 
-        If mConn.State = ConnectionState.Closed Then
-            mConn.Open()
+        If oConn.State = ConnectionState.Closed Then
+            oConn.Open()
         End If
-        FBCmd = mConn.CreateCommand
-        FBCmd.Transaction = mConn.BeginTransaction()
+        FBCmd = oConn.CreateCommand
+        FBCmd.Transaction = oConn.BeginTransaction()
         FBCmd.CommandText = sRequete
         gsQueryEnCours = sRequete
         ReaderFB = FBCmd.ExecuteReader
     End Sub
 
-    Public Sub LectureFBReader6(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal mConn As OleDbConnection = Nothing)
-        If mConn Is Nothing Then
-            mConn = SQLConn6
+    Public Sub LectureFBReader5(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal oConn As OleDbConnection = Nothing)
+        If oConn Is Nothing Then
+            oConn = SQLConn5
         End If
 
-        mConn.Close()
+        oConn.Close()
 
-        If mConn.ConnectionString = "" Then
-            mConn.ConnectionString = ConnStr
+        If oConn.ConnectionString = "" Then
+            oConn.ConnectionString = ConnStr
         End If
 
         Dim FBCmd As New OleDbCommand
 
-        If mConn.State = ConnectionState.Closed Then
-            mConn.Open()
+        If oConn.State = ConnectionState.Closed Then
+            oConn.Open()
         End If
-        FBCmd = mConn.CreateCommand
-        FBCmd.Transaction = mConn.BeginTransaction()
+        FBCmd = oConn.CreateCommand
+        FBCmd.Transaction = oConn.BeginTransaction()
+        FBCmd.CommandText = sRequete
+        gsQueryEnCours = sRequete
+        ReaderFB = FBCmd.ExecuteReader
+    End Sub
+
+    Public Sub LectureFBReader6(ByRef ReaderFB As OleDbDataReader, ByVal sRequete As String, Optional ByVal oConn As OleDbConnection = Nothing)
+        If oConn Is Nothing Then
+            oConn = SQLConn6
+        End If
+
+        oConn.Close()
+
+        If oConn.ConnectionString = "" Then
+            oConn.ConnectionString = ConnStr
+        End If
+
+        Dim FBCmd As New OleDbCommand
+
+        If oConn.State = ConnectionState.Closed Then
+            oConn.Open()
+        End If
+        FBCmd = oConn.CreateCommand
+        FBCmd.Transaction = oConn.BeginTransaction()
         FBCmd.CommandText = sRequete
         gsQueryEnCours = sRequete
         ReaderFB = FBCmd.ExecuteReader
@@ -396,15 +395,12 @@ Partial Module Module1
         Dim iHeure As Integer
         Dim iMinute As Integer
         Dim iSeconde As Integer
-        Dim iTotalS As Integer
 
         iHeure = Temps.Hour
         iMinute = Temps.Minute
         iSeconde = Temps.Second
 
-        iTotalS = (iHeure * 3600) + (iMinute * 60) + iSeconde
-
-        ConvTimeInt = iTotalS
+        ConvTimeInt = (iHeure * 3600) + (iMinute * 60) + iSeconde
 
     End Function
 
@@ -422,17 +418,11 @@ Partial Module Module1
     ''' 25 hours gives "01:00:00", and 90 minutes gives "01:30:00".
     ''' </summary>
     Public Function ConvIntTime(ByVal H As Integer, ByVal m As Integer, ByVal s As Integer, Optional ByVal TypeTemps24hres As Boolean = False) As String
-        Dim ParamH As Integer
-        Dim ParamMi As Integer
-        Dim ParamS As Integer
         Dim sTime As String
-        ParamH = H
-        ParamMi = m
-        ParamS = s
         sTime = "00:00:00"
-        sTime = Format(DateAdd("h", ParamH, sTime), "HH:mm:ss")
-        sTime = Format(DateAdd("n", ParamMi, sTime), "HH:mm:ss")
-        sTime = Format(DateAdd("s", ParamS, sTime), "HH:mm:ss")
+        sTime = Format(DateAdd("h", H, sTime), "HH:mm:ss")
+        sTime = Format(DateAdd("n", m, sTime), "HH:mm:ss")
+        sTime = Format(DateAdd("s", s, sTime), "HH:mm:ss")
 
         ConvIntTime = sTime
 

@@ -177,10 +177,10 @@ Partial Module Module1
     Public g1LColFrm_MainGridCON(IndexDepartFichFrm_MainGridCOM - 1) As Integer
     Public g2LColFrm_MainGridCOM(NBColFrm_MainGridCOM + 13) As Integer
     Public g3LColFrm_MainGridCR(NBColFrm_MainGridCR + 13) As Integer
-    Public g4LColFrm_Courriels(NBColFrm_MainGridCON - 1) As Integer
-    Public g5LColFrm_RappelsMaitre(NBColFrm_MainGridCON - 1) As Integer
+    Public g4LColFrm_Courriels(NBColFrm_Courriels + 13) As Integer
+    Public g5LColFrm_RappelsMaitre(NBColFrm_RappelsMaitre + 13) As Integer
     Public g6LColFrm_ListeRappelsGridListesRappels(NBColFrm_ListeRappelsGridListesRappels + 13) As Integer
-    Public g7LColFrm_ListeRappelsGridRappels(NBColFrm_MainGridCON - 1) As Integer
+    Public g7LColFrm_ListeRappelsGridRappels(NBColFrm_ListeRappelsGridRappels + 13) As Integer
     Public g8LColFrm_Alertes(NBColFrm_Alertes + 13) As Integer
     Public g9LColFrm_Commandes(NBColFrm_Commandes + 13) As Integer
     Public g10LColFrm_Revenus(NBColFrm_Revenus + 13) As Integer
@@ -194,10 +194,10 @@ Partial Module Module1
     Public g1AffColFrm_MainGridCON(IndexDepartFichFrm_MainGridCOM - 1) As Integer
     Public g2AffColFrm_MainGridCOM(NBColFrm_MainGridCOM + 13) As Integer
     Public g3AffColFrm_MainGridCR(NBColFrm_MainGridCR + 13) As Integer
-    Public g4AffColFrm_Courriels(NBColFrm_MainGridCON - 1) As Integer
-    Public g5AffColFrm_RappelsMaitre(NBColFrm_MainGridCON - 1) As Integer
+    Public g4AffColFrm_Courriels(NBColFrm_Courriels + 13) As Integer
+    Public g5AffColFrm_RappelsMaitre(NBColFrm_RappelsMaitre + 13) As Integer
     Public g6AffColFrm_ListeRappelsGridListesRappels(NBColFrm_ListeRappelsGridListesRappels + 13) As Integer
-    Public g7AffColFrm_ListeRappelsGridRappels(NBColFrm_MainGridCON - 1) As Integer
+    Public g7AffColFrm_ListeRappelsGridRappels(NBColFrm_ListeRappelsGridRappels + 13) As Integer
     Public g8AffColFrm_Alertes(NBColFrm_Alertes + 13) As Integer
     Public g9AffColFrm_Commandes(NBColFrm_Commandes + 13) As Integer
     Public g10AffColFrm_Revenus(NBColFrm_Revenus + 13) As Integer
@@ -499,13 +499,9 @@ Partial Module Module1
 
     Public Function CheckApos(ByVal strAVerifier As String) As String
 
-        Dim strReponse As String = "" 'STRING A RETOURNER
-
         ' Doubles each single quote so the text can sit inside an SQL string literal, e.g. O'Neil
         ' becomes O''Neil.
-        strReponse = Replace(strAVerifier, "'", "''")
-
-        Return strReponse
+        Return Replace(strAVerifier, "'", "''")
 
     End Function
 
@@ -516,22 +512,18 @@ Partial Module Module1
 	''' </summary>
 	Public Function RetReqListeValGrid(ByVal Grid As Windows.Forms.DataGridView, ByVal ColARetourner As Integer) As String
 
-		Dim No As Integer 'INDEX DES GRID
-		Dim Grids As List(Of DataGridView)
+		Dim iRow As Integer
 		Dim cReponse As String = "" 'CHAINE A RETOURNER
-		Grids = New List(Of DataGridView)
-		Grids.Clear()
-		Grids.Add(Grid)
 
 		' Rows are walked in index order, so the output follows grid order rather than the order
 		' of selection.
-		For No = 0 To Grids(0).Rows.Count - 1
+		For iRow = 0 To Grid.Rows.Count - 1
 
-			If Grids(0).Rows(No).Selected = True Then
+			If Grid.Rows(iRow).Selected = True Then
 
 				' A selected row whose cell Value is Nothing, such as the new-row placeholder,
 				' throws a NullReferenceException on ToString.
-				cReponse = cReponse & ", " & Grids(0).Rows(No).Cells(ColARetourner).Value.ToString()
+				cReponse = cReponse & ", " & Grid.Rows(iRow).Cells(ColARetourner).Value.ToString()
 
 			End If
 
