@@ -839,10 +839,10 @@ Public Class Frm_CONAjoutModif
     ''' fires while the form loads.
     ''' </summary>
     Private Sub ComboBox25_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox25.SelectedIndexChanged
-        Dim bLevel As Integer = CInt(RetUneValeurDBase("ctLevel", "Contact", "WHERE ctNoSeq = " & CInt(CType(ComboBox25.Items(ComboBox25.SelectedIndex), ValueDescriptionPair).Value), "INT"))
-        If bLevel >= 0 Then
+        Dim iLevelParrain As Integer = CInt(RetUneValeurDBase("ctLevel", "Contact", "WHERE ctNoSeq = " & CInt(CType(ComboBox25.Items(ComboBox25.SelectedIndex), ValueDescriptionPair).Value), "INT"))
+        If iLevelParrain >= 0 Then
             If RetUneValeurDBase("ctType", "Contact", "WHERE ctNoSeq = " & CInt(CType(ComboBox25.Items(ComboBox25.SelectedIndex), ValueDescriptionPair).Value), "INT") = 2 Then
-                Txt_Feuille26.Text = CStr(bLevel + 1)
+                Txt_Feuille26.Text = CStr(iLevelParrain + 1)
             Else
                 Txt_Feuille26.Text = "0"
             End If
