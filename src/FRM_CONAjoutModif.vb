@@ -369,10 +369,10 @@ Public Class Frm_CONAjoutModif
     Function RetQueryINSERTINTO() As String
 
         Dim sQueryINSERTINTO As String
-        Dim sListeValues As String, sTempQueryINSERTINTO As String
-        Dim sChampsSpeciaux_Val As String = ""  'Valeur des champs spéciaux
+        Dim sListeValues As String, sChampsSpeciaux As String
+        Dim sValeursSpeciales As String = ""  'Valeur des champs spéciaux
 
-        sTempQueryINSERTINTO = ""
+        sChampsSpeciaux = ""
 
         '...préparation de la ligne de sQueryINSERT INTO qui vient après la requête elle-même (donc après la liste des champs)
         sListeValues = RetListeValuesINSERT(Me, NB_ChampsEditable, NB_GroupeOptions, sTypeChampsEditable, sValEnCoursChampsEditable, sValChampsSpeciaux)
@@ -381,15 +381,15 @@ Public Class Frm_CONAjoutModif
         If RetListeChamps(0, sNomChampsSpeciaux, sTypeChampsSpeciaux, "", True) <> "" Then
             ' With NB_ChampsSpeciaux = 0 the special-field arrays are empty, and nothing is
             ' appended when no special columns are listed.
-            sTempQueryINSERTINTO = ", " & RetListeChamps(0, sNomChampsSpeciaux, sTypeChampsSpeciaux, "", True)
+            sChampsSpeciaux = ", " & RetListeChamps(0, sNomChampsSpeciaux, sTypeChampsSpeciaux, "", True)
         Else
-            sTempQueryINSERTINTO = ""
+            sChampsSpeciaux = ""
         End If
 
         ' Column list and values list are both built in field index order. A field added to one
         ' must also reach the other, or the VALUES count will not match.
         sQueryINSERTINTO = "INSERT INTO " & sTableSeule & " (" _
-            & RetListeChamps(NB_ChampsEditable, sChampsEditable, sTypeChampsEditable, "", True) & sTempQueryINSERTINTO & ") VALUES(" & sListeValues & sChampsSpeciaux_Val & ")"
+            & RetListeChamps(NB_ChampsEditable, sChampsEditable, sTypeChampsEditable, "", True) & sChampsSpeciaux & ") VALUES(" & sListeValues & sValeursSpeciales & ")"
 
         ExecuteQuery(sQueryINSERTINTO)
 
