@@ -378,10 +378,10 @@ Public Class Frm_CONAjoutModif
         sListeValues = RetListeValuesINSERT(Me, NB_ChampsEditable, NB_GroupeOptions, sTypeChampsEditable, sValEnCoursChampsEditable, sValChampsSpeciaux)
 
         'préparation des champs spéciaux :
-        If RetListeChamps(0, sNomChampsSpeciaux, sTypeChampsSpeciaux, "", True) <> "" Then
+        If RetListeChamps(NB_ChampsSpeciaux, sNomChampsSpeciaux, sTypeChampsSpeciaux, "", True) <> "" Then
             ' With NB_ChampsSpeciaux = 0 the special-field arrays are empty, and nothing is
             ' appended when no special columns are listed.
-            sChampsSpeciaux = ", " & RetListeChamps(0, sNomChampsSpeciaux, sTypeChampsSpeciaux, "", True)
+            sChampsSpeciaux = ", " & RetListeChamps(NB_ChampsSpeciaux, sNomChampsSpeciaux, sTypeChampsSpeciaux, "", True)
         Else
             sChampsSpeciaux = ""
         End If
