@@ -807,9 +807,7 @@ Public Class Frm_CONAjoutModif
 
     Private Sub btnSelImage19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelImage31.Click
         Dim ImagePath As String = ""
-        Dim ImagePathIni As String = ""
 
-        ImagePathIni = Txt_Feuille33.Text
         ' Cleared first so that cancelling the dialog leaves FileName empty and the current path
         ' is kept.
         OpenFileDialog1.FileName = ""
