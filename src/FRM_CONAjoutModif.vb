@@ -195,7 +195,7 @@ Public Class Frm_CONAjoutModif
                                     ' The locale time format with ":ss" removed, so hours and
                                     ' minutes show without seconds. For example, "HH:mm:ss"
                                     ' becomes "HH:mm".
-                                    DateTimePick.CustomFormat = Replace(GetLocaleInfo(GetLocaleInfoFlags.LOCALE_STIMEFORMAT).ToString, ":ss", "")
+                                    DateTimePick.CustomFormat = Replace(GetLocaleInfo(GetLocaleInfoFlags.LOCALE_STIMEFORMAT), ":ss", "")
                                     DateTimePick.Format = DateTimePickerFormat.Custom
                                 Case "heure:ss"
                                     DateTimePick.Format = DateTimePickerFormat.Time
@@ -312,7 +312,7 @@ Public Class Frm_CONAjoutModif
                             Case "date"
                                 DateTimePick.Format = DateTimePickerFormat.Short
                             Case "heure"
-                                DateTimePick.CustomFormat = Replace(GetLocaleInfo(GetLocaleInfoFlags.LOCALE_STIMEFORMAT).ToString, ":ss", "")
+                                DateTimePick.CustomFormat = Replace(GetLocaleInfo(GetLocaleInfoFlags.LOCALE_STIMEFORMAT), ":ss", "")
                                 DateTimePick.Format = DateTimePickerFormat.Custom
                             Case "heure:ss"
                                 DateTimePick.Format = DateTimePickerFormat.Time
