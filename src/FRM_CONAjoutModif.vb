@@ -427,7 +427,7 @@ Public Class Frm_CONAjoutModif
     Sub Enregistrer()
         If gActionCONEnCours = 1 Then 'modification d'un contact --> c'est un UPDATE
             RetQueryUPDATE()
-            Frm_Main.RefreshIGridCON(False, False, False, True, 0, CInt(gNoSeqCONEnCours.ToString), False)
+            Frm_Main.RefreshIGridCON(False, False, False, True, 0, CInt(gNoSeqCONEnCours), False)
         ElseIf gActionCONEnCours = 2 Then  'ajout d'un contact -->c'est un INSERT
             ' Must run before the refresh below, which reads NouvNoSeq set here.
             RetQueryINSERTINTO()
