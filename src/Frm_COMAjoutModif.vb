@@ -377,14 +377,14 @@ Public Class Frm_COMAjoutModif
 
         Dim sQuery As String
         Dim sListeValues As String
-        Dim sChamp As String
-        Dim CA As String
+        Dim sValeursSpeciales As String
+        Dim sChampsSpeciaux As String
         Dim ii As Integer
         Dim nJour As Integer
         Dim nMois As Integer
         Dim nAnnee As Integer
-        sChamp = ""
-        CA = ""
+        sValeursSpeciales = ""
+        sChampsSpeciaux = ""
 
 
         sListeValues = RetListeValuesINSERT(Me, NB_ChampsEditable, NB_GroupeOptions, sTypeChampsEditable, sValEnCoursChampsEditable, sValChampsSpeciaux)
@@ -392,12 +392,12 @@ Public Class Frm_COMAjoutModif
         ' The special-field list is appended with a leading comma only when it is not empty, so
         ' the column list never ends in a stray comma.
         If RetListeChamps(NB_ChampsSpeciaux, sNomChampsSpeciaux, sTypeChampsSpeciaux, "", True) <> "" Then
-            CA = ", " & RetListeChamps(NB_ChampsSpeciaux, sNomChampsSpeciaux, sTypeChampsSpeciaux, "", True)
+            sChampsSpeciaux = ", " & RetListeChamps(NB_ChampsSpeciaux, sNomChampsSpeciaux, sTypeChampsSpeciaux, "", True)
         Else
-            CA = ""
+            sChampsSpeciaux = ""
         End If
 
-        sQuery = "INSERT INTO " & sTableSeule & " (" & RetListeChamps(NB_ChampsEditable, sChampsEditable, sTypeChampsEditable, "", True) & CA & ") VALUES(" & sListeValues & sChamp & ")"
+        sQuery = "INSERT INTO " & sTableSeule & " (" & RetListeChamps(NB_ChampsEditable, sChampsEditable, sTypeChampsEditable, "", True) & sChampsSpeciaux & ") VALUES(" & sListeValues & sValeursSpeciales & ")"
         ExecuteQuery(sQuery)
 
         ' NouvNoSeq is taken as the largest comNoSeq after the insert. The callers pass it to
