@@ -379,10 +379,6 @@ Public Class Frm_COMAjoutModif
         Dim sListeValues As String
         Dim sValeursSpeciales As String
         Dim sChampsSpeciaux As String
-        Dim ii As Integer
-        Dim nJour As Integer
-        Dim nMois As Integer
-        Dim nAnnee As Integer
         sValeursSpeciales = ""
         sChampsSpeciaux = ""
 
