@@ -300,15 +300,13 @@ Public Class Frm_COMAjoutModif
                         FormatString(Txt, sTypeChampsEditable(i))
                     End If
                 Next
-                Dim nsType As String
                 '1. Formattage dates+heures pour tous les dateTimePicker (date+heure)
                 For Each DateTimePick In DateTimePicks
                     If DateTimePick.Name = "DateTimePicker" & i.ToString And InStr(DateTimePick.Name, "_Time") = 0 Then
                         ' "DateTimePicker" is 14 characters, so the field index starts at position
                         ' 15. For example "DateTimePicker1" gives 1, and two characters allow
                         ' indices up to 99.
-                        nsType = sTypeChampsEditable(CType(Mid(DateTimePick.Name, 15, 2), Integer))
-                        Select Case nsType
+                        Select Case sTypeChampsEditable(CType(Mid(DateTimePick.Name, 15, 2), Integer))
                             Case "date"
                                 DateTimePick.Format = DateTimePickerFormat.Short
                             Case "heure"
