@@ -477,10 +477,10 @@ Public Class Frm_COMAjoutModif
     Private Sub Frm_AFAjoutModif_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         Dim i As Integer
         Dim ii As Integer
-        Dim tableSelect As String
+        Dim sQuery As String
         Dim sFieldsToDisplay As String
         If Me.Visible = True Then
-            tableSelect = ""
+            sQuery = ""
 
             ReDim sValAjoutParDefautChampsEditable(NB_ChampsEditable - 1)
             ReDim sChampsEditable(NB_ChampsEditable - 1)
@@ -599,12 +599,12 @@ Public Class Frm_COMAjoutModif
                                     If CDbl(sChampsComboBox(ii, 1)) = i Then
 
                                         'Si ce ComboBox fait allusion à la Table Globale:
-                                        tableSelect = "SELECT " & sChampsComboBox(ii, 0) & " FROM " & sTableComboBox(ii, 0) & " WHERE ctInactif = 0"
+                                        sQuery = "SELECT " & sChampsComboBox(ii, 0) & " FROM " & sTableComboBox(ii, 0) & " WHERE ctInactif = 0"
                                         Exit For
                                     End If
                                 Next
 
-                                LectureFBReader(FBReader, tableSelect, Nothing)
+                                LectureFBReader(FBReader, sQuery, Nothing)
 
                                 'ce reader étant global (n'est pas une copie comme le Reader il n'est pas besoin de le fermer si personne ne l'a READ
                                 'Puisqu'il est readé par tous les comboBox de la feuille (dialog) alors il ne doit pas être fermé car n'a qu'une seule instance
