@@ -194,7 +194,7 @@ Public Class Frm_COMAjoutModif
                                 Case "heure"
                                     ' Uses the user's locale time pattern with seconds removed.
                                     ' For example "HH:mm:ss" becomes "HH:mm".
-                                    DateTimePick.CustomFormat = Replace(GetLocaleInfo(GetLocaleInfoFlags.LOCALE_STIMEFORMAT).ToString, ":ss", "")
+                                    DateTimePick.CustomFormat = Replace(GetLocaleInfo(GetLocaleInfoFlags.LOCALE_STIMEFORMAT), ":ss", "")
                                     DateTimePick.Format = DateTimePickerFormat.Custom
                                 Case "heure:ss"
                                     DateTimePick.Format = DateTimePickerFormat.Time
@@ -310,7 +310,7 @@ Public Class Frm_COMAjoutModif
                             Case "date"
                                 DateTimePick.Format = DateTimePickerFormat.Short
                             Case "heure"
-                                DateTimePick.CustomFormat = Replace(GetLocaleInfo(GetLocaleInfoFlags.LOCALE_STIMEFORMAT).ToString, ":ss", "")
+                                DateTimePick.CustomFormat = Replace(GetLocaleInfo(GetLocaleInfoFlags.LOCALE_STIMEFORMAT), ":ss", "")
                                 DateTimePick.Format = DateTimePickerFormat.Custom
                             Case "heure:ss"
                                 DateTimePick.Format = DateTimePickerFormat.Time
