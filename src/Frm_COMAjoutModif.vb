@@ -654,10 +654,10 @@ Public Class Frm_COMAjoutModif
     End Sub
 
 
-    Private Sub Txt_Feuille0_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Txt_Feuille2.Enter, Txt_Feuille2.Enter, Txt_Feuille3.Enter, Txt_Feuille6.Enter, Txt_Feuille7.Enter, Txt_Feuille7.Enter, Txt_Feuille7.Enter, Txt_Feuille5.Enter
+    Private Sub Txt_Feuille0_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Txt_Feuille2.Enter, Txt_Feuille3.Enter, Txt_Feuille6.Enter, Txt_Feuille7.Enter, Txt_Feuille5.Enter
         sender.backcolor = Color.LightGoldenrodYellow
     End Sub
-    Private Sub Txt_Feuille0_leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Txt_Feuille2.Leave, Txt_Feuille2.Leave, Txt_Feuille3.Leave, Txt_Feuille6.Leave, Txt_Feuille7.Leave, Txt_Feuille7.Leave, Txt_Feuille7.Leave, Txt_Feuille5.Leave
+    Private Sub Txt_Feuille0_leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Txt_Feuille2.Leave, Txt_Feuille3.Leave, Txt_Feuille6.Leave, Txt_Feuille7.Leave, Txt_Feuille5.Leave
         sender.backcolor = Color.White
     End Sub
 
