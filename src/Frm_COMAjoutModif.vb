@@ -438,7 +438,7 @@ Public Class Frm_COMAjoutModif
             ' Refreshes whichever list opened the dialog. An edit started from Frm_Commandes keeps
             ' that form's own current key selected.
             If bProvFrm_Main Then
-                Frm_Main.RefreshIGridCOM(False, False, False, True, 0, gNoSeqCOMEnCours.ToString, False)
+                Frm_Main.RefreshIGridCOM(False, False, False, True, 0, gNoSeqCOMEnCours, False)
             ElseIf bProvFrm_Commandes Then
                 Frm_Commandes.RefreshIGridCOM(False, False, False, True, 0, Frm_Commandes.NoSeqEnCoursCOM, False)
             End If
