@@ -8,7 +8,7 @@ Option Explicit On
 Public Class Frm_Commandes
 
     Dim NB_SelectedRowsEnCoursCOM As Integer
-    Dim sTablSelectedRowsCOM(,) As Integer
+    Dim iTablSelectedRowsCOM(,) As Integer
 
     Public NoSeqEnCoursCOM As Integer
 
@@ -71,7 +71,7 @@ Public Class Frm_Commandes
             Exit Sub
         End If
 
-        RemplirTabl_iTablSelectedRows(NB_SelectedRowsEnCoursCOM, sTablSelectedRowsCOM, IGridCOM, "comNoSeq")
+        RemplirTabl_iTablSelectedRows(NB_SelectedRowsEnCoursCOM, iTablSelectedRowsCOM, IGridCOM, "comNoSeq")
 
         gNoSeqCOMEnCours = NoSeqEnCoursCOM
         gActionCOMEnCours = 1
@@ -156,7 +156,7 @@ Public Class Frm_Commandes
 
             If bPointeSurEnregModifie = True Then
                 For j = 0 To NB_SelectedRowsEnCoursCOM - 1
-                    .Rows(sTablSelectedRowsCOM(0, j)).Selected = True
+                    .Rows(iTablSelectedRowsCOM(0, j)).Selected = True
                 Next
             End If
 
@@ -314,14 +314,14 @@ Public Class Frm_Commandes
     Private Sub btnSupprimerCOM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSupprimerCOM.Click
         Dim i As Integer
 
-        RemplirTabl_iTablSelectedRows(NB_SelectedRowsEnCoursCOM, sTablSelectedRowsCOM, IGridCOM, "comNoSeq")
+        RemplirTabl_iTablSelectedRows(NB_SelectedRowsEnCoursCOM, iTablSelectedRowsCOM, IGridCOM, "comNoSeq")
 
         If NB_SelectedRowsEnCoursCOM > 0 Then
             If MsgBox(ml_string(396, "Êtes-vous certain de vouloir supprimer l'(les) enregistrement(s) en cours?"), MsgBoxStyle.YesNo, "MLM Network Marketing Helper") <> MsgBoxResult.Yes Then Exit Sub
         End If
 
         For i = 0 To NB_SelectedRowsEnCoursCOM - 1
-            ExecuteQueryValeurs("DELETE FROM Commandes WHERE comNoSeq = ?", sTablSelectedRowsCOM(1, i))
+            ExecuteQueryValeurs("DELETE FROM Commandes WHERE comNoSeq = ?", iTablSelectedRowsCOM(1, i))
         Next
 
         RefreshIGridCOM(False, False, False, True)
