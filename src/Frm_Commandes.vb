@@ -354,14 +354,14 @@ Public Class Frm_Commandes
     End Sub
 
     Private Sub CacherafficherDesColonnesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CacherafficherDesColonnesToolStripMenuItem.Click
-        Dim temp(NB_ColAff - 1) As Object
+        Dim TitreColonnes(NB_ColAff - 1) As Object
         Dim i As Integer
 
         For i = 0 To NB_ColAff - 1
-            temp(i) = IGridCOM.Header.Cells(0, i).Value
+            TitreColonnes(i) = IGridCOM.Header.Cells(0, i).Value
         Next
 
-        Frm_GestionAffColonnes.GestionColonnes("Frm_Commandes", NB_ColAff, temp, Me)
+        Frm_GestionAffColonnes.GestionColonnes("Frm_Commandes", NB_ColAff, TitreColonnes, Me)
         Frm_GestionAffColonnes.ShowDialog()
 
         RefreshIGridCOM(False, False, False, False, 0, NoSeqEnCoursCOM, True)
