@@ -11,7 +11,7 @@ Public Class Frm_revenus
     ''' Filled by RemplirTabl_iTablSelectedRows from the rvNoSeq column; the delete loop reads each
     ''' selected sequence number from index 1 of the first dimension.
     ''' </summary>
-    Dim sTablSelectedRowsREV(,) As Integer
+    Dim iTablSelectedRowsREV(,) As Integer
 
     Public NoSeqEnCoursREV As Long
     Public lNoVehicule As Long
@@ -67,7 +67,7 @@ Public Class Frm_revenus
             Exit Sub
         End If
 
-        RemplirTabl_iTablSelectedRows(NB_SelectedRowsEnCoursREV, sTablSelectedRowsREV, IGridREV, "rvNoSeq")
+        RemplirTabl_iTablSelectedRows(NB_SelectedRowsEnCoursREV, iTablSelectedRowsREV, IGridREV, "rvNoSeq")
 
         ' Action 1 is modify and 2 is add; a sequence number of 0 goes with add.
         gNoSeqREVEnCours = NoSeqEnCoursREV
@@ -491,7 +491,7 @@ Public Class Frm_revenus
         NoSeqComp = 0
         NbRecAChanger = 0
 
-        RemplirTabl_iTablSelectedRows(NB_SelectedRowsEnCoursREV, sTablSelectedRowsREV, IGridREV, "rvNoSeq")
+        RemplirTabl_iTablSelectedRows(NB_SelectedRowsEnCoursREV, iTablSelectedRowsREV, IGridREV, "rvNoSeq")
 
         ' Confirmation is asked only when rows are selected. Either No or Cancel leaves without
         ' deleting.
@@ -508,7 +508,7 @@ Public Class Frm_revenus
 
         ' One DELETE is run per selected row, keyed on its sequence number.
         For i = 0 To NB_SelectedRowsEnCoursREV - 1
-            ExecuteQuery("DELETE FROM Revenus WHERE rvNoSeq = " & sTablSelectedRowsREV(1, i))
+            ExecuteQuery("DELETE FROM Revenus WHERE rvNoSeq = " & iTablSelectedRowsREV(1, i))
         Next
 
         RefreshIGridREV(False, False, False, True)
