@@ -579,13 +579,13 @@ Public Class Frm_revenus
 
         Dim i As Integer
 
-        Dim temp() As Object
+        Dim TitreColonnes() As Object
 
         Dim sFormName As String
         Dim iColCnt As Integer
         Dim iNb_Rech As Integer
         sFormName = ""
-        temp = Nothing
+        TitreColonnes = Nothing
         cmi = CType(sender, ToolStripMenuItem)
         cms = CType(cmi.Owner, ContextMenuStrip)
 
@@ -598,15 +598,15 @@ Public Class Frm_revenus
             ' rvNoSeq, column 8, is left out of the show/hide list.
             iColCnt = 8
 
-            ReDim temp(iColCnt - 1)
+            ReDim TitreColonnes(iColCnt - 1)
             For i = 0 To iColCnt - 1
 
-                temp(i) = IGridREV.Header.Cells(0, i).Value
+                TitreColonnes(i) = IGridREV.Header.Cells(0, i).Value
             Next
 
         End If
 
-        Frm_GestionAffColonnes.GestionColonnes(sFormName, iColCnt, temp, Me)
+        Frm_GestionAffColonnes.GestionColonnes(sFormName, iColCnt, TitreColonnes, Me)
         Frm_GestionAffColonnes.ShowDialog()
 
 
