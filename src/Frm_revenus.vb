@@ -198,8 +198,8 @@ Public Class Frm_revenus
                 .Cols(3).CellStyle.TextAlign = TenTec.Windows.iGridLib.iGContentAlignment.MiddleLeft
                 ' rvNoSeq stays hidden but is still read to find and select rows, so it must
                 ' remain in the grid.
-                .Cols(8).Visible = False
-                For j = 0 To 7
+                .Cols(NBColFrm_Revenus).Visible = False
+                For j = 0 To NBColFrm_Revenus - 1
                     ' Width and visibility come from saved per-column settings for columns 0 to 7;
                     ' a flag of 1 means visible.
                     .Cols.Item(j).Width = CType(g10LColFrm_Revenus(j), Integer)
@@ -596,7 +596,7 @@ Public Class Frm_revenus
 
             sFormName = "Frm_Revenus"
             ' rvNoSeq, column 8, is left out of the show/hide list.
-            iColCnt = 8
+            iColCnt = NBColFrm_Revenus
 
             ReDim TitreColonnes(iColCnt - 1)
             For i = 0 To iColCnt - 1
@@ -623,12 +623,12 @@ Public Class Frm_revenus
 
         Dim iX As Integer
 
-        For iX = 0 To 7
+        For iX = 0 To NBColFrm_Revenus - 1
             If e.ColIndex = iX Then
                 ' Widths of columns 0 to 7 go to slots 139 to 146; column 3, for example, goes to
                 ' slot 142. The whole width file is rewritten after every resize.
                 g10LColFrm_Revenus(iX) = IGridREV.Cols.Item(iX).Width
-                gTablFichierLargCol(139 + iX) = g10LColFrm_Revenus(iX)
+                gTablFichierLargCol(IndexDepartFichFrm_Revenus + iX) = g10LColFrm_Revenus(iX)
                 Exit For
             End If
         Next
