@@ -202,8 +202,8 @@ Public Class Frm_revenus
                 For j = 0 To NBColFrm_Revenus - 1
                     ' Width and visibility come from saved per-column settings for columns 0 to 7;
                     ' a flag of 1 means visible.
-                    .Cols.Item(j).Width = CType(g10LColFrm_Revenus(j), Integer)
-                    If g10AffColFrm_Revenus(j) = CType("1", Double) Then
+                    .Cols.Item(j).Width = g10LColFrm_Revenus(j)
+                    If g10AffColFrm_Revenus(j) = 1 Then
                         .Cols.Item(j).Visible = True
                     Else
                         .Cols.Item(j).Visible = False
