@@ -145,24 +145,10 @@ Public Class Frm_revenus
 
         'Permet de re-rafraichir les données de la grille apparaissant à l'écran selon les entrés dans chaque colonnes.
         Dim rwX As Integer
-        Dim sTableauElements As String()
         Dim ColNoSeq As String
-        Dim sTotal As String
         Dim j As Integer
-        Dim sTemp As String
-        Dim sTempRef As String
         ColNoSeq = "rvNoSeq"
-        sTotal = ""
-        sTemp = ""
-        sTempRef = ""
-        Dim s_AvantDernier_Date As String = ""
-        Dim s_Dernier_Date As String = ""
-        Dim s_Dernier_Heures As String = ""
-        Dim s_Dernier_Description As String = ""
-        Dim TotalSelect As Decimal = 0.0
         Dim dtCopiv As DataTable
-        Dim row As DataRow
-        Dim IGridTitre, IGridContenu, IGridTitreBas As String
 
         ' With RefreshVisuelOnly the data is not requeried; only headers, formats and widths are
         ' reapplied.
