@@ -148,15 +148,15 @@ Public Class Frm_revenus
         Dim ColNoSeq As String
         Dim j As Integer
         ColNoSeq = "rvNoSeq"
-        Dim dtCopiv As DataTable
+        Dim dt As DataTable
 
         ' With RefreshVisuelOnly the data is not requeried; only headers, formats and widths are
         ' reapplied.
         If RefreshVisuelOnly = False Then 'Sinon c'est juste pour remettre à jour les propiétés visuelles
-            dtCopiv = New DataTable()
-            FillDataGrid(dtCopiv, RetQueryGrid, "")
+            dt = New DataTable()
+            FillDataGrid(dt, RetQueryGrid, "")
 
-            IGridREV.FillWithData(dtCopiv)
+            IGridREV.FillWithData(dt)
         End If
 
         With IGridREV
