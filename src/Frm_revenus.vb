@@ -57,13 +57,11 @@ Public Class Frm_revenus
 
     Sub ModifierREV()
         'Modifier
-        Dim iResult As Integer
-        Dim sNomProcedure As String
 
         If btnModifierREV.Enabled = False Then Exit Sub
 
         If NoSeqEnCoursREV = 0 Then
-            iResult = MsgBox(ml_string(401, "Vous devez sélectionner un enregistrement!"), MsgBoxStyle.Exclamation, ml_string(378, "Attention!"))
+            MsgBox(ml_string(401, "Vous devez sélectionner un enregistrement!"), MsgBoxStyle.Exclamation, ml_string(378, "Attention!"))
             Exit Sub
         End If
 
