@@ -80,10 +80,8 @@ Public Class Frm_revenus
     End Sub
 
     Private Sub iGridREV_CellDoubleClick(ByVal sender As Object, ByVal e As TenTec.Windows.iGridLib.iGCellDoubleClickEventArgs) Handles IGridREV.CellDoubleClick
-        Dim ichamps As String
         ' The key of the double-clicked column is stored before the dialog opens.
-        ichamps = IGridREV.Cols(e.ColIndex).Key
-        gChampsAModifier = ichamps
+        gChampsAModifier = IGridREV.Cols(e.ColIndex).Key
 
         ModifierREV()
 
