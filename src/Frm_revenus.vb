@@ -459,19 +459,8 @@ Public Class Frm_revenus
 
     Private Sub btnSupprimerREV_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSupprimerREV.Click
         'Pour supprimer un programme
-        Dim oCmd As Common.DbCommand
-        Dim FBReader As OleDb.OleDbDataReader = Nothing
-        Dim sSQLSelect As String
         Dim iResult As Integer
         Dim i As Integer
-        Dim NoSeqEmploye As Long = 0
-        Dim NoSeqProgEmpl As Long = 0
-        Dim NoSeqComp As Long
-        Dim sTablVehiculeAChanger(500, 1) As String
-        Dim NbRecAChanger As Long
-
-        NoSeqComp = 0
-        NbRecAChanger = 0
 
         RemplirTabl_iTablSelectedRows(NB_SelectedRowsEnCoursREV, iTablSelectedRowsREV, IGridREV, "rvNoSeq")
 
