@@ -491,16 +491,16 @@ Public Class Frm_revenus
         'Construire la clause WHERE
 
         Dim sTexteClauseWHERE As String
-        Dim sTexteClauseFROM As String
-        Dim sTexteClauseRECH As String
+        Dim sTexteClausePeriode As String
+        Dim sTexteTitrePeriode As String
         Dim sComboBoxSel As String 'Pour les champs avec combo box
         Dim i As Integer
 
         RetTexteRech(Me, sTxt_Rech, NB_ChampsRecherche, sChampsRecherche, True, GroupBox1)
         sTexteClauseWHERE = RetClauseWHERESelonRech(sTxt_Rech, NB_ChampsRecherche, sChampsRecherche, sClauseGroupBy)
 
-        sTexteClauseFROM = ""
-        sTexteClauseRECH = ""
+        sTexteClausePeriode = ""
+        sTexteTitrePeriode = ""
 
         ' Period codes: 1 year, 2 month, 3 date range, 4 all. If no button is checked, i stays 0.
         If RadBtnPerAnnee.Checked Then
@@ -514,11 +514,11 @@ Public Class Frm_revenus
         End If
 
         ' Val turns empty or non-numeric combo text into 0.
-        TrouverReqPeriode("rvDate", sTexteClauseFROM, sTexteClauseRECH, i, dtpPerDebut.Value, dtpPerFin.Value, CType(Val(cmbPerAnnee.Text), Integer), CType(Val(cmbPerMois.Text), Integer), CType(Val(cmbPerMoisAnnee.Text), Integer), "")
+        TrouverReqPeriode("rvDate", sTexteClausePeriode, sTexteTitrePeriode, i, dtpPerDebut.Value, dtpPerFin.Value, CType(Val(cmbPerAnnee.Text), Integer), CType(Val(cmbPerMois.Text), Integer), CType(Val(cmbPerMoisAnnee.Text), Integer), "")
 
-        ' The period condition returned in sTexteClauseFROM is appended after the search
+        ' The period condition returned in sTexteClausePeriode is appended after the search
         ' condition.
-        sTexteClauseWHERE = sTexteClauseWHERE & sTexteClauseFROM
+        sTexteClauseWHERE = sTexteClauseWHERE & sTexteClausePeriode
 
         RetClauseWHERE = sTexteClauseWHERE
 
