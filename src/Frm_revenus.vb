@@ -329,7 +329,6 @@ Public Class Frm_revenus
 
             bFormLoadFini = False
             Dim i As Integer
-            Dim sClauseFROM As String = ""
 
             ReDim sChampsRecherche(NB_ChampsRecherche - 1)
             ReDim sTitreChampsRecherche(NB_ChampsRecherche - 1)
@@ -380,9 +379,6 @@ Public Class Frm_revenus
             ' The date range starts on January 1 of the current year and ends today.
             dtpPerDebut.Value = CType(Year(Date.Today).ToString & "-01-01", Date)
             dtpPerFin.Value = Date.Today
-
-            Dim dtLimiteAnnee As Date
-            dtLimiteAnnee = Date.Today
 
             cmbPerAnnee.Items.Clear()
             ' This adds 26 years, from the current year back 25. Index 0 is the current year.
@@ -493,7 +489,6 @@ Public Class Frm_revenus
         Dim sTexteClauseWHERE As String
         Dim sTexteClausePeriode As String
         Dim sTexteTitrePeriode As String
-        Dim sComboBoxSel As String 'Pour les champs avec combo box
         Dim i As Integer
 
         RetTexteRech(Me, sTxt_Rech, NB_ChampsRecherche, sChampsRecherche, True, GroupBox1)
@@ -554,7 +549,6 @@ Public Class Frm_revenus
 
         Dim sFormName As String
         Dim iColCnt As Integer
-        Dim iNb_Rech As Integer
         sFormName = ""
         TitreColonnes = Nothing
         cmi = CType(sender, ToolStripMenuItem)
