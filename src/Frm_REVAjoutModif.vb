@@ -456,8 +456,6 @@ Public Class Frm_REVAjoutModif
     ''' field definitions must be filled before LoadDataFeuille, which reads all of them.
     ''' </summary>
     Private Sub Frm_AFAjoutModif_VisibleChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
-        Dim sChampsTitre As String = ""
-
         'visibility check
         If Me.Visible = False Then Exit Sub
         '---------------------------------------------------------
