@@ -216,7 +216,7 @@ Public Class Frm_REVAjoutModif
                                 Case "date"
                                     DateTimePick.Format = Windows.Forms.DateTimePickerFormat.Short
                                 Case "heure"
-                                    DateTimePick.CustomFormat = Replace(GetLocaleInfo(GetLocaleInfoFlags.LOCALE_STIMEFORMAT).ToString, ":ss", "")
+                                    DateTimePick.CustomFormat = Replace(GetLocaleInfo(GetLocaleInfoFlags.LOCALE_STIMEFORMAT), ":ss", "")
                                     DateTimePick.Format = Windows.Forms.DateTimePickerFormat.Custom
                                 Case "heure:ss"
                                     DateTimePick.Format = Windows.Forms.DateTimePickerFormat.Time
@@ -331,7 +331,7 @@ Public Class Frm_REVAjoutModif
                             Case "date"
                                 DateTimePick.Format = Windows.Forms.DateTimePickerFormat.Short
                             Case "heure"
-                                DateTimePick.CustomFormat = Replace(GetLocaleInfo(GetLocaleInfoFlags.LOCALE_STIMEFORMAT).ToString, ":ss", "")
+                                DateTimePick.CustomFormat = Replace(GetLocaleInfo(GetLocaleInfoFlags.LOCALE_STIMEFORMAT), ":ss", "")
                                 DateTimePick.Format = Windows.Forms.DateTimePickerFormat.Custom
                             Case "heure:ss"
                                 DateTimePick.Format = Windows.Forms.DateTimePickerFormat.Time
