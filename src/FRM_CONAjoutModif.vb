@@ -195,7 +195,7 @@ Public Class Frm_CONAjoutModif
                                     ' The locale time format with ":ss" removed, so hours and
                                     ' minutes show without seconds. For example, "HH:mm:ss"
                                     ' becomes "HH:mm".
-                                    DateTimePick.CustomFormat = Replace(GetLocaleInfo(GetLocaleInfoFlags.LOCALE_STIMEFORMAT).ToString, ":ss", "")
+                                    DateTimePick.CustomFormat = Replace(GetLocaleInfo(GetLocaleInfoFlags.LOCALE_STIMEFORMAT), ":ss", "")
                                     DateTimePick.Format = DateTimePickerFormat.Custom
                                 Case "heure:ss"
                                     DateTimePick.Format = DateTimePickerFormat.Time
@@ -312,7 +312,7 @@ Public Class Frm_CONAjoutModif
                             Case "date"
                                 DateTimePick.Format = DateTimePickerFormat.Short
                             Case "heure"
-                                DateTimePick.CustomFormat = Replace(GetLocaleInfo(GetLocaleInfoFlags.LOCALE_STIMEFORMAT).ToString, ":ss", "")
+                                DateTimePick.CustomFormat = Replace(GetLocaleInfo(GetLocaleInfoFlags.LOCALE_STIMEFORMAT), ":ss", "")
                                 DateTimePick.Format = DateTimePickerFormat.Custom
                             Case "heure:ss"
                                 DateTimePick.Format = DateTimePickerFormat.Time
@@ -369,27 +369,27 @@ Public Class Frm_CONAjoutModif
     Function RetQueryINSERTINTO() As String
 
         Dim sQueryINSERTINTO As String
-        Dim sListeValues As String, sTempQueryINSERTINTO As String
-        Dim sChampsSpeciaux_Val As String = ""  'Valeur des champs spéciaux
+        Dim sListeValues As String, sChampsSpeciaux As String
+        Dim sValeursSpeciales As String = ""  'Valeur des champs spéciaux
 
-        sTempQueryINSERTINTO = ""
+        sChampsSpeciaux = ""
 
         '...préparation de la ligne de sQueryINSERT INTO qui vient après la requête elle-même (donc après la liste des champs)
         sListeValues = RetListeValuesINSERT(Me, NB_ChampsEditable, NB_GroupeOptions, sTypeChampsEditable, sValEnCoursChampsEditable, sValChampsSpeciaux)
 
         'préparation des champs spéciaux :
-        If RetListeChamps(0, sNomChampsSpeciaux, sTypeChampsSpeciaux, "", True) <> "" Then
+        If RetListeChamps(NB_ChampsSpeciaux, sNomChampsSpeciaux, sTypeChampsSpeciaux, "", True) <> "" Then
             ' With NB_ChampsSpeciaux = 0 the special-field arrays are empty, and nothing is
             ' appended when no special columns are listed.
-            sTempQueryINSERTINTO = ", " & RetListeChamps(0, sNomChampsSpeciaux, sTypeChampsSpeciaux, "", True)
+            sChampsSpeciaux = ", " & RetListeChamps(NB_ChampsSpeciaux, sNomChampsSpeciaux, sTypeChampsSpeciaux, "", True)
         Else
-            sTempQueryINSERTINTO = ""
+            sChampsSpeciaux = ""
         End If
 
         ' Column list and values list are both built in field index order. A field added to one
         ' must also reach the other, or the VALUES count will not match.
         sQueryINSERTINTO = "INSERT INTO " & sTableSeule & " (" _
-            & RetListeChamps(NB_ChampsEditable, sChampsEditable, sTypeChampsEditable, "", True) & sTempQueryINSERTINTO & ") VALUES(" & sListeValues & sChampsSpeciaux_Val & ")"
+            & RetListeChamps(NB_ChampsEditable, sChampsEditable, sTypeChampsEditable, "", True) & sChampsSpeciaux & ") VALUES(" & sListeValues & sValeursSpeciales & ")"
 
         ExecuteQuery(sQueryINSERTINTO)
 
@@ -427,7 +427,7 @@ Public Class Frm_CONAjoutModif
     Sub Enregistrer()
         If gActionCONEnCours = 1 Then 'modification d'un contact --> c'est un UPDATE
             RetQueryUPDATE()
-            Frm_Main.RefreshIGridCON(False, False, False, True, 0, CInt(gNoSeqCONEnCours.ToString), False)
+            Frm_Main.RefreshIGridCON(False, False, False, True, 0, CInt(gNoSeqCONEnCours), False)
         ElseIf gActionCONEnCours = 2 Then  'ajout d'un contact -->c'est un INSERT
             ' Must run before the refresh below, which reads NouvNoSeq set here.
             RetQueryINSERTINTO()
@@ -807,9 +807,7 @@ Public Class Frm_CONAjoutModif
 
     Private Sub btnSelImage19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelImage31.Click
         Dim ImagePath As String = ""
-        Dim ImagePathIni As String = ""
 
-        ImagePathIni = Txt_Feuille33.Text
         ' Cleared first so that cancelling the dialog leaves FileName empty and the current path
         ' is kept.
         OpenFileDialog1.FileName = ""
@@ -839,10 +837,10 @@ Public Class Frm_CONAjoutModif
     ''' fires while the form loads.
     ''' </summary>
     Private Sub ComboBox25_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox25.SelectedIndexChanged
-        Dim bLevel As Integer = CInt(RetUneValeurDBase("ctLevel", "Contact", "WHERE ctNoSeq = " & CInt(CType(ComboBox25.Items(ComboBox25.SelectedIndex), ValueDescriptionPair).Value), "INT"))
-        If bLevel >= 0 Then
+        Dim iLevelParrain As Integer = CInt(RetUneValeurDBase("ctLevel", "Contact", "WHERE ctNoSeq = " & CInt(CType(ComboBox25.Items(ComboBox25.SelectedIndex), ValueDescriptionPair).Value), "INT"))
+        If iLevelParrain >= 0 Then
             If RetUneValeurDBase("ctType", "Contact", "WHERE ctNoSeq = " & CInt(CType(ComboBox25.Items(ComboBox25.SelectedIndex), ValueDescriptionPair).Value), "INT") = 2 Then
-                Txt_Feuille26.Text = CStr(bLevel + 1)
+                Txt_Feuille26.Text = CStr(iLevelParrain + 1)
             Else
                 Txt_Feuille26.Text = "0"
             End If

@@ -194,7 +194,7 @@ Public Class Frm_COMAjoutModif
                                 Case "heure"
                                     ' Uses the user's locale time pattern with seconds removed.
                                     ' For example "HH:mm:ss" becomes "HH:mm".
-                                    DateTimePick.CustomFormat = Replace(GetLocaleInfo(GetLocaleInfoFlags.LOCALE_STIMEFORMAT).ToString, ":ss", "")
+                                    DateTimePick.CustomFormat = Replace(GetLocaleInfo(GetLocaleInfoFlags.LOCALE_STIMEFORMAT), ":ss", "")
                                     DateTimePick.Format = DateTimePickerFormat.Custom
                                 Case "heure:ss"
                                     DateTimePick.Format = DateTimePickerFormat.Time
@@ -300,19 +300,17 @@ Public Class Frm_COMAjoutModif
                         FormatString(Txt, sTypeChampsEditable(i))
                     End If
                 Next
-                Dim nsType As String
                 '1. Formattage dates+heures pour tous les dateTimePicker (date+heure)
                 For Each DateTimePick In DateTimePicks
                     If DateTimePick.Name = "DateTimePicker" & i.ToString And InStr(DateTimePick.Name, "_Time") = 0 Then
                         ' "DateTimePicker" is 14 characters, so the field index starts at position
                         ' 15. For example "DateTimePicker1" gives 1, and two characters allow
                         ' indices up to 99.
-                        nsType = sTypeChampsEditable(CType(Mid(DateTimePick.Name, 15, 2), Integer))
-                        Select Case nsType
+                        Select Case sTypeChampsEditable(CType(Mid(DateTimePick.Name, 15, 2), Integer))
                             Case "date"
                                 DateTimePick.Format = DateTimePickerFormat.Short
                             Case "heure"
-                                DateTimePick.CustomFormat = Replace(GetLocaleInfo(GetLocaleInfoFlags.LOCALE_STIMEFORMAT).ToString, ":ss", "")
+                                DateTimePick.CustomFormat = Replace(GetLocaleInfo(GetLocaleInfoFlags.LOCALE_STIMEFORMAT), ":ss", "")
                                 DateTimePick.Format = DateTimePickerFormat.Custom
                             Case "heure:ss"
                                 DateTimePick.Format = DateTimePickerFormat.Time
@@ -377,14 +375,10 @@ Public Class Frm_COMAjoutModif
 
         Dim sQuery As String
         Dim sListeValues As String
-        Dim sChamp As String
-        Dim CA As String
-        Dim ii As Integer
-        Dim nJour As Integer
-        Dim nMois As Integer
-        Dim nAnnee As Integer
-        sChamp = ""
-        CA = ""
+        Dim sValeursSpeciales As String
+        Dim sChampsSpeciaux As String
+        sValeursSpeciales = ""
+        sChampsSpeciaux = ""
 
 
         sListeValues = RetListeValuesINSERT(Me, NB_ChampsEditable, NB_GroupeOptions, sTypeChampsEditable, sValEnCoursChampsEditable, sValChampsSpeciaux)
@@ -392,12 +386,12 @@ Public Class Frm_COMAjoutModif
         ' The special-field list is appended with a leading comma only when it is not empty, so
         ' the column list never ends in a stray comma.
         If RetListeChamps(NB_ChampsSpeciaux, sNomChampsSpeciaux, sTypeChampsSpeciaux, "", True) <> "" Then
-            CA = ", " & RetListeChamps(NB_ChampsSpeciaux, sNomChampsSpeciaux, sTypeChampsSpeciaux, "", True)
+            sChampsSpeciaux = ", " & RetListeChamps(NB_ChampsSpeciaux, sNomChampsSpeciaux, sTypeChampsSpeciaux, "", True)
         Else
-            CA = ""
+            sChampsSpeciaux = ""
         End If
 
-        sQuery = "INSERT INTO " & sTableSeule & " (" & RetListeChamps(NB_ChampsEditable, sChampsEditable, sTypeChampsEditable, "", True) & CA & ") VALUES(" & sListeValues & sChamp & ")"
+        sQuery = "INSERT INTO " & sTableSeule & " (" & RetListeChamps(NB_ChampsEditable, sChampsEditable, sTypeChampsEditable, "", True) & sChampsSpeciaux & ") VALUES(" & sListeValues & sValeursSpeciales & ")"
         ExecuteQuery(sQuery)
 
         ' NouvNoSeq is taken as the largest comNoSeq after the insert. The callers pass it to
@@ -444,7 +438,7 @@ Public Class Frm_COMAjoutModif
             ' Refreshes whichever list opened the dialog. An edit started from Frm_Commandes keeps
             ' that form's own current key selected.
             If bProvFrm_Main Then
-                Frm_Main.RefreshIGridCOM(False, False, False, True, 0, gNoSeqCOMEnCours.ToString, False)
+                Frm_Main.RefreshIGridCOM(False, False, False, True, 0, gNoSeqCOMEnCours, False)
             ElseIf bProvFrm_Commandes Then
                 Frm_Commandes.RefreshIGridCOM(False, False, False, True, 0, Frm_Commandes.NoSeqEnCoursCOM, False)
             End If
@@ -483,10 +477,10 @@ Public Class Frm_COMAjoutModif
     Private Sub Frm_AFAjoutModif_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         Dim i As Integer
         Dim ii As Integer
-        Dim tableSelect As String
+        Dim sQuery As String
         Dim sFieldsToDisplay As String
         If Me.Visible = True Then
-            tableSelect = ""
+            sQuery = ""
 
             ReDim sValAjoutParDefautChampsEditable(NB_ChampsEditable - 1)
             ReDim sChampsEditable(NB_ChampsEditable - 1)
@@ -605,12 +599,12 @@ Public Class Frm_COMAjoutModif
                                     If CDbl(sChampsComboBox(ii, 1)) = i Then
 
                                         'Si ce ComboBox fait allusion à la Table Globale:
-                                        tableSelect = "SELECT " & sChampsComboBox(ii, 0) & " FROM " & sTableComboBox(ii, 0) & " WHERE ctInactif = 0"
+                                        sQuery = "SELECT " & sChampsComboBox(ii, 0) & " FROM " & sTableComboBox(ii, 0) & " WHERE ctInactif = 0"
                                         Exit For
                                     End If
                                 Next
 
-                                LectureFBReader(FBReader, tableSelect, Nothing)
+                                LectureFBReader(FBReader, sQuery, Nothing)
 
                                 'ce reader étant global (n'est pas une copie comme le Reader il n'est pas besoin de le fermer si personne ne l'a READ
                                 'Puisqu'il est readé par tous les comboBox de la feuille (dialog) alors il ne doit pas être fermé car n'a qu'une seule instance
@@ -660,10 +654,10 @@ Public Class Frm_COMAjoutModif
     End Sub
 
 
-    Private Sub Txt_Feuille0_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Txt_Feuille2.Enter, Txt_Feuille2.Enter, Txt_Feuille3.Enter, Txt_Feuille6.Enter, Txt_Feuille7.Enter, Txt_Feuille7.Enter, Txt_Feuille7.Enter, Txt_Feuille5.Enter
+    Private Sub Txt_Feuille0_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Txt_Feuille2.Enter, Txt_Feuille3.Enter, Txt_Feuille6.Enter, Txt_Feuille7.Enter, Txt_Feuille5.Enter
         sender.backcolor = Color.LightGoldenrodYellow
     End Sub
-    Private Sub Txt_Feuille0_leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Txt_Feuille2.Leave, Txt_Feuille2.Leave, Txt_Feuille3.Leave, Txt_Feuille6.Leave, Txt_Feuille7.Leave, Txt_Feuille7.Leave, Txt_Feuille7.Leave, Txt_Feuille5.Leave
+    Private Sub Txt_Feuille0_leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Txt_Feuille2.Leave, Txt_Feuille3.Leave, Txt_Feuille6.Leave, Txt_Feuille7.Leave, Txt_Feuille5.Leave
         sender.backcolor = Color.White
     End Sub
 

@@ -216,7 +216,7 @@ Public Class Frm_REVAjoutModif
                                 Case "date"
                                     DateTimePick.Format = Windows.Forms.DateTimePickerFormat.Short
                                 Case "heure"
-                                    DateTimePick.CustomFormat = Replace(GetLocaleInfo(GetLocaleInfoFlags.LOCALE_STIMEFORMAT).ToString, ":ss", "")
+                                    DateTimePick.CustomFormat = Replace(GetLocaleInfo(GetLocaleInfoFlags.LOCALE_STIMEFORMAT), ":ss", "")
                                     DateTimePick.Format = Windows.Forms.DateTimePickerFormat.Custom
                                 Case "heure:ss"
                                     DateTimePick.Format = Windows.Forms.DateTimePickerFormat.Time
@@ -331,7 +331,7 @@ Public Class Frm_REVAjoutModif
                             Case "date"
                                 DateTimePick.Format = Windows.Forms.DateTimePickerFormat.Short
                             Case "heure"
-                                DateTimePick.CustomFormat = Replace(GetLocaleInfo(GetLocaleInfoFlags.LOCALE_STIMEFORMAT).ToString, ":ss", "")
+                                DateTimePick.CustomFormat = Replace(GetLocaleInfo(GetLocaleInfoFlags.LOCALE_STIMEFORMAT), ":ss", "")
                                 DateTimePick.Format = Windows.Forms.DateTimePickerFormat.Custom
                             Case "heure:ss"
                                 DateTimePick.Format = Windows.Forms.DateTimePickerFormat.Time
@@ -456,8 +456,6 @@ Public Class Frm_REVAjoutModif
     ''' field definitions must be filled before LoadDataFeuille, which reads all of them.
     ''' </summary>
     Private Sub Frm_AFAjoutModif_VisibleChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
-        Dim sChampsTitre As String = ""
-
         'visibility check
         If Me.Visible = False Then Exit Sub
         '---------------------------------------------------------

@@ -11,7 +11,7 @@ Public Class Frm_revenus
     ''' Filled by RemplirTabl_iTablSelectedRows from the rvNoSeq column; the delete loop reads each
     ''' selected sequence number from index 1 of the first dimension.
     ''' </summary>
-    Dim sTablSelectedRowsREV(,) As Integer
+    Dim iTablSelectedRowsREV(,) As Integer
 
     Public NoSeqEnCoursREV As Long
     Public lNoVehicule As Long
@@ -57,17 +57,15 @@ Public Class Frm_revenus
 
     Sub ModifierREV()
         'Modifier
-        Dim iResult As Integer
-        Dim sNomProcedure As String
 
         If btnModifierREV.Enabled = False Then Exit Sub
 
         If NoSeqEnCoursREV = 0 Then
-            iResult = MsgBox(ml_string(401, "Vous devez sélectionner un enregistrement!"), MsgBoxStyle.Exclamation, ml_string(378, "Attention!"))
+            MsgBox(ml_string(401, "Vous devez sélectionner un enregistrement!"), MsgBoxStyle.Exclamation, ml_string(378, "Attention!"))
             Exit Sub
         End If
 
-        RemplirTabl_iTablSelectedRows(NB_SelectedRowsEnCoursREV, sTablSelectedRowsREV, IGridREV, "rvNoSeq")
+        RemplirTabl_iTablSelectedRows(NB_SelectedRowsEnCoursREV, iTablSelectedRowsREV, IGridREV, "rvNoSeq")
 
         ' Action 1 is modify and 2 is add; a sequence number of 0 goes with add.
         gNoSeqREVEnCours = NoSeqEnCoursREV
@@ -82,10 +80,8 @@ Public Class Frm_revenus
     End Sub
 
     Private Sub iGridREV_CellDoubleClick(ByVal sender As Object, ByVal e As TenTec.Windows.iGridLib.iGCellDoubleClickEventArgs) Handles IGridREV.CellDoubleClick
-        Dim ichamps As String
         ' The key of the double-clicked column is stored before the dialog opens.
-        ichamps = IGridREV.Cols(e.ColIndex).Key
-        gChampsAModifier = ichamps
+        gChampsAModifier = IGridREV.Cols(e.ColIndex).Key
 
         ModifierREV()
 
@@ -145,32 +141,18 @@ Public Class Frm_revenus
 
         'Permet de re-rafraichir les données de la grille apparaissant à l'écran selon les entrés dans chaque colonnes.
         Dim rwX As Integer
-        Dim sTableauElements As String()
         Dim ColNoSeq As String
-        Dim sTotal As String
         Dim j As Integer
-        Dim sTemp As String
-        Dim sTempRef As String
         ColNoSeq = "rvNoSeq"
-        sTotal = ""
-        sTemp = ""
-        sTempRef = ""
-        Dim s_AvantDernier_Date As String = ""
-        Dim s_Dernier_Date As String = ""
-        Dim s_Dernier_Heures As String = ""
-        Dim s_Dernier_Description As String = ""
-        Dim TotalSelect As Decimal = 0.0
-        Dim dtCopiv As DataTable
-        Dim row As DataRow
-        Dim IGridTitre, IGridContenu, IGridTitreBas As String
+        Dim dt As DataTable
 
         ' With RefreshVisuelOnly the data is not requeried; only headers, formats and widths are
         ' reapplied.
         If RefreshVisuelOnly = False Then 'Sinon c'est juste pour remettre à jour les propiétés visuelles
-            dtCopiv = New DataTable()
-            FillDataGrid(dtCopiv, RetQueryGrid, "")
+            dt = New DataTable()
+            FillDataGrid(dt, RetQueryGrid, "")
 
-            IGridREV.FillWithData(dtCopiv)
+            IGridREV.FillWithData(dt)
         End If
 
         With IGridREV
@@ -198,12 +180,12 @@ Public Class Frm_revenus
                 .Cols(3).CellStyle.TextAlign = TenTec.Windows.iGridLib.iGContentAlignment.MiddleLeft
                 ' rvNoSeq stays hidden but is still read to find and select rows, so it must
                 ' remain in the grid.
-                .Cols(8).Visible = False
-                For j = 0 To 7
+                .Cols(NBColFrm_Revenus).Visible = False
+                For j = 0 To NBColFrm_Revenus - 1
                     ' Width and visibility come from saved per-column settings for columns 0 to 7;
                     ' a flag of 1 means visible.
-                    .Cols.Item(j).Width = CType(g10LColFrm_Revenus(j), Integer)
-                    If g10AffColFrm_Revenus(j) = CType("1", Double) Then
+                    .Cols.Item(j).Width = g10LColFrm_Revenus(j)
+                    If g10AffColFrm_Revenus(j) = 1 Then
                         .Cols.Item(j).Visible = True
                     Else
                         .Cols.Item(j).Visible = False
@@ -347,7 +329,6 @@ Public Class Frm_revenus
 
             bFormLoadFini = False
             Dim i As Integer
-            Dim sClauseFROM As String = ""
 
             ReDim sChampsRecherche(NB_ChampsRecherche - 1)
             ReDim sTitreChampsRecherche(NB_ChampsRecherche - 1)
@@ -398,9 +379,6 @@ Public Class Frm_revenus
             ' The date range starts on January 1 of the current year and ends today.
             dtpPerDebut.Value = CType(Year(Date.Today).ToString & "-01-01", Date)
             dtpPerFin.Value = Date.Today
-
-            Dim dtLimiteAnnee As Date
-            dtLimiteAnnee = Date.Today
 
             cmbPerAnnee.Items.Clear()
             ' This adds 26 years, from the current year back 25. Index 0 is the current year.
@@ -477,21 +455,10 @@ Public Class Frm_revenus
 
     Private Sub btnSupprimerREV_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSupprimerREV.Click
         'Pour supprimer un programme
-        Dim oCmd As Common.DbCommand
-        Dim FBReader As OleDb.OleDbDataReader = Nothing
-        Dim sSQLSelect As String
         Dim iResult As Integer
         Dim i As Integer
-        Dim NoSeqEmploye As Long = 0
-        Dim NoSeqProgEmpl As Long = 0
-        Dim NoSeqComp As Long
-        Dim sTablVehiculeAChanger(500, 1) As String
-        Dim NbRecAChanger As Long
 
-        NoSeqComp = 0
-        NbRecAChanger = 0
-
-        RemplirTabl_iTablSelectedRows(NB_SelectedRowsEnCoursREV, sTablSelectedRowsREV, IGridREV, "rvNoSeq")
+        RemplirTabl_iTablSelectedRows(NB_SelectedRowsEnCoursREV, iTablSelectedRowsREV, IGridREV, "rvNoSeq")
 
         ' Confirmation is asked only when rows are selected. Either No or Cancel leaves without
         ' deleting.
@@ -508,7 +475,7 @@ Public Class Frm_revenus
 
         ' One DELETE is run per selected row, keyed on its sequence number.
         For i = 0 To NB_SelectedRowsEnCoursREV - 1
-            ExecuteQuery("DELETE FROM Revenus WHERE rvNoSeq = " & sTablSelectedRowsREV(1, i))
+            ExecuteQuery("DELETE FROM Revenus WHERE rvNoSeq = " & iTablSelectedRowsREV(1, i))
         Next
 
         RefreshIGridREV(False, False, False, True)
@@ -520,16 +487,15 @@ Public Class Frm_revenus
         'Construire la clause WHERE
 
         Dim sTexteClauseWHERE As String
-        Dim sTexteClauseFROM As String
-        Dim sTexteClauseRECH As String
-        Dim sComboBoxSel As String 'Pour les champs avec combo box
+        Dim sTexteClausePeriode As String
+        Dim sTexteTitrePeriode As String
         Dim i As Integer
 
         RetTexteRech(Me, sTxt_Rech, NB_ChampsRecherche, sChampsRecherche, True, GroupBox1)
         sTexteClauseWHERE = RetClauseWHERESelonRech(sTxt_Rech, NB_ChampsRecherche, sChampsRecherche, sClauseGroupBy)
 
-        sTexteClauseFROM = ""
-        sTexteClauseRECH = ""
+        sTexteClausePeriode = ""
+        sTexteTitrePeriode = ""
 
         ' Period codes: 1 year, 2 month, 3 date range, 4 all. If no button is checked, i stays 0.
         If RadBtnPerAnnee.Checked Then
@@ -543,11 +509,11 @@ Public Class Frm_revenus
         End If
 
         ' Val turns empty or non-numeric combo text into 0.
-        TrouverReqPeriode("rvDate", sTexteClauseFROM, sTexteClauseRECH, i, dtpPerDebut.Value, dtpPerFin.Value, CType(Val(cmbPerAnnee.Text), Integer), CType(Val(cmbPerMois.Text), Integer), CType(Val(cmbPerMoisAnnee.Text), Integer), "")
+        TrouverReqPeriode("rvDate", sTexteClausePeriode, sTexteTitrePeriode, i, dtpPerDebut.Value, dtpPerFin.Value, CType(Val(cmbPerAnnee.Text), Integer), CType(Val(cmbPerMois.Text), Integer), CType(Val(cmbPerMoisAnnee.Text), Integer), "")
 
-        ' The period condition returned in sTexteClauseFROM is appended after the search
+        ' The period condition returned in sTexteClausePeriode is appended after the search
         ' condition.
-        sTexteClauseWHERE = sTexteClauseWHERE & sTexteClauseFROM
+        sTexteClauseWHERE = sTexteClauseWHERE & sTexteClausePeriode
 
         RetClauseWHERE = sTexteClauseWHERE
 
@@ -579,13 +545,12 @@ Public Class Frm_revenus
 
         Dim i As Integer
 
-        Dim temp() As Object
+        Dim TitreColonnes() As Object
 
         Dim sFormName As String
         Dim iColCnt As Integer
-        Dim iNb_Rech As Integer
         sFormName = ""
-        temp = Nothing
+        TitreColonnes = Nothing
         cmi = CType(sender, ToolStripMenuItem)
         cms = CType(cmi.Owner, ContextMenuStrip)
 
@@ -596,17 +561,17 @@ Public Class Frm_revenus
 
             sFormName = "Frm_Revenus"
             ' rvNoSeq, column 8, is left out of the show/hide list.
-            iColCnt = 8
+            iColCnt = NBColFrm_Revenus
 
-            ReDim temp(iColCnt - 1)
+            ReDim TitreColonnes(iColCnt - 1)
             For i = 0 To iColCnt - 1
 
-                temp(i) = IGridREV.Header.Cells(0, i).Value
+                TitreColonnes(i) = IGridREV.Header.Cells(0, i).Value
             Next
 
         End If
 
-        Frm_GestionAffColonnes.GestionColonnes(sFormName, iColCnt, temp, Me)
+        Frm_GestionAffColonnes.GestionColonnes(sFormName, iColCnt, TitreColonnes, Me)
         Frm_GestionAffColonnes.ShowDialog()
 
 
@@ -623,12 +588,12 @@ Public Class Frm_revenus
 
         Dim iX As Integer
 
-        For iX = 0 To 7
+        For iX = 0 To NBColFrm_Revenus - 1
             If e.ColIndex = iX Then
                 ' Widths of columns 0 to 7 go to slots 139 to 146; column 3, for example, goes to
                 ' slot 142. The whole width file is rewritten after every resize.
                 g10LColFrm_Revenus(iX) = IGridREV.Cols.Item(iX).Width
-                gTablFichierLargCol(139 + iX) = g10LColFrm_Revenus(iX)
+                gTablFichierLargCol(IndexDepartFichFrm_Revenus + iX) = g10LColFrm_Revenus(iX)
                 Exit For
             End If
         Next
