@@ -438,11 +438,11 @@ Public Class Frm_CONAjoutModif
         Me.Dispose()
     End Sub
 
-    Private Sub Frm_AcheteursAjoutModif_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub Frm_CONAjoutModif_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         SetFocusControle(Txt_Feuille7, NB_ChampsEditable, sChampsEditable, sTypeControleChampsEditable, gActionCONEnCours, CasesTexte, DateTimePicks, ComboBoxes)
     End Sub
 
-    Private Sub Frm_AFAjoutModif_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+    Private Sub Frm_CONAjoutModif_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         Dim y As Integer, i As Integer 'i = Index dans le groupe d'options
 
 
@@ -778,7 +778,7 @@ Public Class Frm_CONAjoutModif
     ''' <summary>
     ''' KeyPreview is on, so Enter in any control saves and closes the form.
     ''' </summary>
-    Private Sub Frm_KeyPressAjoutModif_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub Frm_CONAjoutModif_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         If e.KeyChar = ChrW(13) Then
             Enregistrer()
         End If
@@ -805,7 +805,7 @@ Public Class Frm_CONAjoutModif
         sender.backcolor = Color.White
     End Sub
 
-    Private Sub btnSelImage19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelImage31.Click
+    Private Sub btnSelImage31_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelImage31.Click
         Dim ImagePath As String = ""
 
         ' Cleared first so that cancelling the dialog leaves FileName empty and the current path

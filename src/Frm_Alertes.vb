@@ -520,11 +520,11 @@ Public Class Frm_Alertes
 
     End Sub
 
-    Private Sub FrmLst_Gabarit_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub Frm_Alertes_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         FormKeyDown(Me.Controls, NB_ChampsRecherche, sMemChampsRecherche)
     End Sub
 
-    Private Sub FrmLst_Gabarit_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
+    Private Sub Frm_Alertes_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
         'Code pour faire un requery du form apres un changement d'une des recherche.
 
         If FormKeyUp(Me.Controls, NB_ChampsRecherche, sMemChampsRecherche) = True Then

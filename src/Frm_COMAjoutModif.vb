@@ -464,7 +464,7 @@ Public Class Frm_COMAjoutModif
     ''' Activated fires each time the dialog regains focus, so the initial focus is placed again
     ''' every time.
     ''' </summary>
-    Private Sub Frm_AcheteursAjoutModif_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub Frm_COMAjoutModif_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Call SetFocusControle(Txt_Feuille2, NB_ChampsEditable, sChampsEditable, sTypeControleChampsEditable, gActionCOMEnCours, CasesTexte, DateTimePicks, ComboBoxes)
     End Sub
 
@@ -474,7 +474,7 @@ Public Class Frm_COMAjoutModif
     ''' set, the controls indexed and the combo filled before LoadDataFeuille, because that method
     ''' indexes all of them and selects combo items by value.
     ''' </summary>
-    Private Sub Frm_AFAjoutModif_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+    Private Sub Frm_COMAjoutModif_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         Dim i As Integer
         Dim ii As Integer
         Dim sQuery As String
@@ -636,7 +636,7 @@ Public Class Frm_COMAjoutModif
 
     End Sub
 
-    Private Sub Frm_KeyPressAjoutModif_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub Frm_COMAjoutModif_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         ' KeyPreview is on, so Enter saves from any control on the form.
         If e.KeyChar = Chr(Keys.Return) Then
             Call Enregistrer()
@@ -665,7 +665,7 @@ Public Class Frm_COMAjoutModif
     ''' The preset value is what stays if Frm_SelContact assigns nothing. The loop below changes the
     ''' selection only when a listed ctNoSeq equals gNoCONSelEnCours.
     ''' </summary>
-    Private Sub btnSelParrain_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelContact.Click
+    Private Sub btnSelContact_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelContact.Click
 
         gNoCONSelEnCours = 9999999
         Frm_SelContact.bShowOnlyDownline = False

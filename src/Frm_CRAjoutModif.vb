@@ -880,7 +880,7 @@ Public Class Frm_CRAjoutModif
 
     End Sub
 
-    Private Sub Frm_KeyPressAjoutModif_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
+    Private Sub Frm_CRAjoutModif_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         'Vérifie si la touche ENTER est appuyée
         If e.KeyChar = Microsoft.VisualBasic.ChrW(Keys.Return) And Not Txt_Feuille4.Focused And Not Txt_Feuille5.Focused And Not Txt_Feuille6.Focused Then
             Enregistrer()

@@ -482,13 +482,13 @@ Partial Public Class Frm_CourrielsAjoutModif
 
     End Sub
 
-    Private Sub Frm_AcheteursAjoutModif_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub Frm_CourrielsAjoutModif_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
 
         SetFocusControle(Txt_Feuille0, NB_ChampsEditable, sChampsEditable, sTypeControleChampsEditable, gActionCOEnCours, CasesTexte, DateTimePicks, ComboBoxes)
 
     End Sub
 
-    Private Sub Frm_AFAjoutModif_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+    Private Sub Frm_CourrielsAjoutModif_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
 
         Dim sParam As String
 
@@ -540,7 +540,7 @@ Partial Public Class Frm_CourrielsAjoutModif
 
     End Sub
 
-    Private Sub Frm_KeyPressAjoutModif_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub Frm_CourrielsAjoutModif_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
 
         If e.KeyChar = Chr(Keys.Enter) And Not (Txt_Feuille1.Focused) Then
 

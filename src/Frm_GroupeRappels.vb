@@ -210,12 +210,12 @@ Public Class Frm_GroupeRappels
 
 #Region "Fonction de recherche de raccourci de clavier"
 
-    Private Sub FrmLst_Gabarit_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub Frm_GroupeRappels_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         FormKeyDown(Me.Controls, NB_ChampsRecherche, sMemChampsRecherche)
 
     End Sub
 
-    Private Sub FrmLst_Gabarit_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
+    Private Sub Frm_GroupeRappels_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
         If FormKeyUp(Me.Controls, NB_ChampsRecherche, sMemChampsRecherche) = True Then RefreshGrid(True)
     End Sub
 

@@ -149,7 +149,7 @@ Partial Public Class Frm_GroupeRappelsAjoutModif
 
     End Sub
 
-    Private Sub Frm_KeyPressAjoutModif_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub Frm_GroupeRappelsAjoutModif_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         ' KeyPreview is on: Enter saves, except in the note where it starts a new line.
         If e.KeyChar = Chr(Keys.Enter) And Not (Txt_Feuille2.Focused) Then
             Enregistrer()

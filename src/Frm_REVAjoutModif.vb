@@ -445,7 +445,7 @@ Public Class Frm_REVAjoutModif
     ''' Activated fires each time the dialog regains focus, so focus is placed again on every
     ''' activation.
     ''' </summary>
-    Private Sub Frm_AcheteursAjoutModif_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub Frm_REVAjoutModif_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         'Set focus
         SetFocusControle(Txt_Feuille2, NB_ChampsEditable, sChampsEditable, sTypeControleChampsEditable, gActionREVEnCours, CasesTexte, DateTimePicks, ComboBoxes)
     End Sub
@@ -455,7 +455,7 @@ Public Class Frm_REVAjoutModif
     ''' Setup runs every time the form becomes visible and exits when it is hidden. The arrays and
     ''' field definitions must be filled before LoadDataFeuille, which reads all of them.
     ''' </summary>
-    Private Sub Frm_AFAjoutModif_VisibleChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+    Private Sub Frm_REVAjoutModif_VisibleChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         'visibility check
         If Me.Visible = False Then Exit Sub
         '---------------------------------------------------------
@@ -552,7 +552,7 @@ Public Class Frm_REVAjoutModif
     ''' KeyPreview is set in the designer, so Enter pressed in any field reaches the form and saves
     ''' immediately.
     ''' </summary>
-    Private Sub Frm_KeyPressAjoutModif_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
+    Private Sub Frm_REVAjoutModif_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Enregistrer()
         End If

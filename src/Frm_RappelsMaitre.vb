@@ -90,7 +90,7 @@ Public Class Frm_RappelsMaitre
 
     End Sub
 
-    Private Sub FrmLst_Gabarit_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub Frm_RappelsMaitre_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         'Remplacement de la légende par les champs de Recherche
         If e.KeyData = Keys.Enter Then
         Else
@@ -98,7 +98,7 @@ Public Class Frm_RappelsMaitre
         End If
     End Sub
 
-    Private Sub FrmLst_Gabarit_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
+    Private Sub Frm_RappelsMaitre_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
         '        Remplacement de la légende par les champs de Recherche
         If FormKeyUp(Me.Controls, NB_ChampsRecherche, sMemChampsRecherche) = True Then
             ' FormKeyUp returns True when the search criteria changed. Only then is the list

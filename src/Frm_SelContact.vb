@@ -62,19 +62,19 @@ Public Class Frm_SelContact
         RefreshNoSeqCON()
     End Sub
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Frm_SelContact_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub
 
     'Changement par rapport au code dans Form1_KeyDown pour ajouter l'action faite par l'enfoncement des touches fleches pour permettre à l'utilisateur de se déplacer avec les fleches à l'intérieur de la feuille.  Il n'y avait pas de problème à le faire sur certaines fiches, et sur d'autre oui à cause de cet action de ces flêches
-    Private Sub FrmLst_Gabarit_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub Frm_SelContact_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
 
         If e.KeyData <> Keys.Return Then
             Call FormKeyDown(Me.Controls, NB_ChampsRechercheCON, sMemChampsRechercheCON)
         End If
     End Sub
 
-    Private Sub FrmLst_Gabarit_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
+    Private Sub Frm_SelContact_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
 
         If FormKeyUp(Me.Controls, NB_ChampsRechercheCON, sMemChampsRechercheCON) Then
             Call RefreshIGridCON(False, False, False, True)

@@ -267,11 +267,11 @@ Public Class Frm_revenus
         End If
     End Sub
 
-    Private Sub Frm_ProgrammeREV_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub Frm_revenus_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         bFormLoadFini = False
     End Sub
 
-    Private Sub Frm_ProgrammeREV_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub Frm_revenus_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         ' Size and maximized state are kept in config slots 20, 21 and 22, and the whole file is
         ' rewritten each time the form closes.
@@ -309,17 +309,17 @@ Public Class Frm_revenus
         Next
     End Sub
 
-    Private Sub FrmLst_Gabarit_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub Frm_revenus_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         FormKeyDown(Me.Controls, NB_ChampsRecherche, sMemChampsRecherche)
     End Sub
 
-    Private Sub FrmLst_Gabarit_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
+    Private Sub Frm_revenus_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
 
         ' The grid is requeried only when FormKeyUp reports True.
         If FormKeyUp(Me.Controls, NB_ChampsRecherche, sMemChampsRecherche) = True Then RefreshIGridREV(False, False, False, True)
     End Sub
 
-    Private Sub Frm_EntretiesEffectuesListeGlobale_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.VisibleChanged
+    Private Sub Frm_revenus_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.VisibleChanged
 
         ' The setup runs every time the form becomes visible, not only once. bFormLoadFini stays
         ' False until the end, so the guarded change handlers don't requery for each control being

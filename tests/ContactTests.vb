@@ -30,7 +30,7 @@ Public Class ContactTests
                                                                            End Sub)
                                                d.btnSelParrain.PerformClick()
                                            End If
-                                           Appeler(d, "Frm_KeyPressAjoutModif_KeyPress", New KeyPressEventArgs(ChrW(13)))
+                                           Appeler(d, "Frm_CONAjoutModif_KeyPress", New KeyPressEventArgs(ChrW(13)))
                                        End Sub)
         Defaut(Of Frm_Main).btnAjouterCON.PerformClick()
         Return CInt(Valeur("SELECT MAX(ctNoSeq) FROM Contact WHERE ctNom1 = '" & CheckApos(sNom) & "'"))
