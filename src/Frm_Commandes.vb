@@ -20,9 +20,6 @@ Public Class Frm_Commandes
     Dim sMemChampsRecherche As String()
     Public sClauseGroupBy As String = ""
 
-    ' Columns 0 to 12 are the 13 shown and saved ones (slots 122 to 134); 13 is comNoSeq.
-    Const NB_ColAff As Integer = 13
-
     Function RetQueryGrid() As String
         ' The column order fixes the grid indexes used below: 0 date, 3 value, 13 comNoSeq.
         Return "SELECT comDate, comNumero, " & gsContact & " AS Contact, comValeurTotale, comNote, comUDF1, comUDF2, comUDF3, ctTelephone1, ctCourriel, ctVille, ctProvince, ctPays, comNoSeq FROM Commandes LEFT JOIN Contact ON ctNoSeq = comNoContact " & RetClauseWHERE() & " ORDER BY comDate DESC"
@@ -144,8 +141,8 @@ Public Class Frm_Commandes
                 .Cols(3).CellStyle.FormatString = "{0:c}"
                 .Cols(3).CellStyle.TextAlign = TenTec.Windows.iGridLib.iGContentAlignment.MiddleRight
                 ' comNoSeq stays hidden but is still read to find and select rows.
-                .Cols(NB_ColAff).Visible = False
-                For j = 0 To NB_ColAff - 1
+                .Cols(NBColFrm_Commandes).Visible = False
+                For j = 0 To NBColFrm_Commandes - 1
                     .Cols.Item(j).Width = g9LColFrm_Commandes(j)
                     .Cols.Item(j).Visible = (g9AffColFrm_Commandes(j) = 1)
                 Next
@@ -346,7 +343,7 @@ Public Class Frm_Commandes
 
     Private Sub IGridCOM_ColWidthEndChange(ByVal sender As Object, ByVal e As TenTec.Windows.iGridLib.iGColWidthEventArgs) Handles IGridCOM.ColWidthEndChange
         ' Widths of columns 0 to 12 go to slots 122 to 134 of the width file.
-        If e.ColIndex < NB_ColAff Then
+        If e.ColIndex < NBColFrm_Commandes Then
             g9LColFrm_Commandes(e.ColIndex) = IGridCOM.Cols.Item(e.ColIndex).Width
             gTablFichierLargCol(IndexDepartFichFrm_Commandes + e.ColIndex) = g9LColFrm_Commandes(e.ColIndex)
             WriteFile(sCheminApplicationDataFolder & "\MLMHelper\cfglargcol.cfg", gTablFichierLargCol)
@@ -354,14 +351,14 @@ Public Class Frm_Commandes
     End Sub
 
     Private Sub CacherafficherDesColonnesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CacherafficherDesColonnesToolStripMenuItem.Click
-        Dim TitreColonnes(NB_ColAff - 1) As Object
+        Dim TitreColonnes(NBColFrm_Commandes - 1) As Object
         Dim i As Integer
 
-        For i = 0 To NB_ColAff - 1
+        For i = 0 To NBColFrm_Commandes - 1
             TitreColonnes(i) = IGridCOM.Header.Cells(0, i).Value
         Next
 
-        Frm_GestionAffColonnes.GestionColonnes("Frm_Commandes", NB_ColAff, TitreColonnes, Me)
+        Frm_GestionAffColonnes.GestionColonnes("Frm_Commandes", NBColFrm_Commandes, TitreColonnes, Me)
         Frm_GestionAffColonnes.ShowDialog()
 
         RefreshIGridCOM(False, False, False, False, 0, NoSeqEnCoursCOM, True)
