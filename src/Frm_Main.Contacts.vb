@@ -93,8 +93,7 @@ Partial Public Class Frm_Main
             FBReader.Read()
 
             Dim i As Integer
-            ' This range covers fields 0 to NB_ChampsFeuilleCON - 1.
-            For i = 0 To 36
+            For i = 0 To NB_ChampsFeuilleCON - 1
                 If (sTypeChampsFeuilleCON(i) Like "argent*") _
        Or (sTypeChampsFeuilleCON(i) Like "nombre*") _
        Or (sTypeChampsFeuilleCON(i) = "texte") _
@@ -370,10 +369,10 @@ NEXT_I:
 
         ' Only data columns 0 to 15 have saved widths. They occupy slots 0 to 15 of
         ' gTablFichierLargCol.
-        For i = 0 To 15
+        For i = 0 To NBColFrm_MainGridCON - 1
             If e.ColIndex = i Then
                 g1LColFrm_MainGridCON(i) = iGridCON.Cols(i).Width
-                gTablFichierLargCol(0 + i) = g1LColFrm_MainGridCON(i)
+                gTablFichierLargCol(IndexDepartFichFrm_MainGridCON + i) = g1LColFrm_MainGridCON(i)
             End If
         Next
 
@@ -450,7 +449,7 @@ NEXT_I:
                 .Cols(19).Visible = False
 
                 ' Sélection des colonnes à afficher et on ajuste la largeur
-                For i = 0 To 15
+                For i = 0 To NBColFrm_MainGridCON - 1
                     .Cols(i).Width = g1LColFrm_MainGridCON(i)
                     If g1AffColFrm_MainGridCON(i) = "1" Then
                         .Cols(i).Visible = True
