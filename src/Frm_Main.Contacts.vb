@@ -34,15 +34,15 @@ Partial Public Class Frm_Main
             End If
         Next
 
-        For Each ctrltmp In Me.SplitContainer1.Panel2.Controls
-            If (ctrltmp.Name Like "TabControl*") Then
-                For Each ctrltmp2 As Windows.Forms.Control In ctrltmp.Controls
-                    If (ctrltmp2.Name Like "tp*") Then
-                        For Each ctrltmp3 As Windows.Forms.Control In ctrltmp2.Controls
-                            If TypeOf ctrltmp3 Is Windows.Forms.Label And ctrltmp3.Name Like "Lbl_Feuille*" Then
-                                lblExistant.Add(CType(ctrltmp3, Windows.Forms.Label))
-                            ElseIf TypeOf ctrltmp3 Is Windows.Forms.PictureBox And ctrltmp3.Name Like "PictureBox*" Then
-                                pExistant.Add(CType(ctrltmp3, Windows.Forms.PictureBox))
+        For Each ctrlTmp In Me.SplitContainer1.Panel2.Controls
+            If (ctrlTmp.Name Like "TabControl*") Then
+                For Each ctrlTmp2 As Windows.Forms.Control In ctrlTmp.Controls
+                    If (ctrlTmp2.Name Like "tp*") Then
+                        For Each ctrlTmp3 As Windows.Forms.Control In ctrlTmp2.Controls
+                            If TypeOf ctrlTmp3 Is Windows.Forms.Label And ctrlTmp3.Name Like "Lbl_Feuille*" Then
+                                lblExistant.Add(CType(ctrlTmp3, Windows.Forms.Label))
+                            ElseIf TypeOf ctrlTmp3 Is Windows.Forms.PictureBox And ctrlTmp3.Name Like "PictureBox*" Then
+                                pExistant.Add(CType(ctrlTmp3, Windows.Forms.PictureBox))
                             End If
                         Next
                     End If
@@ -79,9 +79,7 @@ Partial Public Class Frm_Main
             ctrlTmp.Tag = Val(Mid$(ctrlTmp.Name, 11, 2))
         Next
 
-        Dim m As Integer
         Dim j As Integer
-        m = 0
         j = 0
         ' --------------------------------------------------------------------------------------------------------------------------
         ' Numéro de séquence
@@ -280,9 +278,9 @@ NEXT_I:
             ' below does nothing.
             Reponse = MsgBox(ml_string(396, "Êtes-vous certain de vouloir supprimer l'(les) enregistrement(s) en cours?"), MsgBoxStyle.YesNo, "MLM Network Marketing Helper").ToString
             Select Case Reponse
-                Case msgboxresult.No.ToString
+                Case MsgBoxResult.No.ToString
                     Exit Sub
-                Case msgboxresult.Cancel.ToString
+                Case MsgBoxResult.Cancel.ToString
                     Exit Sub
             End Select
         End If
@@ -387,10 +385,6 @@ NEXT_I:
         ' ------------------------------------------------------------------------------------------
         Dim i As Integer
         Dim NoSeq As String = "ctNoSeq"
-        Dim SQLTextePt2 As String = ""
-        Dim SQLTextePt3 As String = ""
-        Dim SQLTextePt4 As String = ""
-        Dim SQLTextePt5 As String = ""
 
         If Not RefreshVisuelOnly Then
             Dim dataTableContacts As DataTable = New DataTable()
