@@ -125,10 +125,10 @@ ByVal e As TenTec.Windows.iGridLib.iGColWidthEventArgs) Handles IGridCOM.ColWidt
         Dim i As Integer
         ' Only columns 0 to 6 are persisted. Column i is stored in slot 30 + i; for example,
         ' column 2 goes to slot 32.
-        For i = 0 To 6
+        For i = 0 To NBColFrm_MainGridCOM - 1
             If e.ColIndex = i Then
                 g2LColFrm_MainGridCOM(i) = IGridCOM.Cols(i).Width
-                gTablFichierLargCol(30 + i) = g2LColFrm_MainGridCOM(i)
+                gTablFichierLargCol(IndexDepartFichFrm_MainGridCOM + i) = g2LColFrm_MainGridCOM(i)
             End If
         Next
         ' The whole width table is rewritten after every completed column resize.
@@ -186,7 +186,7 @@ ByVal e As TenTec.Windows.iGridLib.iGColWidthEventArgs) Handles IGridCOM.ColWidt
                 Dim j As Integer
                 ' Only columns 0 to 6 take a saved width and visibility, so the key column 7 stays
                 ' hidden whatever the settings say. Only the value "1" shows a column.
-                For j = 0 To 6
+                For j = 0 To NBColFrm_MainGridCOM - 1
                     .Cols(j).Width = g2LColFrm_MainGridCOM(j)
                     If g2AffColFrm_MainGridCOM(j) = "1" Then
                         .Cols(j).Visible = True
@@ -419,10 +419,10 @@ ByVal e As TenTec.Windows.iGridLib.iGColWidthEventArgs) Handles IGridCOM.ColWidt
 ByVal e As TenTec.Windows.iGridLib.iGColWidthEventArgs) Handles IGridCR.ColWidthEndChange
         Dim i As Integer
         ' Only columns 0 to 3 are persisted. Column i is stored in slot 39 + i.
-        For i = 0 To 3
+        For i = 0 To NBColFrm_MainGridCR - 1
             If e.ColIndex = i Then
                 g3LColFrm_MainGridCR(i) = IGridCR.Cols(i).Width
-                gTablFichierLargCol(39 + i) = g3LColFrm_MainGridCR(i)
+                gTablFichierLargCol(IndexDepartFichFrm_MainGridCR + i) = g3LColFrm_MainGridCR(i)
             End If
         Next
         WriteFile(sCheminApplicationDataFolder & "\MLMHelper\cfglargcol.cfg", gTablFichierLargCol)
@@ -476,7 +476,7 @@ Optional ByVal bPointeSurPremierEnreg As Boolean = False, Optional ByVal bMiseEn
 
                 '---- mettre les largeurs de colonnes par défaut
                 Dim j As Integer
-                For j = 0 To 3
+                For j = 0 To NBColFrm_MainGridCR - 1
                     .Cols(j).Width = g3LColFrm_MainGridCR(j)
                     If g3AffColFrm_MainGridCR(j) = "1" Then
                         .Cols(j).Visible = True
@@ -611,10 +611,10 @@ Optional ByVal bPointeSurPremierEnreg As Boolean = False, Optional ByVal bMiseEn
     ByVal e As TenTec.Windows.iGridLib.iGColWidthEventArgs) Handles iGridCON.ColWidthEndChange
         Dim i As Integer
         ' The 16 contact columns 0 to 15 map to slots 0 to 15, as read at start.
-        For i = 0 To 15
+        For i = 0 To NBColFrm_MainGridCON - 1
             If e.ColIndex = i Then
                 g1LColFrm_MainGridCON(i) = iGridCON.Cols(i).Width
-                gTablFichierLargCol(0 + i) = g1LColFrm_MainGridCON(i)
+                gTablFichierLargCol(IndexDepartFichFrm_MainGridCON + i) = g1LColFrm_MainGridCON(i)
             End If
         Next
         WriteFile(sCheminApplicationDataFolder & "\MLMHelper\cfglargcol.cfg", gTablFichierLargCol)
@@ -641,21 +641,21 @@ Optional ByVal bPointeSurPremierEnreg As Boolean = False, Optional ByVal bMiseEn
         ' and no grid is refreshed afterwards.
         If cms.SourceControl Is iGridCON Then
             gsNomFrmMainGrid = "Frm_MainGridCON"
-            gNbCol = 16
+            gNbCol = NBColFrm_MainGridCON
             ReDim NomsCol(gNbCol - 1)
             For i = 0 To gNbCol - 1
                 NomsCol(i) = iGridCON.Header.Cells(gNomColHead, i).Value
             Next
         ElseIf cms.SourceControl Is IGridCOM Then
             gsNomFrmMainGrid = "Frm_MainGridCOM"
-            gNbCol = 7
+            gNbCol = NBColFrm_MainGridCOM
             ReDim NomsCol(gNbCol - 1)
             For i = 0 To gNbCol - 1
                 NomsCol(i) = IGridCOM.Header.Cells(gNomColHead, i).Value
             Next
         ElseIf cms.SourceControl Is IGridCR Then
             gsNomFrmMainGrid = "Frm_MainGridCR"
-            gNbCol = 4
+            gNbCol = NBColFrm_MainGridCR
             ReDim NomsCol(gNbCol - 1)
             For i = 0 To gNbCol - 1
                 NomsCol(i) = IGridCR.Header.Cells(gNomColHead, i).Value
