@@ -48,13 +48,13 @@ Partial Public Class Frm_Main
     ' ----------------------------------------------------------------------
     Private Sub btnSupprimerCOM_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSupprimerCOM.Click
         Dim strAns As String = ""
-        Const gsCOMUpdateMsg As String = "Êtes-vous certain de vouloir supprimer l'(les) enregistrement(s) en cours?"
+        Const sMsgSupprimer As String = "Êtes-vous certain de vouloir supprimer l'(les) enregistrement(s) en cours?"
 
         RemplirTabl_iTablSelectedRows(NB_SelectedRowsEnCoursCOM, iTablSelectedRowsCOM, IGridCOM, "comNoSeq")
 
         If NB_SelectedRowsEnCoursCOM > 0 Then
             ' Only a Yes answer falls through to the deletion below.
-            strAns = MsgBox(MLString.ml_string(396, gsCOMUpdateMsg), MsgBoxStyle.YesNo, "MLM Network Marketing Helper").ToString
+            strAns = MsgBox(MLString.ml_string(396, sMsgSupprimer), MsgBoxStyle.YesNo, "MLM Network Marketing Helper").ToString
             Select Case strAns
                 Case MsgBoxResult.No.ToString
                     Exit Sub
@@ -139,12 +139,8 @@ ByVal e As TenTec.Windows.iGridLib.iGColWidthEventArgs) Handles IGridCOM.ColWidt
     Optional ByVal bPointeSurDernierEnreg As Boolean = False, _
     Optional ByVal bPointeSurPremierEnreg As Boolean = False, Optional ByVal bMiseEnFormeVisuelle As Boolean = False, Optional ByVal NoRowAPointer As Integer = 0, Optional ByVal NoSeqAPointer As Integer = 0, Optional ByVal RefreshVisuelOnly As Boolean = False)
 
-        Const gsquery_ColNoSeq_COM As String = "comNoSeq"
+        Const ColNoSeq As String = "comNoSeq"
         Dim i As Integer
-        Dim sTitle As String = ""
-        Dim sSubTitle As String = ""
-        Dim sHeaderStart As String = ""
-        Dim sHeaderEnd As String = ""
         If Not RefreshVisuelOnly Then
             Dim dt As New DataTable
             ' The column order here is relied on by index further down: 0 is the date, 2 is the
@@ -227,8 +223,8 @@ ByVal e As TenTec.Windows.iGridLib.iGColWidthEventArgs) Handles IGridCOM.ColWidt
                 For i = 0 To .Rows.Count - 1
                     ' Rows that are not Normal, or whose key is DBNull, are skipped before CInt so
                     ' the conversion cannot fail on them.
-                    If .Rows(i).Type = iGRowType.Normal And Not .Rows(i).Cells(gsquery_ColNoSeq_COM).Value Is DBNull.Value Then
-                        If CInt(.Rows(i).Cells(gsquery_ColNoSeq_COM).Value) = NoSeqAPointer Then
+                    If .Rows(i).Type = iGRowType.Normal And Not .Rows(i).Cells(ColNoSeq).Value Is DBNull.Value Then
+                        If CInt(.Rows(i).Cells(ColNoSeq).Value) = NoSeqAPointer Then
                             '-- Le record a été trouvé
                             .Rows(i).Selected = True
                             .Rows(i).EnsureVisible()
@@ -326,12 +322,12 @@ ByVal e As TenTec.Windows.iGridLib.iGColWidthEventArgs) Handles IGridCOM.ColWidt
     ' ----------------------------------------------------------------------
     Private Sub btnSupprimerCR_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSupprimerCR.Click
         Dim strAns As String = ""
-        Const gsCRUpdateMsg As String = "Êtes-vous certain de vouloir supprimer l'(les) enregistrement(s) en cours?"
+        Const sMsgSupprimer As String = "Êtes-vous certain de vouloir supprimer l'(les) enregistrement(s) en cours?"
 
         RemplirTabl_iTablSelectedRows(NB_SelectedRowsEnCoursCR, iTablSelectedRowsCR, IGridCR, "crNoSeq")
 
         If NB_SelectedRowsEnCoursCR > 0 Then
-            strAns = MsgBox(MLString.ml_string(396, gsCRUpdateMsg), MsgBoxStyle.YesNo, "MLM Network Marketing Helper").ToString
+            strAns = MsgBox(MLString.ml_string(396, sMsgSupprimer), MsgBoxStyle.YesNo, "MLM Network Marketing Helper").ToString
             Select Case strAns
                 Case MsgBoxResult.No.ToString
                     Exit Sub
@@ -432,12 +428,8 @@ ByVal e As TenTec.Windows.iGridLib.iGColWidthEventArgs) Handles IGridCR.ColWidth
 Optional ByVal bPointeSurDernierEnreg As Boolean = False, _
 Optional ByVal bPointeSurPremierEnreg As Boolean = False, Optional ByVal bMiseEnFormeVisuelle As Boolean = False, Optional ByVal NoRowAPointer As Integer = 0, Optional ByVal NoSeqAPointer As Integer = 0, Optional ByVal RefreshVisuelOnly As Boolean = False)
         '---- Rafraîchie les données et la mise en forme sur IGridCR
-        Const gsquery_ColNoSeq_CR As String = "crNoSeq"
+        Const ColNoSeq As String = "crNoSeq"
         Dim i As Integer
-        Dim sTitle As String = ""
-        Dim sSubTitle As String = ""
-        Dim sHeaderStart As String = ""
-        Dim sHeaderEnd As String = ""
         If Not RefreshVisuelOnly Then
             Dim dt As New DataTable
             ' Column 1 yields the text 'N/A' when crLastPerformed is null, so the date format only
@@ -511,8 +503,8 @@ Optional ByVal bPointeSurPremierEnreg As Boolean = False, Optional ByVal bMiseEn
             End If
             If NoSeqAPointer > 0 And .Rows.Count > 0 Then
                 For i = 0 To .Rows.Count - 1
-                    If .Rows(i).Type = iGRowType.Normal And Not .Rows(i).Cells(gsquery_ColNoSeq_CR).Value Is DBNull.Value Then
-                        If CInt(.Rows(i).Cells(gsquery_ColNoSeq_CR).Value) = NoSeqAPointer Then
+                    If .Rows(i).Type = iGRowType.Normal And Not .Rows(i).Cells(ColNoSeq).Value Is DBNull.Value Then
+                        If CInt(.Rows(i).Cells(ColNoSeq).Value) = NoSeqAPointer Then
                             '-- Le record a été trouvé
                             .Rows(i).Selected = True
                             .Rows(i).EnsureVisible()
@@ -575,8 +567,7 @@ Optional ByVal bPointeSurPremierEnreg As Boolean = False, Optional ByVal bMiseEn
     End Sub
 #End Region
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
-        Dim sTabSeleCtrl As String = TabControl1.SelectedTab.Name
-        Select Case sTabSeleCtrl
+        Select Case TabControl1.SelectedTab.Name
             Case "tpCOM"
                 ' Switching tabs reloads the data for the current contact and reapplies the
                 ' formatting before the record label is updated.
@@ -607,7 +598,7 @@ Optional ByVal bPointeSurPremierEnreg As Boolean = False, Optional ByVal bMiseEn
     End Sub
 
 
-    Private Sub iGridProjets_ColWidthEndChange(ByVal sender As Object, _
+    Private Sub iGridCON_ColWidthEndChange(ByVal sender As Object, _
     ByVal e As TenTec.Windows.iGridLib.iGColWidthEventArgs) Handles iGridCON.ColWidthEndChange
         Dim i As Integer
         ' The 16 contact columns 0 to 15 map to slots 0 to 15, as read at start.
@@ -627,9 +618,9 @@ Optional ByVal bPointeSurPremierEnreg As Boolean = False, Optional ByVal bMiseEn
         Dim cms As ContextMenuStrip
         Dim i As Integer
         ' Header row 0 holds the column titles shown to the user.
-        Const gNomColHead As Integer = 0 'Position de la 1ière col de noms de la col head
-        Dim gsNomFrmMainGrid As String = ""
-        Dim gNbCol As Integer
+        Const RangeeTitres As Integer = 0 'Position de la 1ière col de noms de la col head
+        Dim sNomGrid As String = ""
+        Dim NbCol As Integer
         '-- Change checked state indicator on menu item.
         menuItem = CType(sender, System.Windows.Forms.ToolStripMenuItem)
         '-- Get menu items container (owner of item).
@@ -640,34 +631,34 @@ Optional ByVal bPointeSurPremierEnreg As Boolean = False, Optional ByVal bMiseEn
         ' menu was opened on another control, an empty name, 0 columns and Nothing are passed on,
         ' and no grid is refreshed afterwards.
         If cms.SourceControl Is iGridCON Then
-            gsNomFrmMainGrid = "Frm_MainGridCON"
-            gNbCol = NBColFrm_MainGridCON
-            ReDim NomsCol(gNbCol - 1)
-            For i = 0 To gNbCol - 1
-                NomsCol(i) = iGridCON.Header.Cells(gNomColHead, i).Value
+            sNomGrid = "Frm_MainGridCON"
+            NbCol = NBColFrm_MainGridCON
+            ReDim NomsCol(NbCol - 1)
+            For i = 0 To NbCol - 1
+                NomsCol(i) = iGridCON.Header.Cells(RangeeTitres, i).Value
             Next
         ElseIf cms.SourceControl Is IGridCOM Then
-            gsNomFrmMainGrid = "Frm_MainGridCOM"
-            gNbCol = NBColFrm_MainGridCOM
-            ReDim NomsCol(gNbCol - 1)
-            For i = 0 To gNbCol - 1
-                NomsCol(i) = IGridCOM.Header.Cells(gNomColHead, i).Value
+            sNomGrid = "Frm_MainGridCOM"
+            NbCol = NBColFrm_MainGridCOM
+            ReDim NomsCol(NbCol - 1)
+            For i = 0 To NbCol - 1
+                NomsCol(i) = IGridCOM.Header.Cells(RangeeTitres, i).Value
             Next
         ElseIf cms.SourceControl Is IGridCR Then
-            gsNomFrmMainGrid = "Frm_MainGridCR"
-            gNbCol = NBColFrm_MainGridCR
-            ReDim NomsCol(gNbCol - 1)
-            For i = 0 To gNbCol - 1
-                NomsCol(i) = IGridCR.Header.Cells(gNomColHead, i).Value
+            sNomGrid = "Frm_MainGridCR"
+            NbCol = NBColFrm_MainGridCR
+            ReDim NomsCol(NbCol - 1)
+            For i = 0 To NbCol - 1
+                NomsCol(i) = IGridCR.Header.Cells(RangeeTitres, i).Value
             Next
         End If
 
         ' The display manager is set up before the dialog opens. Afterwards, a visual-only refresh
         ' applies the new visibility without querying the database.
-        Frm_GestionAffColonnes.GestionColonnes(gsNomFrmMainGrid, gNbCol, NomsCol, Me)
+        Frm_GestionAffColonnes.GestionColonnes(sNomGrid, NbCol, NomsCol, Me)
         Frm_GestionAffColonnes.ShowDialog()
         '-- Refresh iGrid's of main form.
-        Select Case gsNomFrmMainGrid
+        Select Case sNomGrid
             Case "Frm_MainGridCON"
                 RefreshIGridCON(False, False, False, False, 0, 0, True)
             Case "Frm_MainGridCOM"
