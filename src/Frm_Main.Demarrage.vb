@@ -63,9 +63,9 @@ Partial Public Class Frm_Main
             ' The config file holds 23 slots on one line. ReDim Preserve keeps what was read and
             ' pads or trims the array to exactly indexes 0 to 22, so the default checks below
             ' never go out of range, even if the file is missing or short.
-            ReadFile(FileName, gTablFichierConfig, 23) 'NB de colonnes sur une ligne du fichier.
+            ReadFile(FileName, gTablFichierConfig, NB_ElementConfig) 'NB de colonnes sur une ligne du fichier.
             nb_record = gTablFichierConfig.Length 'NB de lignes qui seront dans le gTablFichierConfig
-            ReDim Preserve gTablFichierConfig(22)
+            ReDim Preserve gTablFichierConfig(NB_ElementConfig - 1)
 
             Try
                 ' A failure to set permissions is ignored, so start-up goes on with whatever
@@ -141,9 +141,9 @@ Partial Public Class Frm_Main
             ' fixed offset: 0, 30, 39, 46, 58, 72, 87, 100, 122, 139. Slots between blocks are
             ' unused, so a new grid column must stay inside its block's gap or shift every later
             ' offset.
-            ReadFile(FileName, gTablFichierAffCol, 209) 'NB de colonnes sur une ligne du fichier.
+            ReadFile(FileName, gTablFichierAffCol, NB_ElementConfigAffCol) 'NB de colonnes sur une ligne du fichier.
             nb_record = gTablFichierAffCol.Length 'NB de lignes qui seront dans le gTablFichierAffCol
-            ReDim Preserve gTablFichierAffCol(208)
+            ReDim Preserve gTablFichierAffCol(NB_ElementConfigAffCol - 1)
 
             Try
                 SetPermissions(sCheminApplicationDataFolder & "\MLMHelper\cfgaffcol.cfg", ComputerUserName, "Full Control")
@@ -151,7 +151,7 @@ Partial Public Class Frm_Main
             End Try
 
             ' Every blank display slot becomes "1", including the unused slots.
-            For i = 0 To 208
+            For i = 0 To NB_ElementConfigAffCol - 1
                 If gTablFichierAffCol(i) = "" Then
                     gTablFichierAffCol(i) = "1"
                 End If
@@ -159,35 +159,35 @@ Partial Public Class Frm_Main
 
             ' Contact grid flags: slots 0 to 15, leaving 16 to 29 free before the orders grid
             ' block at 30.
-            For i = 0 To 15
-                g1AffColFrm_MainGridCON(i) = gTablFichierAffCol(i + 0)
+            For i = 0 To NBColFrm_MainGridCON - 1
+                g1AffColFrm_MainGridCON(i) = gTablFichierAffCol(i + IndexDepartFichFrm_MainGridCON)
             Next
-            For i = 0 To 6
-                g2AffColFrm_MainGridCOM(i) = gTablFichierAffCol(i + 30)
+            For i = 0 To NBColFrm_MainGridCOM - 1
+                g2AffColFrm_MainGridCOM(i) = gTablFichierAffCol(i + IndexDepartFichFrm_MainGridCOM)
             Next
-            For i = 0 To 3
-                g3AffColFrm_MainGridCR(i) = gTablFichierAffCol(i + 39)
+            For i = 0 To NBColFrm_MainGridCR - 1
+                g3AffColFrm_MainGridCR(i) = gTablFichierAffCol(i + IndexDepartFichFrm_MainGridCR)
             Next
-            For i = 0 To 1
-                g4AffColFrm_Courriels(i) = gTablFichierAffCol(i + 46)
+            For i = 0 To NBColFrm_Courriels - 1
+                g4AffColFrm_Courriels(i) = gTablFichierAffCol(i + IndexDepartFichFrm_Courriels)
             Next
-            For i = 0 To 1
-                g5AffColFrm_RappelsMaitre(i) = gTablFichierAffCol(i + 58)
+            For i = 0 To NBColFrm_RappelsMaitre - 1
+                g5AffColFrm_RappelsMaitre(i) = gTablFichierAffCol(i + IndexDepartFichFrm_RappelsMaitre)
             Next
-            For i = 0 To 2
-                g6AffColFrm_ListeRappelsGridListesRappels(i) = gTablFichierAffCol(i + 72)
+            For i = 0 To NBColFrm_ListeRappelsGridListesRappels - 1
+                g6AffColFrm_ListeRappelsGridListesRappels(i) = gTablFichierAffCol(i + IndexDepartFichFrm_ListeRappelsGridListesRappels)
             Next
-            For i = 0 To 1
-                g7AffColFrm_ListeRappelsGridRappels(i) = gTablFichierAffCol(i + 87)
+            For i = 0 To NBColFrm_ListeRappelsGridRappels - 1
+                g7AffColFrm_ListeRappelsGridRappels(i) = gTablFichierAffCol(i + IndexDepartFichFrm_ListeRappelsGridRappels)
             Next
-            For i = 0 To 9
-                g8AffColFrm_Alertes(i) = gTablFichierAffCol(i + 100)
+            For i = 0 To NBColFrm_Alertes - 1
+                g8AffColFrm_Alertes(i) = gTablFichierAffCol(i + IndexDepartFichFrm_Alertes)
             Next
-            For i = 0 To 12
-                g9AffColFrm_Commandes(i) = gTablFichierAffCol(i + 122)
+            For i = 0 To NBColFrm_Commandes - 1
+                g9AffColFrm_Commandes(i) = gTablFichierAffCol(i + IndexDepartFichFrm_Commandes)
             Next
-            For i = 0 To 7
-                g10AffColFrm_Revenus(i) = gTablFichierAffCol(i + 139)
+            For i = 0 To NBColFrm_Revenus - 1
+                g10AffColFrm_Revenus(i) = gTablFichierAffCol(i + IndexDepartFichFrm_Revenus)
             Next
 
             WriteFile(sCheminApplicationDataFolder & "\MLMHelper\cfgaffcol.cfg", gTablFichierAffCol)
@@ -197,9 +197,9 @@ Partial Public Class Frm_Main
             FileName = sCheminApplicationDataFolder & "\MLMHelper\cfglargcol.cfg"
             ' The column width file uses the same 209-slot layout and the same block offsets as
             ' the display file.
-            ReadFile(FileName, gTablFichierLargCol, 209) 'NB de colonnes sur une ligne du fichier.
+            ReadFile(FileName, gTablFichierLargCol, NB_ElementConfigLargCol) 'NB de colonnes sur une ligne du fichier.
             nb_record = gTablFichierLargCol.Length 'NB de lignes qui seront dans le gTablFichierLargCol
-            ReDim Preserve gTablFichierLargCol(208)
+            ReDim Preserve gTablFichierLargCol(NB_ElementConfigLargCol - 1)
 
             Try
                 SetPermissions(sCheminApplicationDataFolder & "\MLMHelper\cfglargcol.cfg", ComputerUserName, "Full Control")
@@ -208,52 +208,52 @@ Partial Public Class Frm_Main
 
             ' Every blank width slot below 100 becomes "80", so a never-saved column opens 80 wide.
             ' The alerts, orders and revenue blocks from 100 on get their own defaults below.
-            For i = 0 To 99
+            For i = 0 To IndexDepartFichFrm_Alertes - 1
                 If gTablFichierLargCol(i) = "" Then
                     gTablFichierLargCol(i) = "80"
                 End If
             Next
 
-            For i = 0 To 15
-                g1LColFrm_MainGridCON(i) = gTablFichierLargCol(i + 0)
+            For i = 0 To NBColFrm_MainGridCON - 1
+                g1LColFrm_MainGridCON(i) = gTablFichierLargCol(i + IndexDepartFichFrm_MainGridCON)
             Next
-            For i = 0 To 6
-                g2LColFrm_MainGridCOM(i) = gTablFichierLargCol(i + 30)
+            For i = 0 To NBColFrm_MainGridCOM - 1
+                g2LColFrm_MainGridCOM(i) = gTablFichierLargCol(i + IndexDepartFichFrm_MainGridCOM)
             Next
-            For i = 0 To 3
-                g3LColFrm_MainGridCR(i) = gTablFichierLargCol(i + 39)
+            For i = 0 To NBColFrm_MainGridCR - 1
+                g3LColFrm_MainGridCR(i) = gTablFichierLargCol(i + IndexDepartFichFrm_MainGridCR)
             Next
-            For i = 0 To 1
-                g4LColFrm_Courriels(i) = gTablFichierLargCol(i + 46)
+            For i = 0 To NBColFrm_Courriels - 1
+                g4LColFrm_Courriels(i) = gTablFichierLargCol(i + IndexDepartFichFrm_Courriels)
             Next
-            For i = 0 To 1
-                g5LColFrm_RappelsMaitre(i) = gTablFichierLargCol(i + 58)
+            For i = 0 To NBColFrm_RappelsMaitre - 1
+                g5LColFrm_RappelsMaitre(i) = gTablFichierLargCol(i + IndexDepartFichFrm_RappelsMaitre)
             Next
-            For i = 0 To 2
-                g6LColFrm_ListeRappelsGridListesRappels(i) = gTablFichierLargCol(i + 72)
+            For i = 0 To NBColFrm_ListeRappelsGridListesRappels - 1
+                g6LColFrm_ListeRappelsGridListesRappels(i) = gTablFichierLargCol(i + IndexDepartFichFrm_ListeRappelsGridListesRappels)
             Next
-            For i = 0 To 1
-                g7LColFrm_ListeRappelsGridRappels(i) = gTablFichierLargCol(i + 87)
+            For i = 0 To NBColFrm_ListeRappelsGridRappels - 1
+                g7LColFrm_ListeRappelsGridRappels(i) = gTablFichierLargCol(i + IndexDepartFichFrm_ListeRappelsGridRappels)
             Next
-            For i = 0 To 9
-                If gTablFichierLargCol(i + 100) = "" Then
+            For i = 0 To NBColFrm_Alertes - 1
+                If gTablFichierLargCol(i + IndexDepartFichFrm_Alertes) = "" Then
                     g8LColFrm_Alertes(i) = 97
                 Else
-                    g8LColFrm_Alertes(i) = gTablFichierLargCol(i + 100)
+                    g8LColFrm_Alertes(i) = gTablFichierLargCol(i + IndexDepartFichFrm_Alertes)
                 End If
             Next
-            For i = 0 To 12
-                If gTablFichierLargCol(i + 122) = "" Then
+            For i = 0 To NBColFrm_Commandes - 1
+                If gTablFichierLargCol(i + IndexDepartFichFrm_Commandes) = "" Then
                     g9LColFrm_Commandes(i) = 74
                 Else
-                    g9LColFrm_Commandes(i) = gTablFichierLargCol(i + 122)
+                    g9LColFrm_Commandes(i) = gTablFichierLargCol(i + IndexDepartFichFrm_Commandes)
                 End If
             Next
-            For i = 0 To 7
-                If gTablFichierLargCol(i + 139) = "" Then
+            For i = 0 To NBColFrm_Revenus - 1
+                If gTablFichierLargCol(i + IndexDepartFichFrm_Revenus) = "" Then
                     g10LColFrm_Revenus(i) = 120
                 Else
-                    g10LColFrm_Revenus(i) = gTablFichierLargCol(i + 139)
+                    g10LColFrm_Revenus(i) = gTablFichierLargCol(i + IndexDepartFichFrm_Revenus)
                 End If
             Next
 
@@ -717,7 +717,7 @@ SuiteDesInstruction:
 
             ' Wraps each search expression in UPPER(). This runs once per showing, after the plain
             ' assignments above, so expressions are never wrapped twice.
-            For i = 0 To 9
+            For i = 0 To NB_ChampsRechercheCON - 1
                 sChampsRechercheCON(i) = "UPPER(" & sChampsRechercheCON(i) & ")"
             Next
 
