@@ -86,9 +86,7 @@ Partial Public Class Frm_Main
             If gTablFichierConfig(7) = "" Then gTablFichierConfig(7) = "980" 'Frm_Courriels
             If gTablFichierConfig(8) = "" Then gTablFichierConfig(8) = "647"
             If gTablFichierConfig(9) = "" Then gTablFichierConfig(9) = "0"
-            ' This index sits between slots 9 and 11, so NB_ChampsRechercheCON must stay 10. Any
-            ' other value would leave slot 10 blank and overwrite a different slot.
-            If gTablFichierConfig(NB_ChampsRechercheCON) = "" Then gTablFichierConfig(NB_ChampsRechercheCON) = "1" 'Checked UDF1   =1
+            If gTablFichierConfig(10) = "" Then gTablFichierConfig(10) = "1" 'Checked UDF1   =1
             If gTablFichierConfig(11) = "" Then gTablFichierConfig(11) = "1" 'Checked UDF2   =1
 
             If gTablFichierConfig(12) = "" Then gTablFichierConfig(12) = "1000" 'Fenetre des alertes
@@ -115,9 +113,7 @@ Partial Public Class Frm_Main
             g7LargFrm_Courriels = gTablFichierConfig(7)
             g8HautFrm_Courriels = gTablFichierConfig(8)
             g9EtatFrm_Courriels = gTablFichierConfig(9)
-            ' Reads slot 10 through NB_ChampsRechercheCON, the same index used in the default
-            ' check above.
-            g10FenetreAlertesChkBox_Reconnues = gTablFichierConfig(NB_ChampsRechercheCON)
+            g10FenetreAlertesChkBox_Reconnues = gTablFichierConfig(10)
             g11FenetreAlertesChkBox_NonReconnues = gTablFichierConfig(11)
             g12LargFenetreAlertes = gTablFichierConfig(12)
             g13HautFenetreAlertes = gTablFichierConfig(13)
@@ -627,7 +623,7 @@ SuiteDesInstruction:
             sChampsFeuilleCON(7) = "CTNOMCIE"
             sChampsFeuilleCON(8) = "ctTelephone1"
             sChampsFeuilleCON(9) = "ctTelephone2"
-            sChampsFeuilleCON(NB_ChampsRechercheCON) = "ctTelephone3"
+            sChampsFeuilleCON(10) = "ctTelephone3"
             sChampsFeuilleCON(11) = "ctDescrTel1"
             sChampsFeuilleCON(12) = "ctDescrTel2"
             sChampsFeuilleCON(13) = "ctDescrTel3"
@@ -670,7 +666,7 @@ SuiteDesInstruction:
             sTypeChampsFeuilleCON(7) = "texte"
             sTypeChampsFeuilleCON(8) = "texte"
             sTypeChampsFeuilleCON(9) = "texte"
-            sTypeChampsFeuilleCON(NB_ChampsRechercheCON) = "texte"
+            sTypeChampsFeuilleCON(10) = "texte"
             sTypeChampsFeuilleCON(11) = "texte"
             sTypeChampsFeuilleCON(12) = "texte"
             sTypeChampsFeuilleCON(13) = "texte"
