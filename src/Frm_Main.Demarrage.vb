@@ -257,7 +257,6 @@ Partial Public Class Frm_Main
             'FIN Chargement des largeurs de colonne utilisées par l'application
 
             Dim FBReaderLocal As OleDbDataReader = Nothing
-            Dim FBReaderLocal2 As OleDbDataReader = Nothing
 
             Dim TentativeConn As Integer
             TentativeConn = 0
@@ -766,10 +765,6 @@ SuiteDesInstruction:
             'Assigner les valeurs par défaut
             dtpPerDebut.Value = CDate(Year(DateTime.Today).ToString & "-01-01")
             dtpPerFin.Value = DateTime.Today
-
-            Dim sTodayDate As Date
-
-            sTodayDate = DateTime.Today
 
             ' 26 entries from the current year down to 25 years back. Index 0 is the current year.
             cmbPerAnnee.Items.Clear()
