@@ -48,13 +48,13 @@ Partial Public Class Frm_Main
     ' ----------------------------------------------------------------------
     Private Sub btnSupprimerCOM_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSupprimerCOM.Click
         Dim strAns As String = ""
-        Const gsCOMUpdateMsg As String = "Êtes-vous certain de vouloir supprimer l'(les) enregistrement(s) en cours?"
+        Const sMsgSupprimer As String = "Êtes-vous certain de vouloir supprimer l'(les) enregistrement(s) en cours?"
 
         RemplirTabl_iTablSelectedRows(NB_SelectedRowsEnCoursCOM, iTablSelectedRowsCOM, IGridCOM, "comNoSeq")
 
         If NB_SelectedRowsEnCoursCOM > 0 Then
             ' Only a Yes answer falls through to the deletion below.
-            strAns = MsgBox(MLString.ml_string(396, gsCOMUpdateMsg), MsgBoxStyle.YesNo, "MLM Network Marketing Helper").ToString
+            strAns = MsgBox(MLString.ml_string(396, sMsgSupprimer), MsgBoxStyle.YesNo, "MLM Network Marketing Helper").ToString
             Select Case strAns
                 Case MsgBoxResult.No.ToString
                     Exit Sub
@@ -125,10 +125,10 @@ ByVal e As TenTec.Windows.iGridLib.iGColWidthEventArgs) Handles IGridCOM.ColWidt
         Dim i As Integer
         ' Only columns 0 to 6 are persisted. Column i is stored in slot 30 + i; for example,
         ' column 2 goes to slot 32.
-        For i = 0 To 6
+        For i = 0 To NBColFrm_MainGridCOM - 1
             If e.ColIndex = i Then
                 g2LColFrm_MainGridCOM(i) = IGridCOM.Cols(i).Width
-                gTablFichierLargCol(30 + i) = g2LColFrm_MainGridCOM(i)
+                gTablFichierLargCol(IndexDepartFichFrm_MainGridCOM + i) = g2LColFrm_MainGridCOM(i)
             End If
         Next
         ' The whole width table is rewritten after every completed column resize.
@@ -139,12 +139,8 @@ ByVal e As TenTec.Windows.iGridLib.iGColWidthEventArgs) Handles IGridCOM.ColWidt
     Optional ByVal bPointeSurDernierEnreg As Boolean = False, _
     Optional ByVal bPointeSurPremierEnreg As Boolean = False, Optional ByVal bMiseEnFormeVisuelle As Boolean = False, Optional ByVal NoRowAPointer As Integer = 0, Optional ByVal NoSeqAPointer As Integer = 0, Optional ByVal RefreshVisuelOnly As Boolean = False)
 
-        Const gsquery_ColNoSeq_COM As String = "comNoSeq"
+        Const ColNoSeq As String = "comNoSeq"
         Dim i As Integer
-        Dim sTitle As String = ""
-        Dim sSubTitle As String = ""
-        Dim sHeaderStart As String = ""
-        Dim sHeaderEnd As String = ""
         If Not RefreshVisuelOnly Then
             Dim dt As New DataTable
             ' The column order here is relied on by index further down: 0 is the date, 2 is the
@@ -186,7 +182,7 @@ ByVal e As TenTec.Windows.iGridLib.iGColWidthEventArgs) Handles IGridCOM.ColWidt
                 Dim j As Integer
                 ' Only columns 0 to 6 take a saved width and visibility, so the key column 7 stays
                 ' hidden whatever the settings say. Only the value "1" shows a column.
-                For j = 0 To 6
+                For j = 0 To NBColFrm_MainGridCOM - 1
                     .Cols(j).Width = g2LColFrm_MainGridCOM(j)
                     If g2AffColFrm_MainGridCOM(j) = "1" Then
                         .Cols(j).Visible = True
@@ -227,8 +223,8 @@ ByVal e As TenTec.Windows.iGridLib.iGColWidthEventArgs) Handles IGridCOM.ColWidt
                 For i = 0 To .Rows.Count - 1
                     ' Rows that are not Normal, or whose key is DBNull, are skipped before CInt so
                     ' the conversion cannot fail on them.
-                    If .Rows(i).Type = iGRowType.Normal And Not .Rows(i).Cells(gsquery_ColNoSeq_COM).Value Is DBNull.Value Then
-                        If CInt(.Rows(i).Cells(gsquery_ColNoSeq_COM).Value) = NoSeqAPointer Then
+                    If .Rows(i).Type = iGRowType.Normal And Not .Rows(i).Cells(ColNoSeq).Value Is DBNull.Value Then
+                        If CInt(.Rows(i).Cells(ColNoSeq).Value) = NoSeqAPointer Then
                             '-- Le record a été trouvé
                             .Rows(i).Selected = True
                             .Rows(i).EnsureVisible()
@@ -326,12 +322,12 @@ ByVal e As TenTec.Windows.iGridLib.iGColWidthEventArgs) Handles IGridCOM.ColWidt
     ' ----------------------------------------------------------------------
     Private Sub btnSupprimerCR_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSupprimerCR.Click
         Dim strAns As String = ""
-        Const gsCRUpdateMsg As String = "Êtes-vous certain de vouloir supprimer l'(les) enregistrement(s) en cours?"
+        Const sMsgSupprimer As String = "Êtes-vous certain de vouloir supprimer l'(les) enregistrement(s) en cours?"
 
         RemplirTabl_iTablSelectedRows(NB_SelectedRowsEnCoursCR, iTablSelectedRowsCR, IGridCR, "crNoSeq")
 
         If NB_SelectedRowsEnCoursCR > 0 Then
-            strAns = MsgBox(MLString.ml_string(396, gsCRUpdateMsg), MsgBoxStyle.YesNo, "MLM Network Marketing Helper").ToString
+            strAns = MsgBox(MLString.ml_string(396, sMsgSupprimer), MsgBoxStyle.YesNo, "MLM Network Marketing Helper").ToString
             Select Case strAns
                 Case MsgBoxResult.No.ToString
                     Exit Sub
@@ -419,10 +415,10 @@ ByVal e As TenTec.Windows.iGridLib.iGColWidthEventArgs) Handles IGridCOM.ColWidt
 ByVal e As TenTec.Windows.iGridLib.iGColWidthEventArgs) Handles IGridCR.ColWidthEndChange
         Dim i As Integer
         ' Only columns 0 to 3 are persisted. Column i is stored in slot 39 + i.
-        For i = 0 To 3
+        For i = 0 To NBColFrm_MainGridCR - 1
             If e.ColIndex = i Then
                 g3LColFrm_MainGridCR(i) = IGridCR.Cols(i).Width
-                gTablFichierLargCol(39 + i) = g3LColFrm_MainGridCR(i)
+                gTablFichierLargCol(IndexDepartFichFrm_MainGridCR + i) = g3LColFrm_MainGridCR(i)
             End If
         Next
         WriteFile(sCheminApplicationDataFolder & "\MLMHelper\cfglargcol.cfg", gTablFichierLargCol)
@@ -432,12 +428,8 @@ ByVal e As TenTec.Windows.iGridLib.iGColWidthEventArgs) Handles IGridCR.ColWidth
 Optional ByVal bPointeSurDernierEnreg As Boolean = False, _
 Optional ByVal bPointeSurPremierEnreg As Boolean = False, Optional ByVal bMiseEnFormeVisuelle As Boolean = False, Optional ByVal NoRowAPointer As Integer = 0, Optional ByVal NoSeqAPointer As Integer = 0, Optional ByVal RefreshVisuelOnly As Boolean = False)
         '---- Rafraîchie les données et la mise en forme sur IGridCR
-        Const gsquery_ColNoSeq_CR As String = "crNoSeq"
+        Const ColNoSeq As String = "crNoSeq"
         Dim i As Integer
-        Dim sTitle As String = ""
-        Dim sSubTitle As String = ""
-        Dim sHeaderStart As String = ""
-        Dim sHeaderEnd As String = ""
         If Not RefreshVisuelOnly Then
             Dim dt As New DataTable
             ' Column 1 yields the text 'N/A' when crLastPerformed is null, so the date format only
@@ -476,7 +468,7 @@ Optional ByVal bPointeSurPremierEnreg As Boolean = False, Optional ByVal bMiseEn
 
                 '---- mettre les largeurs de colonnes par défaut
                 Dim j As Integer
-                For j = 0 To 3
+                For j = 0 To NBColFrm_MainGridCR - 1
                     .Cols(j).Width = g3LColFrm_MainGridCR(j)
                     If g3AffColFrm_MainGridCR(j) = "1" Then
                         .Cols(j).Visible = True
@@ -511,8 +503,8 @@ Optional ByVal bPointeSurPremierEnreg As Boolean = False, Optional ByVal bMiseEn
             End If
             If NoSeqAPointer > 0 And .Rows.Count > 0 Then
                 For i = 0 To .Rows.Count - 1
-                    If .Rows(i).Type = iGRowType.Normal And Not .Rows(i).Cells(gsquery_ColNoSeq_CR).Value Is DBNull.Value Then
-                        If CInt(.Rows(i).Cells(gsquery_ColNoSeq_CR).Value) = NoSeqAPointer Then
+                    If .Rows(i).Type = iGRowType.Normal And Not .Rows(i).Cells(ColNoSeq).Value Is DBNull.Value Then
+                        If CInt(.Rows(i).Cells(ColNoSeq).Value) = NoSeqAPointer Then
                             '-- Le record a été trouvé
                             .Rows(i).Selected = True
                             .Rows(i).EnsureVisible()
@@ -575,8 +567,7 @@ Optional ByVal bPointeSurPremierEnreg As Boolean = False, Optional ByVal bMiseEn
     End Sub
 #End Region
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
-        Dim sTabSeleCtrl As String = TabControl1.SelectedTab.Name
-        Select Case sTabSeleCtrl
+        Select Case TabControl1.SelectedTab.Name
             Case "tpCOM"
                 ' Switching tabs reloads the data for the current contact and reapplies the
                 ' formatting before the record label is updated.
@@ -607,14 +598,14 @@ Optional ByVal bPointeSurPremierEnreg As Boolean = False, Optional ByVal bMiseEn
     End Sub
 
 
-    Private Sub iGridProjets_ColWidthEndChange(ByVal sender As Object, _
+    Private Sub iGridCON_ColWidthEndChange(ByVal sender As Object, _
     ByVal e As TenTec.Windows.iGridLib.iGColWidthEventArgs) Handles iGridCON.ColWidthEndChange
         Dim i As Integer
         ' The 16 contact columns 0 to 15 map to slots 0 to 15, as read at start.
-        For i = 0 To 15
+        For i = 0 To NBColFrm_MainGridCON - 1
             If e.ColIndex = i Then
                 g1LColFrm_MainGridCON(i) = iGridCON.Cols(i).Width
-                gTablFichierLargCol(0 + i) = g1LColFrm_MainGridCON(i)
+                gTablFichierLargCol(IndexDepartFichFrm_MainGridCON + i) = g1LColFrm_MainGridCON(i)
             End If
         Next
         WriteFile(sCheminApplicationDataFolder & "\MLMHelper\cfglargcol.cfg", gTablFichierLargCol)
@@ -627,9 +618,9 @@ Optional ByVal bPointeSurPremierEnreg As Boolean = False, Optional ByVal bMiseEn
         Dim cms As ContextMenuStrip
         Dim i As Integer
         ' Header row 0 holds the column titles shown to the user.
-        Const gNomColHead As Integer = 0 'Position de la 1ière col de noms de la col head
-        Dim gsNomFrmMainGrid As String = ""
-        Dim gNbCol As Integer
+        Const RangeeTitres As Integer = 0 'Position de la 1ière col de noms de la col head
+        Dim sNomGrid As String = ""
+        Dim NbCol As Integer
         '-- Change checked state indicator on menu item.
         menuItem = CType(sender, System.Windows.Forms.ToolStripMenuItem)
         '-- Get menu items container (owner of item).
@@ -640,34 +631,34 @@ Optional ByVal bPointeSurPremierEnreg As Boolean = False, Optional ByVal bMiseEn
         ' menu was opened on another control, an empty name, 0 columns and Nothing are passed on,
         ' and no grid is refreshed afterwards.
         If cms.SourceControl Is iGridCON Then
-            gsNomFrmMainGrid = "Frm_MainGridCON"
-            gNbCol = 16
-            ReDim NomsCol(gNbCol - 1)
-            For i = 0 To gNbCol - 1
-                NomsCol(i) = iGridCON.Header.Cells(gNomColHead, i).Value
+            sNomGrid = "Frm_MainGridCON"
+            NbCol = NBColFrm_MainGridCON
+            ReDim NomsCol(NbCol - 1)
+            For i = 0 To NbCol - 1
+                NomsCol(i) = iGridCON.Header.Cells(RangeeTitres, i).Value
             Next
         ElseIf cms.SourceControl Is IGridCOM Then
-            gsNomFrmMainGrid = "Frm_MainGridCOM"
-            gNbCol = 7
-            ReDim NomsCol(gNbCol - 1)
-            For i = 0 To gNbCol - 1
-                NomsCol(i) = IGridCOM.Header.Cells(gNomColHead, i).Value
+            sNomGrid = "Frm_MainGridCOM"
+            NbCol = NBColFrm_MainGridCOM
+            ReDim NomsCol(NbCol - 1)
+            For i = 0 To NbCol - 1
+                NomsCol(i) = IGridCOM.Header.Cells(RangeeTitres, i).Value
             Next
         ElseIf cms.SourceControl Is IGridCR Then
-            gsNomFrmMainGrid = "Frm_MainGridCR"
-            gNbCol = 4
-            ReDim NomsCol(gNbCol - 1)
-            For i = 0 To gNbCol - 1
-                NomsCol(i) = IGridCR.Header.Cells(gNomColHead, i).Value
+            sNomGrid = "Frm_MainGridCR"
+            NbCol = NBColFrm_MainGridCR
+            ReDim NomsCol(NbCol - 1)
+            For i = 0 To NbCol - 1
+                NomsCol(i) = IGridCR.Header.Cells(RangeeTitres, i).Value
             Next
         End If
 
         ' The display manager is set up before the dialog opens. Afterwards, a visual-only refresh
         ' applies the new visibility without querying the database.
-        Frm_GestionAffColonnes.GestionColonnes(gsNomFrmMainGrid, gNbCol, NomsCol, Me)
+        Frm_GestionAffColonnes.GestionColonnes(sNomGrid, NbCol, NomsCol, Me)
         Frm_GestionAffColonnes.ShowDialog()
         '-- Refresh iGrid's of main form.
-        Select Case gsNomFrmMainGrid
+        Select Case sNomGrid
             Case "Frm_MainGridCON"
                 RefreshIGridCON(False, False, False, False, 0, 0, True)
             Case "Frm_MainGridCOM"
