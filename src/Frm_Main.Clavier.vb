@@ -7,7 +7,7 @@ Partial Public Class Frm_Main
     ''' Enter is filtered out here, but KeyUp below has no such check, so releasing Enter still
     ''' reaches FormKeyUp.
     ''' </summary>
-    Private Sub FrmLst_Gabarit_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub Frm_Main_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' KeyData includes modifier keys, so Shift+Enter or Ctrl+Enter is not equal to Keys.Enter
         ' and still goes to FormKeyDown.
         If e.KeyData <> Keys.Enter Then
@@ -15,7 +15,7 @@ Partial Public Class Frm_Main
         End If
     End Sub
 
-    Private Sub FrmLst_Gabarit_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
+    Private Sub Frm_Main_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
         ' The grid reloads only when FormKeyUp returns True, so other key releases do not trigger
         ' a query.
         If FormKeyUp(Controls, NB_ChampsRechercheCON, sMemChampsRechercheCON) Then

@@ -80,9 +80,9 @@ Public Class ContactTests
                Try
                    Dim Chercher = Sub(s As String)
                                       f.Txt_Rech1.Focus()
-                                      Appeler(f, "FrmLst_Gabarit_KeyDown", New KeyEventArgs(Keys.A))
+                                      Appeler(f, "Frm_Main_KeyDown", New KeyEventArgs(Keys.A))
                                       f.Txt_Rech1.Text = s
-                                      Appeler(f, "FrmLst_Gabarit_KeyUp", New KeyEventArgs(Keys.A))
+                                      Appeler(f, "Frm_Main_KeyUp", New KeyEventArgs(Keys.A))
                                   End Sub
                    Chercher("Zoé O'R")
                    Assert.Equal({"O'RECH"}, Noms(f.iGridCON))
