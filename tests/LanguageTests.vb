@@ -4,6 +4,8 @@ Imports System.Threading
 Public Class LangueTests
 
     Private Shared Sub SousCulture(ByVal sCulture As String, ByVal action As Action)
+        ' Started first, as a user's program is: Module1's texts are read once, in the start's language.
+        Demarrer()
         Ui(Sub()
                Dim oUI As CultureInfo = Thread.CurrentThread.CurrentUICulture
                Thread.CurrentThread.CurrentUICulture = New CultureInfo(sCulture)
