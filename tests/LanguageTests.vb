@@ -1,7 +1,7 @@
 Imports System.Globalization
 Imports System.Threading
 
-Public Class LangueTests
+Public Class LanguageTests
 
     Private Shared Sub SousCulture(ByVal sCulture As String, ByVal action As Action)
         ' Started first, as a user's program is: Module1's texts are read once, in the start's language.
